@@ -1,0 +1,52 @@
+Partial Class Bestiary
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents QuickSearch As System.Windows.Forms.TextBox
+    Friend WithEvents QuickSearchLbl As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnabeBeastsEditingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewBeastToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveCurrentBeastToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataView As ListViewEx.ListViewEx
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents DamageData As ListViewEx.ListViewEx
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents StatSkillList As ListViewEx.ListViewEx
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents FileList As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AdvancedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TamingTableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChampionSpawnTableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PeerlessKeyGuideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlainTXT As System.Windows.Forms.TextBox
+    Friend WithEvents yesnocombo As BaseTools.AutoCompleteCombo
+    Friend WithEvents slayerCombo As BaseTools.AutoCompleteCombo
+    Friend WithEvents SlayersTableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ImageMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ChangeImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents noImage As System.Windows.Forms.CheckBox
+    Friend WithEvents ofdimg As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents sfd2 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents creatureImage As BaseTools.AdvancedPictureBox
+    Friend WithEvents SecondBD As System.Windows.Forms.TextBox
+    Friend WithEvents txtSpecial As System.Windows.Forms.TextBox
+End Class

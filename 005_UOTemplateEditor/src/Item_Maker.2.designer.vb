@@ -1,0 +1,56 @@
+Partial Class Item_Maker
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ItemNamelbl As System.Windows.Forms.Label
+    Friend WithEvents ItemName As System.Windows.Forms.TextBox
+    Friend WithEvents PropertyList As ListViewEx.ListViewEx
+    Friend WithEvents Props As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Vals As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Add As System.Windows.Forms.Button
+    Friend WithEvents Remove As System.Windows.Forms.Button
+    Friend WithEvents LayerLbl As System.Windows.Forms.Label
+    Friend WithEvents Layers As BaseTools.AutoCompleteCombo
+    Friend WithEvents ModList As BaseTools.AutoCompleteCombo
+    Friend WithEvents TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents OFD As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents LangLayersList As BaseTools.AutoCompleteCombo
+    Friend WithEvents Imbuinglbl As System.Windows.Forms.Label
+    Friend WithEvents lblweight As System.Windows.Forms.Label
+    Friend WithEvents lblWeaponSpeed As System.Windows.Forms.Label
+    Friend WithEvents SpeedList As BaseTools.AutoCompleteCombo
+    Friend WithEvents lbls As System.Windows.Forms.Label
+    Friend WithEvents Caps As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ranged As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbMin As BaseTools.AutoCompleteCombo
+    Friend WithEvents lblWeaponDamage As System.Windows.Forms.Label
+    Friend WithEvents lblmin As System.Windows.Forms.Label
+    Friend WithEvents cmbMax As BaseTools.AutoCompleteCombo
+    Friend WithEvents cmbArmorType As BaseTools.AutoCompleteCombo
+    Friend WithEvents lblArmorType As System.Windows.Forms.Label
+    Friend WithEvents lblCheckInfo As System.Windows.Forms.Label
+    Friend WithEvents lblMaterials As System.Windows.Forms.Label
+    Friend WithEvents cmbWeaponsType As BaseTools.AutoCompleteCombo
+    Friend WithEvents lblBaseWeapons As System.Windows.Forms.Label
+    Friend WithEvents special2Pic As System.Windows.Forms.PictureBox
+    Friend WithEvents special1Pic As System.Windows.Forms.PictureBox
+    Friend WithEvents Special2 As System.Windows.Forms.TextBox
+    Friend WithEvents Special1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblSpecial1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblSpecial2 As System.Windows.Forms.TextBox
+    Friend WithEvents MainGrp As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSkill As System.Windows.Forms.Label
+    Friend WithEvents NewItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveCurrentItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AdvancedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeaponsLibraryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaterialsBonusReferenceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ChangeImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ofdimg As System.Windows.Forms.OpenFileDialog
+End Class

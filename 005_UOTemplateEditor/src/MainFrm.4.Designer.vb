@@ -1,0 +1,74 @@
+Imports System.Windows.Forms
+
+Partial Class MainFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblDpoisV As System.Windows.Forms.Label
+    Friend WithEvents lblGpoisonV As System.Windows.Forms.Label
+    Friend WithEvents lblGpoisV As System.Windows.Forms.Label
+    Friend WithEvents lblpoisonV As System.Windows.Forms.Label
+    Friend WithEvents lblPoisV As System.Windows.Forms.Label
+    Friend WithEvents lbllesserV As System.Windows.Forms.Label
+    Friend WithEvents lblLessV As System.Windows.Forms.Label
+    Friend WithEvents lblminMaxVet As System.Windows.Forms.Label
+    Friend WithEvents lblVet As System.Windows.Forms.Label
+    Friend WithEvents grpHealing As System.Windows.Forms.GroupBox
+    Friend WithEvents lblhealother As System.Windows.Forms.Label
+    Friend WithEvents lblhealothertime As System.Windows.Forms.Label
+    Friend WithEvents lblressH As System.Windows.Forms.Label
+    Friend WithEvents lblcressH As System.Windows.Forms.Label
+    Friend WithEvents lblLpoisonH As System.Windows.Forms.Label
+    Friend WithEvents lblLpoisH As System.Windows.Forms.Label
+    Friend WithEvents lblDpoisonH As System.Windows.Forms.Label
+    Friend WithEvents lblDpoisH As System.Windows.Forms.Label
+    Friend WithEvents lblGpoisonH As System.Windows.Forms.Label
+    Friend WithEvents lblGpoisH As System.Windows.Forms.Label
+    Friend WithEvents lblpoisonH As System.Windows.Forms.Label
+    Friend WithEvents lblPoisH As System.Windows.Forms.Label
+    Friend WithEvents lbllesserH As System.Windows.Forms.Label
+    Friend WithEvents lblLessH As System.Windows.Forms.Label
+    Friend WithEvents lblhealself As System.Windows.Forms.Label
+    Friend WithEvents lblHealselftime As System.Windows.Forms.Label
+    Friend WithEvents lblminMaxHeal As System.Windows.Forms.Label
+    Friend WithEvents lblHeal As System.Windows.Forms.Label
+    Friend WithEvents lblDAMminMaxHeal As System.Windows.Forms.Label
+    Friend WithEvents lblDamHeal As System.Windows.Forms.Label
+    Friend WithEvents lblchanceVet As System.Windows.Forms.Label
+    Friend WithEvents lblSuccessVet As System.Windows.Forms.Label
+    Friend WithEvents lblDAMminMaxVet As System.Windows.Forms.Label
+    Friend WithEvents lblDamVet As System.Windows.Forms.Label
+    Friend WithEvents lblchanceHeal As System.Windows.Forms.Label
+    Friend WithEvents lblSuccessHeal As System.Windows.Forms.Label
+    Friend WithEvents txtweapondamage As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox28 As System.Windows.Forms.PictureBox
+    Friend WithEvents damage As System.Windows.Forms.Label
+    Friend WithEvents lbldamage As System.Windows.Forms.Label
+    Friend WithEvents taming As System.Windows.Forms.TextBox
+    Friend WithEvents lbltame As System.Windows.Forms.Label
+    Friend WithEvents lblControl As System.Windows.Forms.Label
+    Friend WithEvents lbltamechance As System.Windows.Forms.Label
+    Friend WithEvents lblControlChance As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chancetoHit As System.Windows.Forms.Label
+    Friend WithEvents chanceGetHit As System.Windows.Forms.Label
+    Friend WithEvents enemyHCI As System.Windows.Forms.TextBox
+    Friend WithEvents enemyDCI As System.Windows.Forms.TextBox
+    Friend WithEvents enemySkill As System.Windows.Forms.TextBox
+    Friend WithEvents lblchancehit As System.Windows.Forms.Label
+    Friend WithEvents lblChanceGetHit As System.Windows.Forms.Label
+    Friend WithEvents lblenemyHCI As System.Windows.Forms.Label
+    Friend WithEvents lblenemyDCI As System.Windows.Forms.Label
+    Friend WithEvents lblEnemyCombat As System.Windows.Forms.Label
+    Friend WithEvents InfoMods As System.Windows.Forms.ToolTip
+    Friend WithEvents StaminaTestbar As System.Windows.Forms.TrackBar
+    Friend WithEvents lblActualTestStam As System.Windows.Forms.Label
+    Friend WithEvents lblStaminaTestbar As System.Windows.Forms.Label
+    Friend WithEvents btnDropItems As System.Windows.Forms.Button
+    Friend WithEvents btnCloneEquipment As System.Windows.Forms.Button
+    Friend WithEvents ContextMain As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents EditItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RemoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
