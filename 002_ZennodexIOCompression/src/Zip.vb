@@ -1,5 +1,5 @@
 Imports ICSharpCode.SharpZipLib.Zip
-Imports ICSharpCode.SharpZipLib.Checksums
+Imports ICSharpCode.SharpZipLib.Checksum
 Imports System.Collections.Specialized
 Imports System.IO
 
@@ -140,11 +140,11 @@ Public NotInheritable Class Zip
     Public Shared Function CompressFolder(ByVal sourceName As String) As Boolean
         ' The archive name is the folder path plus .zip, so C:\docs gives C:\docs.zip beside
         ' the folder.
-        Return CompressFiles(GetFiles(sourceName, True, True), sourceName & ".zip", DEFAULT_LEVEL, New ZipNameTransform(False), False, False)
+        Return CompressFiles(GetFiles(sourceName, True, True), sourceName & ".zip", DEFAULT_LEVEL, New ZipNameTransform(), False, False)
     End Function
 
     Public Shared Function CompressFolder(ByVal sourceName As String, ByVal archiveName As String) As Boolean
-        Return CompressFiles(GetFiles(sourceName, True, True), archiveName, DEFAULT_LEVEL, New ZipNameTransform(False), False, False)
+        Return CompressFiles(GetFiles(sourceName, True, True), archiveName, DEFAULT_LEVEL, New ZipNameTransform(), False, False)
     End Function
 
     Public Shared Function CompressFolder(ByVal sourceName As String, _
@@ -165,14 +165,14 @@ Public NotInheritable Class Zip
             Case PathType.Relative
                 transform = New ZipNameTransform(sourceName)
             Case PathType.Full
-                transform = New ZipNameTransform(False)
+                transform = New ZipNameTransform()
         End Select
 
         Return CompressFiles(GetFiles(sourceName, recursive, excludeHidden), archiveName, level, transform, overwrite, testData)
     End Function
 
     Public Shared Function CompressFiles(ByVal sourceNames() As String, ByVal archiveName As String) As Boolean
-        Return CompressFiles(sourceNames, archiveName, DEFAULT_LEVEL, New ZipNameTransform(False), False, False)
+        Return CompressFiles(sourceNames, archiveName, DEFAULT_LEVEL, New ZipNameTransform(), False, False)
     End Function
 
     Public Shared Function CompressFiles(ByVal sourceNames() As String, _
@@ -191,7 +191,7 @@ Public NotInheritable Class Zip
                 ' how far up that is.
                 transform = New ZipNameTransform(GetCommonRoot(sourceNames))
             Case PathType.Full
-                transform = New ZipNameTransform(False)
+                transform = New ZipNameTransform()
         End Select
 
         Return CompressFiles(sourceNames, archiveName, level, transform, overwrite, testData)
@@ -755,7 +755,7 @@ Public NotInheritable Class Zip
         Try
             size = fs.Read(data, 0, data.Length)
             Do While size > 0
-                crc.Update(data, 0, size)
+                crc.Update(New ArraySegment(Of Byte)(data, 0, size))
                 size = fs.Read(data, 0, data.Length)
             Loop
             Return crc.Value

@@ -91,7 +91,7 @@ Public Class Calendario
         ' The 5 is DateInterval.WeekOfYear, so DateDiff counts the week boundaries crossed since 1
         ' January with the default Sunday start, and the +1 makes the week holding 1 January week
         ' 1.
-        interval = DateDiff(intdate, datefirst, d) + 1
+        interval = DateDiff(CType(intdate, DateInterval), datefirst, d) + 1
         WeekOfYear = interval
     End Function
 
