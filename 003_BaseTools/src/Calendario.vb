@@ -174,17 +174,16 @@ Public Class Calendario
             F += 12
         End If
         F += 1
-        ' Assigning a Double to an Integer rounds to the nearest value, with ties to even; it does
-        ' not truncate.
-        B = 365.25 * I
-        C = 30.6 * F
+        ' Whole days only: the fractions are dropped, not rounded.
+        B = Int(365.25 * I)
+        C = Int(30.6 * F)
         J = B + C + D - 694039.09   'J = Giorno giuliano dall'inizio dell'era Babilonese.
         J /= 29.53                  'I moti possono essere divisi in cicli di 29.53 giorni.
         D = Math.Floor(J)
         J -= D
         ' The fraction of the cycle is scaled to eighths and rounded. And 7 folds the value 8,
         ' reached at the end of a cycle, back to 0.
-        D = J * 8 + 0.5
+        D = Int(J * 8 + 0.5)
         D = D And 7                 'Scala 0..7 per le fasi della luna.
         FaseLunare = D
     End Function
@@ -616,7 +615,7 @@ Public Class Calendario
         If ms > 3 And ms < 11 Then oraLegale = True Else oraLegale = False
         'permette una più facile costruzione della tabella e nonrelativizza l'ora all'interno
         time = SorgeSole(g, ms, a, latitude, longitude)
-        Return FormatHMS(time + longi / 60 + CInt(oraLegale))
+        Return FormatHMS(time + longi / 60 + IIf(oraLegale, 1, 0))
     End Function
 
     Shared Function Tramonto(ByVal today As Date, ByVal latitude As Double, ByVal longitude As Double, ByVal fuse As Integer) As Object
@@ -631,7 +630,7 @@ Public Class Calendario
         If ms > 3 And ms < 11 Then oraLegale = True Else oraLegale = False
         'permette una più facile costruzione della tabella e nonrelativizza l'ora all'interno
         time = TramSole(g, ms, a, latitude, longitude)
-        Return FormatHMS(time + longi / 60 + CInt(oraLegale))
+        Return FormatHMS(time + longi / 60 + IIf(oraLegale, 1, 0))
     End Function
 
 End Class
