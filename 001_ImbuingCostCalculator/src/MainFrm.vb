@@ -70,7 +70,7 @@ Public Class MainFrm
                 ' The registry default value is a file path. Its last segment is removed, leaving
                 ' the folder with a trailing backslash.
                 temp = regkey.GetValue("").ToString
-                temp = temp.Replace(temp.Split("\")(temp.Split("\").Length - 1), "")
+                temp = temp.Replace(temp.Split("\"c, "/"c)(temp.Split("\"c, "/"c).Length - 1), "")
                 UOTE_Path = temp
                 ' Settings.XML is rebuilt so that it holds only the detected path.
                 If Not File.Exists(Path.Combine(Application.StartupPath, "Settings.XML")) Then
@@ -88,7 +88,7 @@ Public Class MainFrm
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        OFD.InitialDirectory = Path.Combine(UOTE_Path, "items")
+        OFD.InitialDirectory = Path.Combine(UOTE_Path, "Items")
         If OFD.ShowDialog = Windows.Forms.DialogResult.OK And OFD.FileName <> "" Then
             Me.Cursor = Cursors.WaitCursor
             Dim item As New ListViewItem
@@ -97,7 +97,7 @@ Public Class MainFrm
             ' part before it is the group, which AddItemRegs uses to choose resist files and
             ' weapon rules.
             Dim temp As String = OFD.FileName.Split(".")(0)
-            temp = temp.Split("\")(temp.Split("\").Length - 1)
+            temp = temp.Split("\"c, "/"c)(temp.Split("\"c, "/"c).Length - 1)
             item.Text = temp.Split("_")(1)
             Randomize(100)
             ' Random.Next excludes its upper bound, so the starting durability is between 38 and
@@ -120,7 +120,7 @@ Public Class MainFrm
         OFD.FileName = Items.Items.Item(idx).Tag
         Dim tempity = OFD.FileName
         Dim path As String = tempity.Split(".")(0)
-        path = path.Split("\")(path.Split("\").Length - 1)
+        path = path.Split("\"c, "/"c)(path.Split("\"c, "/"c).Length - 1)
 
         Dim xml As New XmlDocument
         xml.Load(OFD.FileName)
@@ -359,9 +359,9 @@ Public Class MainFrm
         Next
 
         ' Counts the powders needed to take the item from its durability to 255, in steps of 100.
-        ' For durability 40, 215 / 100 rounds to 2, and the remainder of 15 adds one, giving 3. At
+        ' For durability 40, 215 / 100 truncates to 2, and the remainder of 15 adds one, giving 3. At
         ' durability 255 the count is 0 and nothing is added.
-        Dim POFnededi = CInt(Math.Round((255 - CInt(Items.Items.Item(idx).SubItems(1).Text)) / 100))
+        Dim POFnededi = CInt(Math.Floor((255 - CInt(Items.Items.Item(idx).SubItems(1).Text)) / 100))
         If (255 - CInt(Items.Items.Item(idx).SubItems(1).Text)) Mod 100 > 0 Then POFnededi += 1
         If POFnededi > 0 And chkPOF.Checked Then
             Dim item As ListViewItem = Nothing
@@ -396,7 +396,7 @@ Public Class MainFrm
         OFD.FileName = Items.Items.Item(idx).Tag
         Dim tempity = OFD.FileName
         Dim path As String = tempity.Split(".")(0)
-        path = path.Split("\")(path.Split("\").Length - 1)
+        path = path.Split("\"c, "/"c)(path.Split("\"c, "/"c).Length - 1)
 
         Dim xml As New XmlDocument
         xml.Load(OFD.FileName)
@@ -587,7 +587,7 @@ Public Class MainFrm
         ' subtracted. Unchecking removes that row entirely, and checking rebuilds it through
         ' AddItemRegs.
         If Not poffing Then
-            Dim POFnededi = CInt(Math.Round((255 - CInt(Items.Items.Item(idx).SubItems(1).Text)) / 100))
+            Dim POFnededi = CInt(Math.Floor((255 - CInt(Items.Items.Item(idx).SubItems(1).Text)) / 100))
             If (255 - CInt(Items.Items.Item(idx).SubItems(1).Text)) Mod 100 > 0 Then POFnededi += 1
             Dim item As ListViewItem = Nothing
             For Each itm As ListViewItem In reagents.Items
@@ -646,7 +646,7 @@ Public Class MainFrm
             For Each itm As ListViewItem In Items.Items
                 ' Both lists are pipe-terminated and written in the same order, and loading relies
                 ' on that order to pair each file with its durability.
-                rub = itm.Tag.Split("\")(itm.Tag.Split("\").Length - 1)
+                rub = itm.Tag.Split("\"c, "/"c)(itm.Tag.Split("\"c, "/"c).Length - 1)
                 files &= rub & "|"
                 crap &= itm.SubItems(1).Text & "|"
             Next
@@ -762,7 +762,7 @@ Public Class MainFrm
         End If
     End Sub
 
-    Private Sub reagents_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub reagents_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles reagents.ColumnClick
         reagents.ListViewItemSorter = New SortByMod(e.Column, SortOrder.Ascending)
     End Sub
 
@@ -830,12 +830,12 @@ Public Class MainFrm
             ' existence check and is skipped.
             For Each fil As String In itms.Split("|")
                 crap = fil
-                crap = Path.Combine(UOTE_Path, "Items\" & crap)
+                crap = Path.Combine(UOTE_Path, "Items", crap)
                 If File.Exists(crap) Then
                     Dim item As New ListViewItem
                     item.Tag = crap
                     Dim temp As String = crap.Split(".")(0)
-                    temp = temp.Split("\")(temp.Split("\").Length - 1)
+                    temp = temp.Split("\"c, "/"c)(temp.Split("\"c, "/"c).Length - 1)
                     item.Text = temp.Split("_")(1)
                     Items.Items.Add(item)
                 End If

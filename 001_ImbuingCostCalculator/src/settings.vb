@@ -18,9 +18,9 @@ Public Class Settings
             Dim path As String = StartupPath
             ' Drops the last folder twice so the browser opens two levels up, e.g.
             ' C:\Games\Tool\bin becomes C:\Games.
-            path = path.Replace(path.Split("\")(path.Split("\").Length - 1), "")
+            path = path.Replace(path.Split("\"c, "/"c)(path.Split("\"c, "/"c).Length - 1), "")
             path = path.Remove(path.Length - 1, 1)
-            path = path.Replace(path.Split("\")(path.Split("\").Length - 1), "")
+            path = path.Replace(path.Split("\"c, "/"c)(path.Split("\"c, "/"c).Length - 1), "")
             path = path.Remove(path.Length - 1, 1)
             FBD.SelectedPath = path
             FBD.Description = "Select the UO Template Editor Folder"

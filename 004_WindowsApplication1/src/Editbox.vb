@@ -58,7 +58,7 @@ Public Class Editbox
         Me.Enabled = False
 
         Dim oQuery As String = System.Web.HttpUtility.UrlEncode(Me.TextBox1.Text, System.Text.Encoding.UTF8)
-        Dim aURL As String = "http://ajax.googleapis.com/ajax/services/language/translate?v=1.0&q=" & oQuery & "&langpair=" & TranslatorTool.loadedlang.Text & "|" & TranslatorTool.ComboBox2.Text
+        Dim aURL As String = My.Settings.TranslateService & "?v=1.0&q=" & oQuery & "&langpair=" & TranslatorTool.loadedlang.Text & "|" & TranslatorTool.ComboBox2.Text
         Dim oWReq As System.Net.WebRequest = System.Net.WebRequest.Create(aURL)
         Dim oWResp As System.Net.WebResponse = oWReq.GetResponse
 

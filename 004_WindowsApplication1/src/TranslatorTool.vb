@@ -133,8 +133,8 @@ Public Class TranslatorTool
         ' The file type is the name before the first dot, lowercased, so "PropertyDesc.it.xml"
         ' gives "propertydesc". An unknown name makes Enum.Parse throw, and the handler reports
         ' that as error 5.
-        Me.filetype = [Enum].Parse(GetType(SupportedTypes), file.Split(".")(0).ToLower.Split("\")(file.Split(".")(0).ToLower.Split("\").Length - 1))
-        loadedlang.Text = file.Split(".")(1)
+        Me.filetype = [Enum].Parse(GetType(SupportedTypes), IO.Path.GetFileName(file).Split(".")(0).ToLower)
+        loadedlang.Text = IO.Path.GetFileName(file).Split(".")(1)
 
         If file.Split(".").Length < 3 Then
             MsgBox("This is not a valid UO Template Editor localized language file", MsgBoxStyle.Critical, "Invalid File")
@@ -148,7 +148,7 @@ Public Class TranslatorTool
 
         ' The name and code lists are parallel by position, so "en" at index 40 selects "English".
         ' An unknown code gives -1, which clears the choice, and save then asks for a language.
-        ComboBox1.SelectedIndex = ComboBox2.Items.IndexOf(file.Split(".")(1))
+        ComboBox1.SelectedIndex = ComboBox2.Items.IndexOf(IO.Path.GetFileName(file).Split(".")(1))
         ComboBox1.Enabled = True
         taglist.Enabled = True
         Exit Sub
@@ -215,7 +215,7 @@ fin:
 
         If filetype = SupportedTypes.language Then
             CreaXML(th, "Language")
-        ElseIf filetype = SupportedTypes.propertydesc Then
+        Else
             CreaXML(th, "Descriptions")
         End If
 
@@ -263,7 +263,7 @@ fin:
             ' The text is encoded as UTF-8 so non-ASCII characters survive the query string.
             Dim line As String = HttpUtility.UrlEncode(taglist.Items.Item(i).SubItems(1).Text, System.Text.Encoding.UTF8)
             ' The source language comes from the loaded file and the target from the chosen code.
-            url = "http://ajax.googleapis.com/ajax/services/language/translate?v=1.0&q=" & line & "&langpair=" & loadedlang.Text & "|" & ComboBox2.Text
+            url = My.Settings.TranslateService & "?v=1.0&q=" & line & "&langpair=" & loadedlang.Text & "|" & ComboBox2.Text
             Dim request As WebRequest = WebRequest.Create(url)
             Dim response As WebResponse = request.GetResponse()
             Dim reader As New StreamReader(response.GetResponseStream())
@@ -299,14 +299,14 @@ fin:
 
         Dim file As String = ofd1.FileName
         Dim oldfile As String = ""
-        Me.filetype = [Enum].Parse(GetType(SupportedTypes), file.Split(".")(0).ToLower.Split("\")(file.Split(".")(0).ToLower.Split("\").Length - 1))
+        Me.filetype = [Enum].Parse(GetType(SupportedTypes), IO.Path.GetFileName(file).Split(".")(0).ToLower)
         If file.Split(".").Length < 3 Then
             MsgBox("This is not a valid UO Template Editor localized language file", MsgBoxStyle.Critical, "Invalid File")
             Exit Sub
         End If
         ' The merge relies on the recent file being the English one, while loadedlang and the
         ' language choice come from the old file.
-        If Not file.Split(".")(1) = "en" Then
+        If Not IO.Path.GetFileName(file).Split(".")(1) = "en" Then
             MsgBox("The first file must be the most recent english version", MsgBoxStyle.Critical, "Invalid File")
             Exit Sub
         End If
@@ -318,8 +318,8 @@ fin:
         ofd1.Title = "OLD VERSION"
         If ofd1.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         oldfile = ofd1.FileName
-        Me.filetype = [Enum].Parse(GetType(SupportedTypes), oldfile.Split(".")(0).ToLower.Split("\")(oldfile.Split(".")(0).ToLower.Split("\").Length - 1))
-        loadedlang.Text = oldfile.Split(".")(1)
+        Me.filetype = [Enum].Parse(GetType(SupportedTypes), IO.Path.GetFileName(oldfile).Split(".")(0).ToLower)
+        loadedlang.Text = IO.Path.GetFileName(oldfile).Split(".")(1)
         If oldfile.Split(".").Length < 3 Then
             MsgBox("This is not a valid UO Template Editor localized language file", MsgBoxStyle.Critical, "Invalid File")
             Exit Sub
@@ -327,7 +327,7 @@ fin:
 
         MergeFiles(file, oldfile)
 
-        ComboBox1.SelectedIndex = ComboBox2.Items.IndexOf(oldfile.Split(".")(1))
+        ComboBox1.SelectedIndex = ComboBox2.Items.IndexOf(IO.Path.GetFileName(oldfile).Split(".")(1))
         ComboBox1.Enabled = True
         taglist.Enabled = True
         Exit Sub

@@ -62,6 +62,9 @@ Partial Class AutoSuitMaker
         Me.Mod3 = New BaseTools.AutoCompleteCombo
         Me.Mod2 = New BaseTools.AutoCompleteCombo
         Me.Mod1 = New BaseTools.AutoCompleteCombo
+        Me.Ok = New System.Windows.Forms.Button
+        Me.Props = New System.Windows.Forms.Label
+        Me.Values = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'ToR
@@ -156,6 +159,33 @@ Partial Class AutoSuitMaker
         Me.Cancel.TabIndex = 71
         Me.Cancel.Text = "Cancel"
         Me.Cancel.UseVisualStyleBackColor = True
+        '
+        'Ok
+        '
+        Me.Ok.Location = New System.Drawing.Point(213, 193)
+        Me.Ok.Name = "Ok"
+        Me.Ok.Size = New System.Drawing.Size(86, 23)
+        Me.Ok.TabIndex = 78
+        Me.Ok.Text = "OK"
+        Me.Ok.UseVisualStyleBackColor = True
+        '
+        'Props
+        '
+        Me.Props.AutoSize = True
+        Me.Props.Location = New System.Drawing.Point(31, 226)
+        Me.Props.Name = "Props"
+        Me.Props.Size = New System.Drawing.Size(54, 13)
+        Me.Props.TabIndex = 79
+        Me.Props.Text = "Properties"
+        '
+        'Values
+        '
+        Me.Values.AutoSize = True
+        Me.Values.Location = New System.Drawing.Point(220, 226)
+        Me.Values.Name = "Values"
+        Me.Values.Size = New System.Drawing.Size(39, 13)
+        Me.Values.TabIndex = 80
+        Me.Values.Text = "Values"
         '
         'Search
         '
@@ -496,6 +526,9 @@ Partial Class AutoSuitMaker
         Me.Controls.Add(Me.Mod3)
         Me.Controls.Add(Me.Mod2)
         Me.Controls.Add(Me.Mod1)
+        Me.Controls.Add(Me.Ok)
+        Me.Controls.Add(Me.Props)
+        Me.Controls.Add(Me.Values)
         Me.MaximizeBox = False
         Me.Name = "AutoSuitMaker"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -544,4 +577,7 @@ Partial Class AutoSuitMaker
     Friend WithEvents Mod3 As BaseTools.AutoCompleteCombo
     Friend WithEvents Mod2 As BaseTools.AutoCompleteCombo
     Friend WithEvents Mod1 As BaseTools.AutoCompleteCombo
+    Friend WithEvents Ok As System.Windows.Forms.Button
+    Friend WithEvents Props As System.Windows.Forms.Label
+    Friend WithEvents Values As System.Windows.Forms.Label
 End Class

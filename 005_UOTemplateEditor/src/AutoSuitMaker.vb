@@ -9,6 +9,10 @@ Public Class AutoSuitMaker
             modValue = value
         End Sub
     End Structure
+    ''' <summary>
+    ''' The word for items, set by the language file (key Its).
+    ''' </summary>
+    Public Item As String
     Enum Races
         human
         elf

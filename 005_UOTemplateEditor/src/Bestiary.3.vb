@@ -10,8 +10,6 @@ Imports System.Drawing
 Partial Public Class Bestiary
     Inherits System.Windows.Forms.Form
 
-    Public changed As Boolean
-
     ''' <summary>
     ''' Saves the entry shown in the editor. Returns False when the name is empty or the user
     ''' cancels the overwrite prompt, and True once the file and lists are updated.

@@ -13,7 +13,7 @@ Partial Public Class MainFrm
     ''' Default value range for skill values, used whenever a row's cap is 100 or less or checkSop
     ''' rejects the skill name.
     ''' </summary>
-    Public skillBase As dataType
+    Public skillBase As New dataType(0, 100)
 
     Private inscription As String
     Private necromancy As String

@@ -229,7 +229,7 @@ Partial Public Class MainFrm
     '''''''''''''
 
     Private Sub Slot1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-        Slot1.Click, Slot2.Click, Slot3.Click, Slot4.Click, Slot5.Click, Slot6.Click, Slot7.Click, Slot8.Click, Slot9.Click, Slot10.Click, Slot11.Click, Slot12.Click, Slot13.Click, Slot14.Click
+        Slot1.Click, Slot2.Click, Slot3.Click, Slot4.Click, Slot5.Click, Slot6.Click, Slot7.Click, Slot8.Click, Slot9.Click, Slot10.Click, Slot11.Click, Slot12.Click, Slot13.Click, Slot14.Click, Slot15.Click, Slot16.Click
         If petmod Then
             Dim q As MsgBoxResult = MsgBox(question7.Split("|")(0), MsgBoxStyle.YesNo, question7.Split("|")(1))
             If q = MsgBoxResult.No Then
@@ -245,23 +245,24 @@ Partial Public Class MainFrm
             b1.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point)
         End If
         b = sender
+        ' The pet types are listed for filled slots too, which look their type up in the list.
+        Dim pathdir As String = Application.StartupPath & "\Pets\"
+        If Not Directory.Exists(pathdir) Then
+            Directory.CreateDirectory(pathdir)
+        End If
+        Dim stable() As String = Directory.GetFiles(pathdir, "*.utePet")
+        For i As Integer = 0 To stable.Length - 1
+            ' The directory and the last extension are stripped. For example,
+            ' "...\Pets\Wolf.utePet" becomes "Wolf".
+            stable(i) = stable(i).Split("\")(stable(i).Split("\").Length - 1)
+            stable(i) = stable(i).Replace("." & stable(i).Split(".")(stable(i).Split(".").Length - 1), "")
+        Next
+        'Riempi la lista
+        PetType.Items.Clear()
+        PetType.Items.AddRange(stable)
         ' Empty slots are recognised by this text prefix. PetRemove sets the text to "<" & b.Name
         ' & ">", so it matches only while button names begin with SLOTtext.
         If b.Text.StartsWith("<" & SLOTtext) Then
-            Dim pathdir As String = Application.StartupPath & "\Pets\"
-            If Not Directory.Exists(pathdir) Then
-                Directory.CreateDirectory(pathdir)
-            End If
-            Dim stable() As String = Directory.GetFiles(pathdir, "*.utePet")
-            For i As Integer = 0 To stable.Length - 1
-                ' The directory and the last extension are stripped. For example,
-                ' "...\Pets\Wolf.utePet" becomes "Wolf".
-                stable(i) = stable(i).Split("\")(stable(i).Split("\").Length - 1)
-                stable(i) = stable(i).Replace("." & stable(i).Split(".")(stable(i).Split(".").Length - 1), "")
-            Next
-            'Riempi la lista
-            PetType.Items.Clear()
-            PetType.Items.AddRange(stable)
             PetName.Text = ""
             'asseagna il valore 0 a tutti gli attributi
             For i As Integer = 0 To StablePetAttributes.Count - 1
@@ -337,7 +338,7 @@ Partial Public Class MainFrm
         If q = MsgBoxResult.Yes Then
             Try
                 ' Delete errors are ignored. The slot is reset either way.
-                File.Delete(b.Tag)
+                File.Delete(Application.StartupPath & "\PlayerPets\" & b.Tag)
             Catch ex As Exception
             End Try
             PetBox.Visible = False

@@ -330,7 +330,7 @@ Partial Public Class MainFrm
     End Function
     Private Sub UOAImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UOAImport.Click
         Dim intj As Boolean
-        Dim UOAhWnd As IntPtr = FindWindow("UOASSIST-TP-MSG-WND", "UOASSIST-TP-MSG-WND")
+        Dim UOAhWnd As IntPtr = Utility.FindWindow("UOASSIST-TP-MSG-WND", "UOASSIST-TP-MSG-WND")
         Dim dj As Boolean
         Dim strj As Boolean
         Dim ZeroSix As Integer

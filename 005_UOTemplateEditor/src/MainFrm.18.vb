@@ -312,7 +312,7 @@ Partial Public Class MainFrm
                     File.Copy(_Files(i), FP & "\Characters\" & _Files(i).Split("\")(_Files(i).Split("\").Length - 1))
                 End If
             Next
-            Dim CompressError = CompressFolder(FP, SFD.FileName, True, True, CompressionLevel.Normal, PathType.RelativePath, True, True)
+            Dim CompressError = CompressFolder(FP, SFD.FileName, True, True, CompressionLevel.Medium, PathType.Relative, True, True)
             My.Computer.FileSystem.DeleteDirectory(FP, FileIO.DeleteDirectoryOption.DeleteAllContents)
             MsgBox(question6.Split("|")(0), MsgBoxStyle.Information, question6.Split("|")(1))
             wait(True)
@@ -337,7 +337,7 @@ Partial Public Class MainFrm
         wait(False)
         Me.Enabled = False
         If fn.Contains(".utePack") Then
-            ExtractAllEntries(fn, Application.StartupPath, PathType.RelativePath, False, False)
+            ExtractAllEntries(fn, Application.StartupPath, PathType.Relative, False, False)
             updateRecentChar()
             MsgBox(question18.Split("|")(0), MsgBoxStyle.Information, question18.Split("|")(1))
         Else
@@ -363,7 +363,7 @@ Partial Public Class MainFrm
         Dim swingsp As Single
         Dim di As Single
         Dim Stamina As Single
-        weaponsp = IIf(txtweaponSpeed.Text.Contains("."), System.Convert.ToSingle(txtweaponSpeed.Text) / 100.0F, txtweaponSpeed.Text)
+        weaponsp = BaseTools.Testo.LocalFix(txtweaponSpeed.Text)
         Stamina = IIf(StaminaTestbar.Value <> CDbl(Stam.Text), StaminaTestbar.Value, Stam.Text)
         di = 0
         For Each iItem As ListViewItem In PropertyTotal.Items

@@ -23,6 +23,9 @@ Partial Public Class MainFrm
 
         On Error GoTo OOPS
         If cmbCraftSkills.Text = "" Then Exit Sub
+        ' The list's context menu opens the training guide of this skill, Crafting\skill.xml.
+        learnskillmenu.Tag = Application.StartupPath & "\Crafting\" & cmbCraftSkills.Text & ".xml"
+        learnskillmenu.Text = learnskillmenu.Text.Split("<"c)(0).Trim & " <" & cmbCraftSkills.Text & ">"
         wait(False)
         Me.lstcraftitems.Items.Clear()
         Me.lblrequirements.Text = ""
@@ -177,6 +180,7 @@ Partial Public Class MainFrm
         Exit Sub
 OOPS:
         MsgBox("ERROR " & Err.Number & " :" & Err.Description & vbCrLf & "ON FILE: " & helper, MsgBoxStyle.Critical, "ERROR")
+        wait(True)
         Exit Sub
 
     End Sub

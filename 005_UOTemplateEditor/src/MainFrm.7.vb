@@ -16,7 +16,7 @@ Partial Public Class MainFrm
     Private dimenDone As Boolean
     Private isloading As Boolean
     Public langLayers As List(Of String)
-    Public None, SLOTtext, animaltaming, animallore As String
+    Public None As String, SLOTtext As String = "Slot", animaltaming, animallore As String
     Private veterinary As String
     Public yes, TwoHanded As String
     Private stable As String
@@ -199,7 +199,7 @@ Partial Public Class MainFrm
         Next
     End Sub
 
-    Private Sub MainFrm_Activated(sender As Object, e As System.EventArgs)
+    Private Sub MainFrm_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         Dim WoWindow As String = ""
         Dim ToInstallDir As String = ""
         ' The pointer size in bytes times 8 gives the bitness of this process. A 64-bit process
@@ -234,10 +234,10 @@ Partial Public Class MainFrm
     ''' <summary>
     ''' End stops the whole application at once, including any other open forms.
     ''' </summary>
-    Private Sub MainFrm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub MainFrm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         End
     End Sub
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         If changed Then
             ' question4 holds "message|title" and must contain a "|", or index 1 throws. Yes
             ' cancels the close only when Save fails.
@@ -261,7 +261,7 @@ Partial Public Class MainFrm
         clearPetBuffer()
     End Sub
 
-    Private Sub MainFrm_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub MainFrm_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         BaseTools.FileOP.ShellDocument(Application.StartupPath & "\Manual.pdf")
     End Sub
 
@@ -305,6 +305,8 @@ Partial Public Class MainFrm
         Application.DoEvents()
         isloading = True
         Dim Vers As System.Diagnostics.FileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
+        version = Vers.FileVersion
+        languageVersion = Vers.FileMajorPart & "." & Vers.FileMinorPart
         systemLanguage = My.Computer.Info.InstalledUICulture.TwoLetterISOLanguageName
         If My.Application.CommandLineArgs.Count > 0 Then
             ' Only the first argument is read. It must start with "lang" and contain an "=".

@@ -8,7 +8,7 @@ Partial Public Class MainFrm
     Public error10 As String
     Private petmod As Boolean
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The first command-line argument picks the action. An existing file opens the editor that
         ' matches its extension. "equip" equips an item. A "lang=..." argument and "manualWriter"
         ' do nothing here. Anything else is passed to CreateEUOItem.
@@ -50,6 +50,7 @@ Partial Public Class MainFrm
         changed = False
         ' The saved size is clamped to the screen's working area so the window never opens larger
         ' than the usable screen.
+        wt = Me.Width : hg = Me.Height
         If hg > My.Computer.Screen.WorkingArea.Height Then hg = My.Computer.Screen.WorkingArea.Height
         If wt > My.Computer.Screen.WorkingArea.Width Then wt = My.Computer.Screen.WorkingArea.Width
         Me.Size = New Size(wt, hg)

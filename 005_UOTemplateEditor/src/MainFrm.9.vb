@@ -451,10 +451,10 @@ Partial Public Class MainFrm
             Info.LangCredits.Text = ReadElement(languageFile, Info.LangCredits.Name)
             Info.CoreVersion.Text = ReadElement(languageFile, Info.CoreVersion.Name)
 
-            AdvancedSearchs.Props.Text = ReadElement(languageFile, "Props")
-            AdvancedSearchs.Values.Text = ReadElement(languageFile, "Vals")
-            AdvancedSearchs.Item = ReadElement(languageFile, "Its")
-            AdvancedSearchs.ToLBL.Text = ReadElement(languageFile, AdvancedSearchs.ToLBL.Name)
+            AutoSuitMaker.Props.Text = ReadElement(languageFile, "Props")
+            AutoSuitMaker.Values.Text = ReadElement(languageFile, "Vals")
+            AutoSuitMaker.Item = ReadElement(languageFile, "Its")
+            AutoSuitMaker.ToLBL.Text = ReadElement(languageFile, AutoSuitMaker.ToLBL.Name)
 
             RaceBox.Text = ReadElement(languageFile, RaceBox.Name)
             SkillBox.Text = ReadElement(languageFile, SkillBox.Name)
@@ -503,10 +503,10 @@ Partial Public Class MainFrm
             Cleaner.LangCleanerType.Items.Add(ReadElement(languageFile, "PetTypelbl"))
             Cleaner.LangCleanerType.Items.Add(ReadElement(languageFile, "Character"))
 
-            AdvancedSearchs.Ok.Text = ReadElement(languageFile, OK.Name)
+            AutoSuitMaker.Ok.Text = ReadElement(languageFile, OK.Name)
             ' The Cancel button borrows the CancelPet key.
-            AdvancedSearchs.Cancel.Text = ReadElement(languageFile, CancelPet.Name)
-            AdvancedSearchs.Search.Text = ReadElement(languageFile, AdvancedSearchs.Search.Name)
+            AutoSuitMaker.Cancel.Text = ReadElement(languageFile, CancelPet.Name)
+            AutoSuitMaker.Search.Text = ReadElement(languageFile, AutoSuitMaker.Search.Name)
             editMinMax.Button1.Text = ReadElement(languageFile, OK.Name)
             selectItem.btnOK.Text = ReadElement(languageFile, OK.Name)
 
@@ -798,11 +798,11 @@ Partial Public Class MainFrm
             EnR = ReadElement(languageFile, "EnR")
             ' Uses the resist abbreviations read just above, so these lines must stay below those
             ' reads.
-            AdvancedSearchs.PhLBL.Text = PhR
-            AdvancedSearchs.FiLBL.Text = FiR
-            AdvancedSearchs.CoLBL.Text = CoR
-            AdvancedSearchs.PoLBL.Text = PoR
-            AdvancedSearchs.EnLBL.Text = EnR
+            AutoSuitMaker.PhLBL.Text = PhR
+            AutoSuitMaker.FiLBL.Text = FiR
+            AutoSuitMaker.CoLBL.Text = CoR
+            AutoSuitMaker.PoLBL.Text = PoR
+            AutoSuitMaker.EnLBL.Text = EnR
             FC = ReadElement(languageFile, "FC")
 
             HLL = ReadElement(languageFile, "HLL")
@@ -1120,16 +1120,16 @@ Partial Public Class MainFrm
                 f.enableEdit = ReadElement(languageFile, "enableEdit")
                 f.disableEdit = ReadElement(languageFile, "disableEdit")
 
-            ElseIf TypeOf translate Is AdvancedSearchs Then
-                Dim f As AdvancedSearchs = CType(translate, AdvancedSearchs)
+            ElseIf TypeOf translate Is AutoSuitMaker Then
+                Dim f As AutoSuitMaker = CType(translate, AutoSuitMaker)
                 f.Props.Text = ReadElement(languageFile, "Props")
                 f.Values.Text = ReadElement(languageFile, "Vals")
                 f.Item = ReadElement(languageFile, "Its")
-                f.Search.Text = ReadElement(languageFile, AdvancedSearchs.Search.Name)
+                f.Search.Text = ReadElement(languageFile, AutoSuitMaker.Search.Name)
                 f.Ok.Text = ReadElement(languageFile, OK.Name)
                 f.Cancel.Text = ReadElement(languageFile, CancelPet.Name)
 
-                f.ToLBL.Text = ReadElement(languageFile, AdvancedSearchs.ToLBL.Name)
+                f.ToLBL.Text = ReadElement(languageFile, AutoSuitMaker.ToLBL.Name)
 
                 ' Resist abbreviations from an earlier full pass; this branch does not read them.
                 f.PhLBL.Text = PhR

@@ -98,7 +98,7 @@ Public Class Pet_Maker
         XMLOP.CreaXML(filepath, "Pet")
         XMLOP.AppendElement(filepath, "Taming_Required", minTaming.Text & "|" & maxTaming.Text)
         XMLOP.AppendElement(filepath, "Base_Damage", cmbMin.Text & "-" & cmbMax.Text)
-        XMLOP.AppendElement(filepath, "Has_Breath", chkbreath.Checked)
+        XMLOP.AppendElement(filepath, "Has_Breath", IIf(chkbreath.Checked, "yes", "no"))
 
 
         ' MainFrm.PetAttributes is read by index against PropertyList rows, so entry a must name
@@ -183,7 +183,7 @@ Public Class Pet_Maker
                 If breath = "" Then
                     breath = "False"
                 End If
-                chkbreath.Checked = breath
+                chkbreath.Checked = (breath = "yes" Or breath = "True")
 
                 'fill attributes_list
                 For b = 0 To MainFrm.PetAttributes.Count - 1
@@ -193,11 +193,12 @@ Public Class Pet_Maker
                     If a = "" Then
                         Continue For
                     End If
+                    PropertyList.Items(b).SubItems(1).Text = 0
+                    PropertyList.Items(b).SubItems(2).Text = 0
 
                     If a <> "" Then
-                        ' Each attribute is read on its own, so a failure leaves only that row
-                        ' unchanged. A missing element returns "" and also leaves the row as it
-                        ' was.
+                        ' Each attribute is read on its own, so a failure or a missing element
+                        ' leaves only that row at 0.
                         Try
                             ' Element names are looked up with spaces replaced by underscores.
                             result = XMLOP.ReadElement(OFD.FileName, MainFrm.PetAttributes(b).Replace(" ", "_"))
@@ -259,6 +260,8 @@ Public Class Pet_Maker
             Else
                 PetName.Text = pathfile
             End If
+            minTaming.Text = 0
+            maxTaming.Text = 0
             Dim reqTaming As String = XMLOP.ReadElement(OFD.FileName, "Taming_Required")
             If reqTaming.Split("|").Length > 1 Then
                 minTaming.Text = reqTaming.Split("|")(0)
@@ -275,7 +278,7 @@ Public Class Pet_Maker
             If breath = "" Then
                 breath = "False"
             End If
-            chkbreath.Checked = breath
+            chkbreath.Checked = (breath = "yes" Or breath = "True")
 
             'fill attributes_list
             For b = 0 To MainFrm.PetAttributes.Count - 1
@@ -285,6 +288,8 @@ Public Class Pet_Maker
                 If a = "" Then
                     Continue For
                 End If
+                PropertyList.Items(b).SubItems(1).Text = 0
+                PropertyList.Items(b).SubItems(2).Text = 0
 
                 If a <> "" Then
                     Try

@@ -112,11 +112,11 @@ Public Class Skill_Training
             End If
 
             wait(False)
-            BaseTools.XMLOP.CreaXML(skillFile, "Training")
-            BaseTools.XMLOP.AppendElement(skillFile, "Guide", Guidetxt.Rtf)
-            changed = False
+            ' Both return False on failure (an empty path among them): then nothing is reported saved.
+            Dim saved As Boolean = BaseTools.XMLOP.CreaXML(skillFile, "Training") AndAlso BaseTools.XMLOP.AppendElement(skillFile, "Guide", Guidetxt.Rtf)
+            changed = Not saved
             wait(True)
-            Return True
+            Return saved
         Catch ex As Exception
             Return False
         End Try

@@ -5,6 +5,7 @@ Imports System.Threading
 ''' </summary>
 Public Class Splash
     Public allowShow As Boolean = False
+    Public main As MainFrm
     Private started As Boolean = False
     ''' <summary>
     ''' Activated fires whenever the form regains focus, so started keeps the logo swap and the
@@ -24,7 +25,7 @@ Public Class Splash
     End Sub
     Private Sub t1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t1.Tick
         If allowShow Then
-            MainFrm.Show()
+            main.BeginInvoke(New MethodInvoker(AddressOf main.Show))
             Me.Close()
         End If
     End Sub
@@ -34,13 +35,13 @@ Public Class Splash
         allowShow = False
         ' question14 holds the message and the caption separated by "|"; 4 is the Yes/No button
         ' style.
-        If MsgBox(MainFrm.question14.Split("|")(0), 4, MainFrm.question14.Split("|")(1)) = MsgBoxResult.Yes Then
+        If MsgBox(main.question14.Split("|")(0), 4, main.question14.Split("|")(1)) = MsgBoxResult.Yes Then
             BaseTools.FileOP.ShellDocument("https://www.paypal.com/cgi-bin/webscr?cmd=_xclick&business=donate%40templates%2eexample&item_name=Donation%20for%20UO%20Template%20Editor&buyer_credit_promo_code=&buyer_credit_product_category=&buyer_credit_shipping_method=&buyer_credit_user_address_change=&no_shipping=0&no_note=1&tax=0&currency_code=EUR&lc=US&bn=PP%2dDonationsBF&charset=UTF%2d8")
         End If
         allowShow = True
     End Sub
     Sub waitcallback(ByVal state As Object)
         BaseTools.Utility.Sleep(1800)
-        Me.logo.Image = My.Resources.logo_loop
+        Me.Invoke(New MethodInvoker(Sub() Me.logo.Image = My.Resources.logo_loop))
     End Sub
 End Class

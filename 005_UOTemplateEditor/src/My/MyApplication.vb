@@ -52,6 +52,7 @@ Namespace My
 #End Region
 
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+            Splash.main = MainFrm
             MainFrm.PreLoad()
         End Sub
     End Class
