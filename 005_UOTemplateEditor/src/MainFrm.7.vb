@@ -435,7 +435,7 @@ Partial Public Class MainFrm
                     pathC2 = myfiles(xxxxx).FullName.Replace(".xml", "")
                     ' Files whose path contains "Desc." are left out of the spell list.
                     If pathC2.Contains("Desc.") Then Continue For
-                    cmbskill.Items.Add(pathC2.Split("\"c)(pathC2.Split("\"c).Length - 1))
+                    cmbskill.Items.Add(Path.GetFileName(pathC2))
                 Next
             End If
         End If
@@ -446,7 +446,7 @@ Partial Public Class MainFrm
                 Dim craftingpath As String
                 For x = 0 To craftingfolders.Length - 1 'inserts the files into the combo
                     craftingpath = craftingfolders(x).FullName
-                    cmbCraftSkills.Items.Add(craftingpath.Split("\"c)(craftingpath.Split("\"c).Length - 1))
+                    cmbCraftSkills.Items.Add(Path.GetFileName(craftingpath))
                 Next
                 cmbCraftSkills.Sorted = True
             End If

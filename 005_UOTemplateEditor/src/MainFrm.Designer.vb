@@ -923,13 +923,12 @@ Partial Class MainFrm
         '
         Me.ProprsPic.Location = New System.Drawing.Point(0, 0)
         Me.ProprsPic.Name = "ProprsPic"
-        Me.ProprsPic.Size = New System.Drawing.Size(100, 50)
         Me.ProprsPic.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         '
         'ItemName
         '
         Me.ItemName.AutoSize = True
-        Me.ItemName.Location = New System.Drawing.Point(0, 60)
+        Me.ItemName.Location = New System.Drawing.Point(0, 10)
         Me.ItemName.Name = "ItemName"
         Me.ItemName.Text = "Item name"
         '
@@ -3272,7 +3271,7 @@ Partial Class MainFrm
         Me.StatScroll.Maximum = 150
         Me.StatScroll.Minimum = 10
         Me.StatScroll.Name = "StatScroll"
-        Me.StatScroll.Size = New System.Drawing.Size(200, 45)
+        Me.StatScroll.Size = New System.Drawing.Size(150, 45)
         Me.StatScroll.Value = 10
         Me.StatScroll.Visible = False
         '
@@ -3285,9 +3284,9 @@ Partial Class MainFrm
         '
         'CharName
         '
-        Me.CharName.Location = New System.Drawing.Point(90, 9)
+        Me.CharName.Location = New System.Drawing.Point(100, 9)
         Me.CharName.Name = "CharName"
-        Me.CharName.Size = New System.Drawing.Size(200, 20)
+        Me.CharName.Size = New System.Drawing.Size(190, 20)
         '
         'ShardLbl
         '
@@ -3299,9 +3298,9 @@ Partial Class MainFrm
         'ShardList
         '
         Me.ShardList.FormattingEnabled = True
-        Me.ShardList.Location = New System.Drawing.Point(90, 37)
+        Me.ShardList.Location = New System.Drawing.Point(100, 37)
         Me.ShardList.Name = "ShardList"
-        Me.ShardList.Size = New System.Drawing.Size(200, 21)
+        Me.ShardList.Size = New System.Drawing.Size(190, 21)
         '
         'RaceBox
         '
@@ -3346,7 +3345,7 @@ Partial Class MainFrm
         '
         'str
         '
-        Me.str.Location = New System.Drawing.Point(90, 120)
+        Me.str.Location = New System.Drawing.Point(100, 120)
         Me.str.Name = "str"
         Me.str.ReadOnly = True
         Me.str.Size = New System.Drawing.Size(50, 20)
@@ -3356,7 +3355,7 @@ Partial Class MainFrm
         'strBonus
         '
         Me.strBonus.AutoSize = True
-        Me.strBonus.Location = New System.Drawing.Point(146, 123)
+        Me.strBonus.Location = New System.Drawing.Point(156, 123)
         Me.strBonus.Name = "strBonus"
         Me.strBonus.Tag = "0"
         Me.strBonus.Text = "(+0)"
@@ -3370,7 +3369,7 @@ Partial Class MainFrm
         '
         'dex
         '
-        Me.dex.Location = New System.Drawing.Point(90, 146)
+        Me.dex.Location = New System.Drawing.Point(100, 146)
         Me.dex.Name = "dex"
         Me.dex.ReadOnly = True
         Me.dex.Size = New System.Drawing.Size(50, 20)
@@ -3380,7 +3379,7 @@ Partial Class MainFrm
         'dexBonus
         '
         Me.dexBonus.AutoSize = True
-        Me.dexBonus.Location = New System.Drawing.Point(146, 149)
+        Me.dexBonus.Location = New System.Drawing.Point(156, 149)
         Me.dexBonus.Name = "dexBonus"
         Me.dexBonus.Tag = "0"
         Me.dexBonus.Text = "(+0)"
@@ -3394,7 +3393,7 @@ Partial Class MainFrm
         '
         'int
         '
-        Me.int.Location = New System.Drawing.Point(90, 172)
+        Me.int.Location = New System.Drawing.Point(100, 172)
         Me.int.Name = "int"
         Me.int.ReadOnly = True
         Me.int.Size = New System.Drawing.Size(50, 20)
@@ -3404,7 +3403,7 @@ Partial Class MainFrm
         'intBonus
         '
         Me.intBonus.AutoSize = True
-        Me.intBonus.Location = New System.Drawing.Point(146, 175)
+        Me.intBonus.Location = New System.Drawing.Point(156, 175)
         Me.intBonus.Name = "intBonus"
         Me.intBonus.Tag = "0"
         Me.intBonus.Text = "(+0)"
@@ -3420,7 +3419,7 @@ Partial Class MainFrm
         '
         Me.StatCap.FormattingEnabled = True
         Me.StatCap.Items.AddRange(New Object() {"225", "230", "235", "240", "245", "250", "255"})
-        Me.StatCap.Location = New System.Drawing.Point(90, 198)
+        Me.StatCap.Location = New System.Drawing.Point(100, 198)
         Me.StatCap.Name = "StatCap"
         Me.StatCap.Size = New System.Drawing.Size(60, 21)
         '
@@ -3434,7 +3433,7 @@ Partial Class MainFrm
         'HP
         '
         Me.HP.AutoSize = True
-        Me.HP.Location = New System.Drawing.Point(90, 232)
+        Me.HP.Location = New System.Drawing.Point(100, 232)
         Me.HP.Name = "HP"
         Me.HP.Tag = "0"
         Me.HP.Text = "0"
@@ -3442,7 +3441,7 @@ Partial Class MainFrm
         'hpBonus
         '
         Me.hpBonus.AutoSize = True
-        Me.hpBonus.Location = New System.Drawing.Point(146, 232)
+        Me.hpBonus.Location = New System.Drawing.Point(156, 232)
         Me.hpBonus.Name = "hpBonus"
         Me.hpBonus.Text = "(+0)"
         '
@@ -3456,7 +3455,7 @@ Partial Class MainFrm
         'Stam
         '
         Me.Stam.AutoSize = True
-        Me.Stam.Location = New System.Drawing.Point(90, 252)
+        Me.Stam.Location = New System.Drawing.Point(100, 252)
         Me.Stam.Name = "Stam"
         Me.Stam.Tag = "0"
         Me.Stam.Text = "0"
@@ -3464,7 +3463,7 @@ Partial Class MainFrm
         'stamBonus
         '
         Me.stamBonus.AutoSize = True
-        Me.stamBonus.Location = New System.Drawing.Point(146, 252)
+        Me.stamBonus.Location = New System.Drawing.Point(156, 252)
         Me.stamBonus.Name = "stamBonus"
         Me.stamBonus.Text = "(+0)"
         '
@@ -3478,7 +3477,7 @@ Partial Class MainFrm
         'Mana
         '
         Me.Mana.AutoSize = True
-        Me.Mana.Location = New System.Drawing.Point(90, 272)
+        Me.Mana.Location = New System.Drawing.Point(100, 272)
         Me.Mana.Name = "Mana"
         Me.Mana.Tag = "0"
         Me.Mana.Text = "0"
@@ -3486,7 +3485,7 @@ Partial Class MainFrm
         'manaBonus
         '
         Me.manaBonus.AutoSize = True
-        Me.manaBonus.Location = New System.Drawing.Point(146, 272)
+        Me.manaBonus.Location = New System.Drawing.Point(156, 272)
         Me.manaBonus.Name = "manaBonus"
         Me.manaBonus.Text = "(+0)"
         '
@@ -3500,7 +3499,7 @@ Partial Class MainFrm
         'Weight
         '
         Me.Weight.AutoSize = True
-        Me.Weight.Location = New System.Drawing.Point(90, 292)
+        Me.Weight.Location = New System.Drawing.Point(100, 292)
         Me.Weight.Name = "Weight"
         Me.Weight.Text = "0 / 0"
         '

@@ -130,9 +130,9 @@ Public Class Passwords
 
     Private Sub CharNum_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CharNum.TextChanged
         ' Setting Text raises this event again, and the clamped value then passes both checks; the
-        ' mask "99" limits input to two digits.
-        If CharNum.Text < 4 Then CharNum.Text = 4
-        If CharNum.Text > 16 Then CharNum.Text = 16
+        ' mask "99" limits input to two digits (Mono's text may hold the "_" prompts: Val reads the digits).
+        If Val(CharNum.Text) < 4 Then CharNum.Text = 4
+        If Val(CharNum.Text) > 16 Then CharNum.Text = 16
     End Sub
 
     ''' <summary>
