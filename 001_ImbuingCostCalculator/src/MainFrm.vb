@@ -77,6 +77,7 @@ Public Class MainFrm
                     CreaXML(Path.Combine(Application.StartupPath, "Settings.XML"), "Settings")
                 Else
                     File.Delete(Path.Combine(Application.StartupPath, "Settings.XML"))
+                    CreaXML(Path.Combine(Application.StartupPath, "Settings.XML"), "Settings")
                 End If
                 AppendElement(Path.Combine(Application.StartupPath, "Settings.XML"), "UO_Template_Editor_Path", UOTE_Path)
             End If

@@ -4,7 +4,13 @@ Public Class FileOP
     ''' Opens a document, a program or a URL with the program the system associates with it.
     ''' </summary>
     Public Shared Sub ShellDocument(ByVal path As String)
-        Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono's shell execute does not reach the desktop's opener (xdg-open): it is called
+            ' directly.
+            Process.Start(New ProcessStartInfo("xdg-open", """" & path & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
+        End If
     End Sub
 
 End Class
