@@ -1,19 +1,11 @@
 Imports System.Collections.ObjectModel
 Imports System.Reflection
-Imports System.Runtime.InteropServices
 Imports Microsoft.VisualBasic.ApplicationServices
 Imports UO_Template_Editor
 
-' 005 keeps its windows in per-thread default instances and reads the files beside the executable:
-' every 005 test class belongs to this collection.
 <Collection("UOTemplateEditor")>
 Public Class UOTemplateEditorStartTests
     Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ' Mono takes Application.StartupPath from the process's first argument, here the test host's.
-    <DllImport("__Internal")>
-    Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
-    End Function
 
     Private Shared Function Member(ByVal owner As Object, ByVal name As String) As Object
         Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
@@ -23,10 +15,8 @@ Public Class UOTemplateEditorStartTests
 
     <Fact>
     Public Sub StartupPreLoadAndMainWindowShowTheShippedDataInEnglish()
-        ' What My.MyApplication runs with no arguments: Startup (PreLoad), then the main form it
-        ' creates, shown (Form1_Load).
-        ' As started from its own folder: the shipped data is copied beside UOTemplateEditor.exe.
-        mono_runtime_set_main_args(1, New String() {GetType(MainFrm).Assembly.Location})
+        ' What My.MyApplication runs with no arguments, from the program's folder (the collection's
+        ' fixture): Startup (PreLoad), then the main form it creates, shown (Form1_Load).
         Dim app As Object = Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Application")
         app.GetType().GetProperty("InternalCommandLine", Flags).SetValue(app, New ReadOnlyCollection(Of String)(New String() {}))
         app.GetType().GetMethod("MyApplication_Startup", Flags).Invoke(app, New Object() {app, New StartupEventArgs(New ReadOnlyCollection(Of String)(New String() {}))})

@@ -33,7 +33,7 @@ Partial Public Class MainFrm
         ' FreeFile returns a file number not already in use. A missing data file throws here.
         Dim free As Integer = FreeFile()
         Dim line As String
-        FileOpen(free, Path.Combine(Application.StartupPath, "Pets", "PetAttributes.ute"), OpenMode.Input)
+        FileOpen(free, Path.Combine(Application.StartupPath, "Pets\PetAttributes.ute"), OpenMode.Input)
         ' The first line lists pet attributes and the second lists stable pet attributes, both
         ' separated by "|".
         line = Trim(LineInput(free))

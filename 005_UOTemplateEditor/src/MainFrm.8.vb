@@ -89,11 +89,11 @@ Partial Public Class MainFrm
             Dim inf As New System.IO.FileInfo(filo)
             inf.LastAccessTime = Date.Now
             SHAddToRecentDocs(SHARD_PATH(), filo)
-            ' This keeps the text before the first dot and then the last path segment.
+            ' This keeps the last path segment (either separator) up to ".uteChar".
             ' "...\Characters\Bob_Shard.uteChar" gives "Bob_Shard", so the name is "Bob" and the
             ' shard is "Shard".
-            filo = filo.Split(".")(0)
-            filo = filo.Split("\")(filo.Split("\").Length - 1)
+            filo = filo.Split("\"c, "/"c)(filo.Split("\"c, "/"c).Length - 1)
+            filo = filo.Substring(0, filo.IndexOf(".uteChar"))
             ' In this naming form the character name is the second "_" part and the shard is the
             ' optional third.
             If OFD.FileName.EndsWith(".xml") Then
@@ -161,7 +161,7 @@ Partial Public Class MainFrm
                     tmp = XMLOP.ReadElement(OFD.FileName, SkillList.Items.Item(i).ToString.Replace(" ", "_"))
                     If tmp = "" Then Continue For
                     If tmp.Split("|").Length > 0 Then
-                        Dim val, locked As Integer
+                        Dim val As Double, locked As Integer
                         val = tmp.Split("|")(0)
                         locked = tmp.Split("|")(1)
                         Dim newItemE As New ListViewItem(SkillList.Items.Item(i).ToString)
@@ -184,7 +184,7 @@ Partial Public Class MainFrm
                     tmp = XMLOP.ReadElement(OFD.FileName, "ST_" & SkillList.Items.Item(i).ToString.Replace(" ", "_"))
                     If tmp = "" Then Continue For
                     If tmp.Split("|").Length > 0 Then
-                        Dim val, locked As Integer
+                        Dim val As Double, locked As Integer
                         val = tmp.Split("|")(0)
                         locked = tmp.Split("|")(1)
                         Dim newItemE As New ListViewItem(SkillList.Items.Item(i).ToString & " (" & val & ")")

@@ -23,7 +23,7 @@ Partial Class Passwords
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.btnGenerate = New System.Windows.Forms.Button()
-        Me.CharNum = New System.Windows.Forms.MaskedTextBox("99")
+        Me.CharNum = New System.Windows.Forms.MaskedTextBox()
         Me.charNumLbl = New System.Windows.Forms.Label()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.lblEAaccountMan = New System.Windows.Forms.Label()
