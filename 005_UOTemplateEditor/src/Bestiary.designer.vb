@@ -363,10 +363,12 @@ Partial Class Bestiary
         '
         'ColumnHeader4
         '
+        Me.ColumnHeader4.Text = ""
         Me.ColumnHeader4.Width = 4
         '
         'ColumnHeader5
         '
+        Me.ColumnHeader5.Text = ""
         Me.ColumnHeader5.Width = 104
         '
         'ColumnHeader6
