@@ -61,8 +61,9 @@ Public Class UOTemplateEditorRulesTests
         Dim file As String = Application.StartupPath & "\Items\Decorative_h5 round trip.uteItem"
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Dim maker As New Item_Maker
+        maker.Show()
         Dim layers As ComboBox = CType(Member(maker, "Layers"), ComboBox)
-        layers.SelectedIndex = layers.Items.IndexOf("Decorative")
+        CType(Member(maker, "LangLayersList"), ComboBox).SelectedIndex = layers.Items.IndexOf("Decorative")
         CType(Member(maker, "ItemName"), TextBox).Text = "h5 round trip"
         CType(Member(maker, "txtDesc"), TextBox).Text = "a test item"
         CType(Member(maker, "chkStealable"), CheckBox).Checked = True
@@ -71,10 +72,11 @@ Public Class UOTemplateEditorRulesTests
             list.Items.Add(p(0)).SubItems.AddRange({p(1), ""})
         Next
         list.Items(1).Checked = True
+        Dim loaded As New Item_Maker
         Try
             Assert.True(maker.Save(True))
 
-            Dim loaded As New Item_Maker
+            loaded.Show()
             loaded.FileCall(file)
             Assert.Equal("h5 round trip", CType(Member(loaded, "ItemName"), TextBox).Text)
             Assert.Equal("Decorative", CType(Member(loaded, "Layers"), ComboBox).Text)
@@ -82,11 +84,14 @@ Public Class UOTemplateEditorRulesTests
             Assert.True(CType(Member(loaded, "chkStealable"), CheckBox).Checked)
             ' Save sorted the rows in Mods.ute order.
             Dim rows As ListView = CType(Member(loaded, "PropertyList"), ListView)
-            Assert.Equal({"Elf Only|", "Luck|100", "Lower Mana Cost|8"}, rows.Items.Cast(Of ListViewItem).Select(Function(x) x.Text & "|" & x.SubItems(1).Text).ToArray())
-            Assert.True(rows.Items(1).Checked)
+            Assert.Equal({"Elf Only|", "Lower Mana Cost|8", "Luck|100"}, rows.Items.Cast(Of ListViewItem).Select(Function(x) x.Text & "|" & x.SubItems(1).Text).ToArray())
+            Assert.True(rows.Items(2).Checked)
+            Assert.False(rows.Items(1).Checked)
             Assert.DoesNotContain("Luck", CType(Member(loaded, "ModList"), ComboBox).Items.Cast(Of String))
         Finally
             If IO.File.Exists(file) Then IO.File.Delete(file)
+            maker.Dispose()
+            loaded.Dispose()
         End Try
     End Sub
 

@@ -19,7 +19,6 @@ Partial Public Class Item_Maker
         Dim layer As String = itemFile.Split("_"c)(0)
         ItemName.Text = itemFile.Substring(layer.Length + 1)
         Layers.SelectedIndex = Layers.Items.IndexOf(layer)
-        LangLayersList.SelectedIndex = Layers.SelectedIndex
 
         Dim img As String = XMLOP.ReadElement(fil, "Image")
         If img <> "" AndAlso File.Exists(Path.Combine(Application.StartupPath, "Items\Images\" & img)) Then

@@ -115,6 +115,7 @@ Partial Public Class MainFrm
             For i = 0 To SkillListView.Items.Count - 1
                 If SkillListView.Items(i).Text = e.DisplayText And i <> e.Item.Index Then
                     e.Item.Remove()
+                    Exit For
                 End If
             Next
             For i = 0 To SoulstoneView.Items.Count - 1
