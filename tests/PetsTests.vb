@@ -15,6 +15,12 @@ Public Class PetsTests
         owner.GetType().GetMethod(name, Flags).Invoke(owner, New Object() {sender, EventArgs.Empty})
     End Sub
 
+    ' A click on a button or menu item, through the handlers joined to its Click event.
+    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
+        Dim c As Object = Member(owner, name)
+        c.GetType().GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
     Private Shared Function Forms() As Object
         Return Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms")
     End Function
@@ -56,7 +62,7 @@ Public Class PetsTests
         Dim mypet As ListView = CType(Member(main, "Mypet"), ListView)
         Dim petBox As GroupBox = CType(Member(main, "PetBox"), GroupBox)
         Try
-            Handler(main, "Slot1_Click", slot)
+            Click(main, "Slot16")
             petType.SelectedIndex = petType.Items.IndexOf("h10 Stable Wolf")
             Assert.Equal({"10", "10", "20"}, {1, 2, 3}.Select(Function(c) mypet.Items(8).SubItems(c).Text).ToArray())
             Assert.True(CType(Member(main, "chkbreath"), CheckBox).Checked)
@@ -70,7 +76,7 @@ Public Class PetsTests
             Assert.Equal({"60/100", "Good"}, {1, 2}.Select(Function(c) mypet.Items(26).SubItems(c).Text).ToArray())
             Assert.Equal("30%", CType(Member(main, "lblControl"), Label).Text)
 
-            Handler(main, "OKpet_Click", Nothing)
+            Click(main, "OKpet")
             Assert.False(petBox.Visible)
             Assert.Equal("Rex", slot.Text)
             Assert.Equal("PlayerPet_Rex.xml", slot.Tag)
@@ -79,12 +85,12 @@ Public Class PetsTests
 
             ' A filled slot clicked while no empty one has listed the pet types yet.
             petType.Items.Clear()
-            Handler(main, "Slot1_Click", slot)
+            Click(main, "Slot16")
             Assert.Equal("Rex", CType(Member(main, "PetName"), TextBox).Text)
             Assert.Equal("28", mypet.Items(7).SubItems(2).Text)
             Assert.Equal("18", mypet.Items(12).SubItems(1).Text)
             CType(Member(main, "PetName"), TextBox).Text = "Other"
-            Handler(main, "CancelPet_Click", Nothing)
+            Click(main, "CancelPet")
             Assert.Equal("Rex", slot.Text)
         Finally
             File.Delete(template)
@@ -98,10 +104,10 @@ Public Class PetsTests
         Dim saved As String = Application.StartupPath & "\Pets\h10 Drake.utePet"
         Dim old As String = Application.StartupPath & "\Pets\Pet_h10Old.xml"
         If File.Exists(saved) Then File.Delete(saved)
-        Handler(main, "PetMakerToolStripMenuItem_Click", Nothing)
+        Click(main, "PetMakerToolStripMenuItem")
         Dim maker As Pet_Maker = CType(Member(Forms(), "Pet_Maker"), Pet_Maker)
         Try
-            Handler(maker, "NewItemToolStripMenuItem_Click", Nothing)
+            Click(maker, "NewPetToolStripMenuItem")
             CType(Member(maker, "PetName"), TextBox).Text = "h10 Drake"
             CType(Member(maker, "minTaming"), TextBox).Text = "80"
             CType(Member(maker, "maxTaming"), TextBox).Text = "100"
@@ -110,11 +116,11 @@ Public Class PetsTests
             CType(Member(maker, "chkbreath"), CheckBox).Checked = True
             EditCell(maker, "PropertyList", "textbox", 7, 2, "60")
             EditCell(maker, "PropertyList", "textbox", 7, 1, "45")
-            Handler(maker, "SaveCurrentItemToolStripMenuItem_Click", Nothing)
+            Click(maker, "SaveCurrentPetToolStripMenuItem")
             Assert.Equal("yes", BaseTools.XMLOP.ReadElement(saved, "Has_Breath"))
 
             ' Another pet on screen first: loading resets every row and field.
-            Handler(maker, "NewItemToolStripMenuItem_Click", Nothing)
+            Click(maker, "NewPetToolStripMenuItem")
             Dim rows As ListView = CType(Member(maker, "PropertyList"), ListView)
             rows.Items(0).SubItems(2).Text = "999"
             ' A template of the old name and form: Has_Breath True/False, missing rows.

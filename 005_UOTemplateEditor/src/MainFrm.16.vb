@@ -94,6 +94,8 @@ Partial Public Class MainFrm
             imageFile.Text = pp
             ' Only the file name is written to the Avatar element, not the full path.
             pp = pp.Split("\")(pp.Split("\").Length - 1)
+        Else
+            pp = ""
         End If
         XMLOP.CreaXML(f, "Character")
         Dim razza As String = ""
@@ -254,7 +256,7 @@ Partial Public Class MainFrm
         For i As Integer = 0 To stable.Length - 1
             ' The directory and the last extension are stripped. For example,
             ' "...\Pets\Wolf.utePet" becomes "Wolf".
-            stable(i) = stable(i).Split("\")(stable(i).Split("\").Length - 1)
+            stable(i) = Path.GetFileName(stable(i))
             stable(i) = stable(i).Replace("." & stable(i).Split(".")(stable(i).Split(".").Length - 1), "")
         Next
         'Riempi la lista
