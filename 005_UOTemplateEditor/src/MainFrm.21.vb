@@ -151,7 +151,7 @@ Partial Public Class MainFrm
                     End If
                     Dim G() As String = templatefiles(i).FullName.Split("\")
                     ' The item name is the file name without ".xml".
-                    Dim ListItem As New ListViewItem(G(templatefiles(i).FullName.Split("\").Length - 1).Replace(".xml", ""))
+                    Dim ListItem As New ListViewItem(templatefiles(i).Name.Replace(".xml", ""))
                     If isRecipe Then
                         ListItem.SubItems.Add(yes)
                     Else

@@ -282,7 +282,7 @@ Partial Public Class MainFrm
             Dim Path As String = CreatureFiles(x)
             ' The name is the file name up to its first dot, so "...\Bestiary\ancient
             ' wyrm.uteBeast" becomes "ancient wyrm" before proper-casing.
-            CreatureFiles(x) = CreatureFiles(x).Split("\"c)(CreatureFiles(x).Split("\"c).Length - 1)
+            CreatureFiles(x) = IO.Path.GetFileName(CreatureFiles(x))
             CreatureFiles(x) = CreatureFiles(x).Split("."c)(0)
             FileList.Items.Add(BaseTools.Testo.ProperCase(CreatureFiles(x), True)).Tag = Path
             If Bardable = "yes" Then CreatureList.Items.Add(BaseTools.Testo.ProperCase(CreatureFiles(x), True))
@@ -292,7 +292,7 @@ Partial Public Class MainFrm
         For x = 0 To CreatureFiles.Length - 1
             Dim Bardable As String = BaseTools.XMLOP.ReadElement(CreatureFiles(x), "Bardable")
             Dim Path As String = CreatureFiles(x)
-            CreatureFiles(x) = CreatureFiles(x).Split("\"c)(CreatureFiles(x).Split("\"c).Length - 1)
+            CreatureFiles(x) = IO.Path.GetFileName(CreatureFiles(x))
             CreatureFiles(x) = CreatureFiles(x).Split("."c)(0)
             FileList.Items.Add(BaseTools.Testo.ProperCase(CreatureFiles(x), True)).Tag = Path
             If Bardable = "yes" Then CreatureList.Items.Add(BaseTools.Testo.ProperCase(CreatureFiles(x), True))

@@ -3080,73 +3080,91 @@ Partial Class MainFrm
         '
         'mago1
         '
+        Me.mago1.BackColor = System.Drawing.Color.SteelBlue
         Me.mago1.Location = New System.Drawing.Point(10, 10)
+        Me.mago1.Visible = False
         Me.mago1.Name = "mago1"
         Me.mago1.Size = New System.Drawing.Size(32, 32)
         '
         'empty1
         '
-        Me.empty1.Location = New System.Drawing.Point(46, 46)
+        Me.empty1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.empty1.Location = New System.Drawing.Point(10, 10)
         Me.empty1.Name = "empty1"
         Me.empty1.Size = New System.Drawing.Size(32, 32)
         '
         'mago2
         '
+        Me.mago2.BackColor = System.Drawing.Color.SteelBlue
         Me.mago2.Location = New System.Drawing.Point(90, 10)
+        Me.mago2.Visible = False
         Me.mago2.Name = "mago2"
         Me.mago2.Size = New System.Drawing.Size(32, 32)
         '
         'empty2
         '
-        Me.empty2.Location = New System.Drawing.Point(126, 46)
+        Me.empty2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.empty2.Location = New System.Drawing.Point(90, 10)
         Me.empty2.Name = "empty2"
         Me.empty2.Size = New System.Drawing.Size(32, 32)
         '
         'mago3
         '
+        Me.mago3.BackColor = System.Drawing.Color.SteelBlue
         Me.mago3.Location = New System.Drawing.Point(170, 10)
+        Me.mago3.Visible = False
         Me.mago3.Name = "mago3"
         Me.mago3.Size = New System.Drawing.Size(32, 32)
         '
         'empty3
         '
-        Me.empty3.Location = New System.Drawing.Point(206, 46)
+        Me.empty3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.empty3.Location = New System.Drawing.Point(170, 10)
         Me.empty3.Name = "empty3"
         Me.empty3.Size = New System.Drawing.Size(32, 32)
         '
         'mago4
         '
+        Me.mago4.BackColor = System.Drawing.Color.SteelBlue
         Me.mago4.Location = New System.Drawing.Point(10, 90)
+        Me.mago4.Visible = False
         Me.mago4.Name = "mago4"
         Me.mago4.Size = New System.Drawing.Size(32, 32)
         '
         'empty4
         '
-        Me.empty4.Location = New System.Drawing.Point(46, 126)
+        Me.empty4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.empty4.Location = New System.Drawing.Point(10, 90)
         Me.empty4.Name = "empty4"
         Me.empty4.Size = New System.Drawing.Size(32, 32)
         '
         'mago5
         '
+        Me.mago5.BackColor = System.Drawing.Color.SteelBlue
         Me.mago5.Location = New System.Drawing.Point(90, 90)
+        Me.mago5.Visible = False
         Me.mago5.Name = "mago5"
         Me.mago5.Size = New System.Drawing.Size(32, 32)
         '
         'empty5
         '
-        Me.empty5.Location = New System.Drawing.Point(126, 126)
+        Me.empty5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.empty5.Location = New System.Drawing.Point(90, 90)
         Me.empty5.Name = "empty5"
         Me.empty5.Size = New System.Drawing.Size(32, 32)
         '
         'mago6
         '
+        Me.mago6.BackColor = System.Drawing.Color.SteelBlue
         Me.mago6.Location = New System.Drawing.Point(170, 90)
+        Me.mago6.Visible = False
         Me.mago6.Name = "mago6"
         Me.mago6.Size = New System.Drawing.Size(32, 32)
         '
         'empty6
         '
-        Me.empty6.Location = New System.Drawing.Point(206, 126)
+        Me.empty6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.empty6.Location = New System.Drawing.Point(170, 90)
         Me.empty6.Name = "empty6"
         Me.empty6.Size = New System.Drawing.Size(32, 32)
         '
