@@ -22,15 +22,13 @@ Partial Public Class Bestiary
         End If
         Dim filepath As String = ""
         Dim fileexists As Boolean = False
-        ' The selected entry's file is deleted before the new path is built. A renamed entry, or
+        ' The selected entry's file is deleted once the new path is accepted. A renamed entry, or
         ' one that moved between pets and bestiary, therefore leaves no old file behind.
         If FileList.SelectedItems.Count >= 1 Then
             fileexists = True
             filepath = FileList.SelectedItems(0).Tag
         End If
-        If File.Exists(filepath) Then
-            File.Delete(filepath)
-        End If
+        Dim oldpath As String = filepath
         ' yesnocombo and trueyesNo are parallel lists: the shown text is looked up by index and
         ' mapped to the stored value. Text missing from yesnocombo gives index -1 and throws.
         If trueyesNo.Items(yesnocombo.Items.IndexOf(DataView.Items("Tamable").SubItems(2).Text)) = "yes" Then
@@ -38,8 +36,8 @@ Partial Public Class Bestiary
         Else
             filepath = System.IO.Path.Combine(Application.StartupPath, "Bestiary\" & DataView.Items("Name").SubItems(2).Text & ".uteBeast")
         End If
-        ' Style 1 is OK/Cancel. Only OK overwrites the existing file.
-        If File.Exists(filepath) Then
+        ' Style 1 is OK/Cancel. Only OK overwrites the existing file; the entry's own file is not asked about.
+        If File.Exists(filepath) And String.Compare(filepath.Replace("\", "/"), oldpath.Replace("\", "/"), True) <> 0 Then
             Dim res As MsgBoxResult = MsgBox(MainFrm.question5.Split("|"c)(0), 1, MainFrm.question5.Split("|"c)(1))
             If res = MsgBoxResult.Ok Then
                 File.Delete(filepath)
@@ -47,6 +45,7 @@ Partial Public Class Bestiary
                 Return False
             End If
         End If
+        If File.Exists(oldpath) Then File.Delete(oldpath)
         ' This is paired with wait(True) below. An exception thrown in between skips the second
         ' call.
         wait(False)

@@ -44,7 +44,7 @@ Partial Public Class Bestiary
         ' The list is synced only when the file did not come from the current selection. For
         ' example, "C:\Data\Dragon.xml" gives the item text "Dragon", which must match exactly.
         If (FileList.SelectedItems.Count >= 1 AndAlso FileName <> FileList.SelectedItems(0).Tag) OrElse (FileList.SelectedItems.Count < 1) Then
-            temp = FileName.Split("\"C)(FileName.Split("\"C).Length - 1)
+            temp = IO.Path.GetFileName(FileName)
             temp = temp.Split("."C)(0)
             For j = 0 To FileList.Items.Count - 1
                 If FileList.Items(j).Text = temp Then
@@ -71,7 +71,7 @@ Partial Public Class Bestiary
             noImage.Checked = True
         End If
 
-        DataView.Items("Name").SubItems(2).Text = FileName.Split("\"c)(FileName.Split("\"c).Length - 1)
+        DataView.Items("Name").SubItems(2).Text = IO.Path.GetFileName(FileName)
         ' The name is cut at the first dot, so "Giant.Rat.xml" becomes "Giant".
         DataView.Items("Name").SubItems(2).Text = Testo.ProperCase(DataView.Items("Name").SubItems(2).Text.Split("."c)(0), True)
 

@@ -435,7 +435,7 @@ Partial Public Class Bestiary
             ' The Tag holds the file path, and the file is loaded only if it still exists.
             If File.Exists(CStr(FileList.SelectedItems(0).Tag)) Then
                 FileCall(CStr(FileList.SelectedItems(0).Tag))
-                selected = FileList.FocusedItem.Index
+                selected = FileList.SelectedIndices(0)
             End If
         End If
     End Sub

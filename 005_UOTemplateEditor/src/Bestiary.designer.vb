@@ -494,6 +494,7 @@ Partial Class Bestiary
         'ofdimg
         '
         Me.ofdimg.RestoreDirectory = True
+        Me.ofdimg.Filter = "Creature File|*.uteBeast;*.utePet"
         '
         'sfd2
         '

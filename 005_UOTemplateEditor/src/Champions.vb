@@ -85,7 +85,7 @@ Public Class Champions
         For i As Integer = 0 To fn.Length - 1
             filename = fn(i)
             ' Takes the file name without folder and without anything from its first dot.
-            fn(i) = fn(i).Split("\"c)(fn(i).Split("\"c).Length - 1)
+            fn(i) = Path.GetFileName(fn(i))
             fn(i) = fn(i).Split("."c)(0)
             lstChamps.Items.Add(Testo.ProperCase(fn(i), True))
         Next
@@ -104,7 +104,7 @@ Public Class Champions
         Dim filename As String
         For i As Integer = 0 To fn.Length - 1
             filename = fn(i)
-            fn(i) = fn(i).Split("\"c)(fn(i).Split("\"c).Length - 1)
+            fn(i) = Path.GetFileName(fn(i))
             fn(i) = fn(i).Split("."c)(0)
             creaturelist.Items.Add(Testo.ProperCase(fn(i), True))
         Next
@@ -113,7 +113,7 @@ Public Class Champions
 
         For i As Integer = 0 To fn.Length - 1
             filename = fn(i)
-            fn(i) = fn(i).Split("\"c)(fn(i).Split("\"c).Length - 1)
+            fn(i) = Path.GetFileName(fn(i))
             fn(i) = fn(i).Split("."c)(0)
             creaturelist.Items.Add(Testo.ProperCase(fn(i), True))
         Next

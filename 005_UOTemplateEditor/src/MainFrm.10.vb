@@ -270,9 +270,10 @@ Partial Public Class MainFrm
             ' Column 1 holds the skill value and is edited as free text.
             SkillListView.StartEditing(TextBox1, e.Item, e.SubItem)
         ElseIf e.SubItem = 3 Then
-            ' The cap column is editable only when checkSop accepts the skill; otherwise the click
-            ' does nothing. Columns 2 and 4 and above never open an editor here.
-            If checkSop(e.Item.Text) Then
+            ' The cap column is editable only when checkSop accepts the skill or caps editing is
+            ' on; otherwise the click does nothing. Columns 2 and 4 and above never open an editor
+            ' here.
+            If checkSop(e.Item.Text) Or CapsEditing Then
                 SkillListView.StartEditing(SopCaps, e.Item, e.SubItem)
             End If
         End If

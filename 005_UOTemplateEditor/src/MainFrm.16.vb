@@ -87,9 +87,10 @@ Partial Public Class MainFrm
             Catch ex As Exception
             End Try
             ' If the delete above failed, the existing image file is kept and not overwritten.
+            ' GDI+ takes the path as it is, so the separators are made this system's.
             If Not File.Exists(pp) Then
 
-                avatar.Image.Save(pp)
+                avatar.Image.Save(pp.Replace("\", Path.DirectorySeparatorChar))
             End If
             imageFile.Text = pp
             ' Only the file name is written to the Avatar element, not the full path.

@@ -154,6 +154,7 @@ Partial Class PeerlessKey
         'rtfGuide
         '
         Me.rtfGuide.Location = New System.Drawing.Point(275, 67)
+        Me.rtfGuide.ContextMenuStrip = Me.rtfMenu
         Me.rtfGuide.Name = "rtfGuide"
         Me.rtfGuide.Size = New System.Drawing.Size(443, 435)
         Me.rtfGuide.TabIndex = 50

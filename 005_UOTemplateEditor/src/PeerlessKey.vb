@@ -103,7 +103,7 @@ Public Class PeerlessKey
         For i = 0 To fileList.Length - 1
             Dim a As String = fileList(i)
             'Legge solo il nome del file
-            fileList(i) = fileList(i).Split("\")(fileList(i).Split("\").Length - 1)
+            fileList(i) = Path.GetFileName(fileList(i))
             'Toglie l'estensione
             fileList(i) = fileList(i).Split(".")(0)
             'Carica ogni mostro nel mostriario
@@ -116,7 +116,7 @@ Public Class PeerlessKey
         For i = 0 To fileList.Length - 1
             Dim a As String = fileList(i)
             'Legge solo il nome del file
-            fileList(i) = fileList(i).Split("\")(fileList(i).Split("\").Length - 1)
+            fileList(i) = Path.GetFileName(fileList(i))
             'Toglie l'estensione
             fileList(i) = fileList(i).Split(".")(0)
             'Carica tutti i pets nel mostriario
@@ -126,7 +126,7 @@ Public Class PeerlessKey
         CreatureList.Sorted = True
 
         'Manda in auto complete il primo risultato
-        CreatureList.SelectedIndex = 0
+        If CreatureList.Items.Count > 0 Then CreatureList.SelectedIndex = 0
 
         ' Sets the status label to the saved caption and starts the form with no pending changes.
         changed = False
@@ -147,7 +147,7 @@ Public Class PeerlessKey
         For i As Integer = 0 To fileList.Length - 1
             Dim strPath As String = fileList(i)
             'Legge solo il nome del file
-            fileList(i) = fileList(i).Split("\")(fileList(i).Split("\").Length - 1)
+            fileList(i) = Path.GetFileName(fileList(i))
             'Toglie l'estensione
             fileList(i) = fileList(i).Split(".")(0)
             'Carica il mostro

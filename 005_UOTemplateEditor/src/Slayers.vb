@@ -168,19 +168,19 @@ Public Class Slayers
                     ' Keeps only the file name up to its first dot: "...\Bestiary\Ancient
                     ' Wyrm.uteBeast" gives "Ancient Wyrm", and anything after an earlier dot in
                     ' the name is lost.
-                    FileBeasts(i) = FileBeasts(i).Split("\")(FileBeasts(i).Split("\").Length - 1)
+                    FileBeasts(i) = IO.Path.GetFileName(FileBeasts(i))
                     FileBeasts(i) = FileBeasts(i).Split(".")(0)
                     MonsterList.Items.Add(Testo.ProperCase(FileBeasts(i), True))
                 Else
                     isSlayer = XMLOP.ReadElement(nameCurMonster, "Slayer1").ToLower.Trim
                     If isSlayer = Slayer Then
-                        FileBeasts(i) = FileBeasts(i).Split("\")(FileBeasts(i).Split("\").Length - 1)
+                        FileBeasts(i) = IO.Path.GetFileName(FileBeasts(i))
                         FileBeasts(i) = FileBeasts(i).Split(".")(0)
                         MonsterList.Items.Add(Testo.ProperCase(FileBeasts(i), True))
                     Else
                         isSlayer = XMLOP.ReadElement(nameCurMonster, "Slayer2").ToLower.Trim
                         If isSlayer = Slayer Then
-                            FileBeasts(i) = FileBeasts(i).Split("\")(FileBeasts(i).Split("\").Length - 1)
+                            FileBeasts(i) = IO.Path.GetFileName(FileBeasts(i))
                             FileBeasts(i) = FileBeasts(i).Split(".")(0)
                             MonsterList.Items.Add(Testo.ProperCase(FileBeasts(i), True))
                         End If
@@ -197,19 +197,19 @@ Public Class Slayers
 
                 Dim isSlayer As String = XMLOP.ReadElement(nameCurMonster, "Super-Slayer").ToLower.Trim
                 If isSlayer = Slayer Then
-                    FileBeasts(i) = FileBeasts(i).Split("\")(FileBeasts(i).Split("\").Length - 1)
+                    FileBeasts(i) = IO.Path.GetFileName(FileBeasts(i))
                     FileBeasts(i) = FileBeasts(i).Split(".")(0)
                     MonsterList.Items.Add(Testo.ProperCase(FileBeasts(i), True))
                 Else
                     isSlayer = XMLOP.ReadElement(nameCurMonster, "Slayer1").ToLower.Trim
                     If isSlayer = Slayer Then
-                        FileBeasts(i) = FileBeasts(i).Split("\")(FileBeasts(i).Split("\").Length - 1)
+                        FileBeasts(i) = IO.Path.GetFileName(FileBeasts(i))
                         FileBeasts(i) = FileBeasts(i).Split(".")(0)
                         MonsterList.Items.Add(Testo.ProperCase(FileBeasts(i), True))
                     Else
                         isSlayer = XMLOP.ReadElement(nameCurMonster, "Slayer2").ToLower.Trim
                         If isSlayer = Slayer Then
-                            FileBeasts(i) = FileBeasts(i).Split("\")(FileBeasts(i).Split("\").Length - 1)
+                            FileBeasts(i) = IO.Path.GetFileName(FileBeasts(i))
                             FileBeasts(i) = FileBeasts(i).Split(".")(0)
                             MonsterList.Items.Add(Testo.ProperCase(FileBeasts(i), True))
                         End If

@@ -162,7 +162,7 @@ Public Class TamingTable
             file = files(i)
             ' Keeps the file name up to its first dot, e.g. "Pets\dire wolf.utePet" becomes "dire
             ' wolf".
-            files(i) = files(i).Split("\")(files(i).Split("\").Length - 1)
+            files(i) = Path.GetFileName(files(i))
             files(i) = files(i).Split(".")(0)
             item = lstTaming.Items.Add(Testo.ProperCase(files(i), True))
             item.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point)
