@@ -26,14 +26,14 @@ Public Class AutoSuitMaker
     ''' added as a sub-item in mod1 to mod5 order.
     ''' </summary>
     Public Function FindByProps(ByVal race As Races, ByVal layer As String, ByVal mod1 As modifier, ByVal mod2 As modifier, ByVal mod3 As modifier, ByVal mod4 As modifier, ByVal mod5 As modifier) As ListView
-        ' Only files in the current directory named after the layer are searched. If none match,
-        ' the list comes back empty.
-        Dim list As String() = IO.Directory.GetFiles(CurDir(), layer & "_*.uteItem")
+        ' Only the layer's files in Items\ are searched. If none match, the list comes back empty.
+        Dim list As String() = IO.Directory.GetFiles(Application.StartupPath & "\Items\", layer & "_*.uteItem")
         Dim resultslist As New ListView
         Dim itemEX As ListViewItem 'item extracted
         Dim ext As String 'ext porp extracted
         For i As Integer = 0 To list.Length - 1
-            itemEX = New ListViewItem
+            ' The entry is the item's name: "...\Items\Head_Cap.uteItem" gives "Cap".
+            itemEX = New ListViewItem(list(i).Split("\"c)(list(i).Split("\"c).Length - 1).Split("_"c)(1).Replace(".uteItem", ""))
             ' Spaces become underscores to form the element name.
             ext = BaseTools.XMLOP.ReadElement(list(i), MainFrm.GargoyleOnly.Replace(" ", "_"))
             ' Items with the gargoyle-only element are kept only for gargoyle searches, and a
@@ -58,12 +58,13 @@ Public Class AutoSuitMaker
                 ' A property with no value only has to be present. It adds no sub-item, so later
                 ' values move one column left.
                 If Not MainFrm.CheckIsNoValueProps(mod1.modName.Replace(" ", "_")) Then
-                    ' The text is converted to a number for this comparison, so non-numeric text
-                    ' throws. Equal values pass, making modValue an inclusive minimum.
-                    If ext < mod1.modValue Then
+                    ' An item file holds "value|checked", for example "5|True"; the value is
+                    ' converted to a number for this comparison, so non-numeric text throws. Equal
+                    ' values pass, making modValue an inclusive minimum.
+                    If ext.Split("|"c)(0) < mod1.modValue Then
                         Continue For
                     End If
-                    itemEX.SubItems.Add(ext)
+                    itemEX.SubItems.Add(ext.Split("|"c)(0))
                 End If
             End If
             If Not mod2.modName = "" Then
@@ -72,10 +73,10 @@ Public Class AutoSuitMaker
                     Continue For
                 End If
                 If Not MainFrm.CheckIsNoValueProps(mod2.modName.Replace(" ", "_")) Then
-                    If ext < mod2.modValue Then
+                    If ext.Split("|"c)(0) < mod2.modValue Then
                         Continue For
                     End If
-                    itemEX.SubItems.Add(ext)
+                    itemEX.SubItems.Add(ext.Split("|"c)(0))
                 End If
             End If
             If Not mod3.modName = "" Then
@@ -84,10 +85,10 @@ Public Class AutoSuitMaker
                     Continue For
                 End If
                 If Not MainFrm.CheckIsNoValueProps(mod3.modName.Replace(" ", "_")) Then
-                    If ext < mod3.modValue Then
+                    If ext.Split("|"c)(0) < mod3.modValue Then
                         Continue For
                     End If
-                    itemEX.SubItems.Add(ext)
+                    itemEX.SubItems.Add(ext.Split("|"c)(0))
                 End If
             End If
             If Not mod4.modName = "" Then
@@ -96,10 +97,10 @@ Public Class AutoSuitMaker
                     Continue For
                 End If
                 If Not MainFrm.CheckIsNoValueProps(mod4.modName.Replace(" ", "_")) Then
-                    If ext < mod4.modValue Then
+                    If ext.Split("|"c)(0) < mod4.modValue Then
                         Continue For
                     End If
-                    itemEX.SubItems.Add(ext)
+                    itemEX.SubItems.Add(ext.Split("|"c)(0))
                 End If
             End If
             If Not mod5.modName = "" Then
@@ -108,10 +109,10 @@ Public Class AutoSuitMaker
                     Continue For
                 End If
                 If Not MainFrm.CheckIsNoValueProps(mod5.modName.Replace(" ", "_")) Then
-                    If ext < mod5.modValue Then
+                    If ext.Split("|"c)(0) < mod5.modValue Then
                         Continue For
                     End If
-                    itemEX.SubItems.Add(ext)
+                    itemEX.SubItems.Add(ext.Split("|"c)(0))
                 End If
             End If
             resultslist.Items.Add(itemEX)
@@ -120,7 +121,12 @@ Public Class AutoSuitMaker
     End Function
 
     Private Sub AutoSuitMaker_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-
+        MainFrm.applyLanguage(Me)
+        For Each m As ComboBox In {Mod1, Mod2, Mod3, Mod4, Mod5}
+            For i As Integer = 0 To MainFrm.ModList.Items.Count - 1
+                m.Items.Add(MainFrm.ModList.Items(i).ToString)
+            Next
+        Next
     End Sub
     
 End Class

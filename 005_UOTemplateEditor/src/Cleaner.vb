@@ -58,10 +58,11 @@ Public Class Cleaner
         End Select
         ' This reduces full paths to display names. For example, ...\Items\Head_Helm.uteItem
         ' becomes Head_Helm.uteItem, then Helm. Character names keep their underscores, so
-        ' Bob_Smith.uteChar shows as Bob_Smith.
+        ' Bob_Smith.uteChar shows as Bob_Smith. The last segment is cut at either separator (Mono
+        ' puts "/" before the file name).
         For i = 0 To FileList.Items.Count - 1 'Cut file mamipulation, getting all * out except filename
             If FileList.Items(i).ToString.Contains("\") Then
-                FileList.Items(i) = FileList.Items(i).ToString.Split("\")(FileList.Items(i).ToString.Split("\").Length - 1)
+                FileList.Items(i) = FileList.Items(i).ToString.Split("\"c, "/"c)(FileList.Items(i).ToString.Split("\"c, "/"c).Length - 1)
                 If FileList.Items(i).ToString.Split("_").Length > 1 Then
                     If CleanType.Text = "Character" Then
                         FileList.Items(i) = FileList.Items(i)
@@ -83,7 +84,7 @@ Public Class Cleaner
         Dim i As Integer
         For i = 0 To FileList.Items.Count - 1 'Cut file mamipulation, getting all * out except filename
             If FileList.Items(i).ToString.Contains("\") Then
-                FileList.Items(i) = FileList.Items(i).ToString.Split("\")(FileList.Items(i).ToString.Split("\").Length - 1)
+                FileList.Items(i) = FileList.Items(i).ToString.Split("\"c, "/"c)(FileList.Items(i).ToString.Split("\"c, "/"c).Length - 1)
                 If FileList.Items(i).ToString.Split("_").Length > 1 Then
                     FileList.Items(i) = FileList.Items(i).ToString.Split("_")(1)
                 End If
@@ -133,10 +134,11 @@ Public Class Cleaner
                 Dim i As Integer
                 Dim sPath As String
                 ' A character keeps up to 16 slot entries. Only slot paths containing "PlayerPet"
-                ' are deleted with it, so linked pet files go but shared item templates stay.
+                ' are deleted with it, so linked pet files go but shared item templates stay. A
+                ' slot holds the pet's file name in PlayerPets (older files a full path).
                 For i = 1 To 16 'Cleans the Characters template Items
                     sPath = BaseTools.XMLOP.ReadElement(Item, "Slot" & i)
-                    If sPath.Contains("PlayerPet") Then IO.File.Delete(sPath)
+                    If sPath.Contains("PlayerPet") Then IO.File.Delete(Application.StartupPath & "\PlayerPets\" & sPath.Split("\")(sPath.Split("\").Length - 1))
                 Next
         End Select
         IO.File.Delete(Item)
@@ -155,7 +157,7 @@ Public Class Cleaner
         End Select
         For k = 0 To FileList.Items.Count - 1 'Cut file mamipulation, getting all * out except filename
             If FileList.Items(k).ToString.Contains("\") Then
-                FileList.Items(k) = FileList.Items(k).ToString.Split("\")(FileList.Items(k).ToString.Split("\").Length - 1)
+                FileList.Items(k) = FileList.Items(k).ToString.Split("\"c, "/"c)(FileList.Items(k).ToString.Split("\"c, "/"c).Length - 1)
                 If FileList.Items(k).ToString.Split("_").Length > 1 Then
                     If CleanType.Text = "Character" Then
                         FileList.Items(k) = FileList.Items(k)

@@ -6,6 +6,7 @@ Public Class Info
 
     Private Sub Info_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         MainFrm.applyLanguage(Me)
+        CoreVersion.Text &= " " & MainFrm.version
     End Sub
 
     Private Sub ExitBt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitBt.Click

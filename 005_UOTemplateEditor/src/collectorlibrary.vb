@@ -20,7 +20,7 @@ Public Class collectorlibrary
 
     ''' <summary>
     ''' Writes the whole tree to the library file, one Node element per tree node nested as in the
-    ''' tree, with the node's key, text and tag.
+    ''' tree, with the node's key, text, tag and place in my collection.
     ''' </summary>
     Public Sub RegenerateXML()
         Dim doc As New Xml.XmlDocument
@@ -36,6 +36,7 @@ Public Class collectorlibrary
             element.SetAttribute("Key", node.Name)
             element.SetAttribute("Text", node.Text)
             element.SetAttribute("Tag", CStr(node.Tag))
+            element.SetAttribute("Collection", node.StateImageKey)
             parent.AppendChild(element)
             AppendNodes(element, node.Nodes)
         Next
