@@ -66,7 +66,8 @@ Partial Public Class Item_Maker
             ElseIf creatureImage.Image.RawFormat.Equals(Drawing.Imaging.ImageFormat.Png) Then
                 ImageType = "png"
             End If
-            formImagePath = Path.Combine(Application.StartupPath, "Items\Images\" & Layers.Text & "_" & ItemName.Text & "." & ImageType)
+            If Not Directory.Exists(FilePath & "Images\") Then Directory.CreateDirectory(FilePath & "Images\")
+            formImagePath = Path.Combine(Application.StartupPath, "Items", "Images", Layers.Text & "_" & ItemName.Text & "." & ImageType)
             ' If the delete fails, pictures held by open collectorlibrary forms are disposed and
             ' the delete is tried again. If it still fails, the error is dropped and the save
             ' below is skipped, so the old image stays.

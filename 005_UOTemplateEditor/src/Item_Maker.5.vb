@@ -29,7 +29,7 @@ Partial Public Class Item_Maker
         ' holding line number lineImport. For example, lineImport = 3 reads two more lines.
         Dim variableCounter As Integer = 1
         Do
-            If variableCounter = (lineImport + 1) Then
+            If variableCounter = lineImport Then
                 Exit Do
             End If
             If Line IsNot Nothing Then
@@ -40,15 +40,12 @@ Partial Public Class Item_Maker
         ' The first 21 characters of the log line come before the item data and are dropped.
         Line = Line.Substring(21)
 
-        ' The reader is closed before the folder is deleted, because Windows will not delete a
+        ' The reader is closed before the log is deleted, because Windows will not delete a
         ' file that is still open.
         R.Close()
 
-        ' Stripping "\file.log" leaves the log's folder, which is deleted recursively with
-        ' everything in it, so a log can be imported only once. The path must end in exactly that
-        ' name.
-        logsDir = logsDir.Replace("\file.log", "")
-        Directory.Delete(logsDir, True)
+        ' The log is deleted, so a log can be imported only once.
+        File.Delete(logsDir)
 
         clear()
 
@@ -149,6 +146,7 @@ Partial Public Class Item_Maker
                 Dim osLine As ListViewItem = PropertyList.Items.Add(toAdd)
                 osLine.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
                 osLine.SubItems.Add("")
+                osLine.SubItems.Add("")
                 Continue For
             End If
 
@@ -180,6 +178,7 @@ Partial Public Class Item_Maker
                 If ModList.Items.Contains(toAdd) Then
                     Dim osLine As ListViewItem = PropertyList.Items.Add(toAdd)
                     osLine.SubItems.Add(num)
+                    osLine.SubItems.Add("")
                     osLine.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
                 End If
             Else

@@ -97,7 +97,7 @@ Public Class Item_Set_Maker
         Dim link As ListViewItem
         ' One fixed row per layer, each starting with the "none" item; rows are never added or
         ' removed by the user.
-        For i As Integer = 0 To MainFrm.langLayers.Count - 1
+        For i As Integer = 0 To Layers.Items.Count - 1
             link = ItemsList.Items.Add(MainFrm.langLayers(i))
             link.SubItems.Add(MainFrm.NONEtext)
             link.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point)
@@ -356,9 +356,8 @@ Public Class Item_Set_Maker
 
             MainFrm.SHAddToRecentDocs(MainFrm.SHARD_PATH, patch)
 
-            ' Keeps the text before the first dot, then the last path segment, e.g.
-            ' "C:\Sets\Mage.uteSet" gives "Mage".
-            patch = patch.Split(".")(0)
+            ' The file name without its extension, e.g. "C:\Sets\Mage.uteSet" gives "Mage".
+            patch = IO.Path.GetFileNameWithoutExtension(patch)
             patch = patch.Split("\")(patch.Split("\").Length - 1) 'Nur Cutten wenn es eine Datei ist
 
             If OFD.FileName.EndsWith(".xml") Then

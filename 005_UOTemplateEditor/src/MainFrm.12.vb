@@ -395,7 +395,8 @@ Partial Public Class MainFrm
                 sommatutto(-1, -1, "0", False, -1)
             Else
                 For s1 = 0 To PropertyTotal.Items.Count - 1
-                    If PropertyTotal.Items.Item(s1).Text() = xlist.Items(i).Text Then
+                    ' Rows without a value (LoadItem gives them none) took nothing from the totals.
+                    If PropertyTotal.Items.Item(s1).Text() = xlist.Items(i).Text And xlist.Items(i).SubItems.Count > 1 Then
                         PropertyTotal.Items.Item(s1).SubItems(1).Text = PropertyTotal.Items.Item(s1).SubItems(1).Text - xlist.Items(i).SubItems(1).Text
                         If xlist.Items(i).Text = STBonus Then
                             ' The Tag holds the running stat bonus, for example 5 minus an item's

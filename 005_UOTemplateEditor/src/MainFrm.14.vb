@@ -273,7 +273,7 @@ Partial Public Class MainFrm
         sommaStat()
         ' The set name is the file name without folder and extension, cut after the first
         ' underscore, so "sets\3_Warrior.xml" gives "Warrior".
-        Dim NomeTmp0 As String = nomefile.Split(".")(0)
+        Dim NomeTmp0 As String = Path.GetFileNameWithoutExtension(nomefile)
         NomeTmp0 = NomeTmp0.Split("\")(NomeTmp0.Split("\").Length - 1)
         If NomeTmp0.Contains("_") Then
             NomeTmp0 = NomeTmp0.Split("_")(1)

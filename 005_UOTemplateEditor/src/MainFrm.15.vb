@@ -251,8 +251,8 @@ Partial Public Class MainFrm
         Next
         sommatutto(-1, -1, "0", False, -1)
         sommaStat()
-        ' "...\Sets\Name.xml" becomes "Name", the last path segment before the first ".".
-        fileName1 = fileName1.Split(".")(0)
+        ' "...\Sets\Name.xml" becomes "Name", the file name without its extension.
+        fileName1 = Path.GetFileNameWithoutExtension(fileName1)
         fileName1 = fileName1.Split("\")(fileName1.Split("\").Length - 1)
         If fileName1.Contains(".xml") Then
             fileName1 = fileName1.Split("_")(1)
@@ -277,7 +277,7 @@ Partial Public Class MainFrm
         Dim files() As String = Directory.GetFiles(fil)
         Dim test As Boolean = False
         For i = 0 To files.Length - 1 Step 1
-            Dim file As String = files(i).Split(".")(0)
+            Dim file As String = Path.GetFileNameWithoutExtension(files(i))
             file = file.Split("\")(file.Split("\").Length - 1)
             If file.Contains("_") Then
                 file = file.Split("_")(1)
