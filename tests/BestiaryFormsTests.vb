@@ -4,16 +4,9 @@ Imports UO_Template_Editor
 
 <Collection("UOTemplateEditor")>
 Public Class BestiaryFormsTests
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
     ' Mono takes Application.StartupPath from the process's first argument, here the test host's.
     <DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
-    End Function
-
-    ' The forms' controls are Friend: read by reflection.
-    Private Shared Function Member(ByVal owner As Object, ByVal name As String) As Object
-        Return owner.GetType().GetProperty(name, Flags).GetValue(owner)
     End Function
 
     <Fact>

@@ -4,23 +4,9 @@ Imports UO_Template_Editor
 
 <Collection("UOTemplateEditor")>
 Public Class BestiaryTests
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ' Friend controls, default instances and Private handlers are reached by reflection.
-    Private Shared Function Member(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
     Private Shared Function Forms() As Object
         Return Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms")
     End Function
-
-    ' A click on a menu item, through the handlers joined to its Click event.
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Dim c As Object = Member(owner, name)
-        c.GetType().GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
 
     Private Shared Function Cell(ByVal beasts As Bestiary, ByVal row As String) As String
         Return CType(Member(beasts, "DataView"), ListView).Items(row).SubItems(2).Text

@@ -5,14 +5,6 @@ Imports UO_Template_Editor
 ' window, driven on the main window as the program starts it.
 <Collection("UOTemplateEditor")>
 Public Class CalculationsTests
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ' Controls are Friend and handlers Private: reached by reflection.
-    Private Shared Function C(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
     ' Raises a control's event as the user's action would (OnClick, OnLostFocus, ...).
     Private Shared Sub Fire(ByVal control As Object, ByVal onEvent As String, Optional ByVal e As EventArgs = Nothing)
         control.GetType().GetMethod(onEvent, Flags).Invoke(control, New Object() {If(e, EventArgs.Empty)})
@@ -24,11 +16,11 @@ Public Class CalculationsTests
     ''' tab; skills are rows as the skill list holds them, recomputed.
     ''' </summary>
     Private Shared Function Started(ByVal tab As String, ParamArray skills() As String) As MainFrm
-        Dim main As MainFrm = CType(C(C(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), "MainFrm"), MainFrm)
+        Dim main As MainFrm = CType(Member(Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), "MainFrm"), MainFrm)
         If Not main.Visible Then main.PreLoad() : main.Show() : Application.DoEvents()
         main.clear()
-        CType(C(main, "TabControl1"), TabControl).SelectedTab = C(main, tab)
-        Dim list As ListView = C(main, "SkillListView")
+        CType(Member(main, "TabControl1"), TabControl).SelectedTab = Member(main, tab)
+        Dim list As ListView = Member(main, "SkillListView")
         For Each s As String In skills
             list.Items.Add(New ListViewItem({s.Split("="c)(0), s.Split("="c)(1), "0", "120", "0"}))
         Next
@@ -37,7 +29,7 @@ Public Class CalculationsTests
     End Function
 
     Private Shared Sub SetTotal(ByVal main As MainFrm, ByVal prop As String, ByVal value As String)
-        For Each row As ListViewItem In CType(C(main, "PropertyTotal"), ListView).Items
+        For Each row As ListViewItem In CType(Member(main, "PropertyTotal"), ListView).Items
             If row.Text = prop Then row.SubItems(1).Text = value
         Next
     End Sub
@@ -45,46 +37,46 @@ Public Class CalculationsTests
     <Fact>
     Public Sub AdvancedInfoFollowsStatsSkillsEnemyAndStamina()
         Dim main As MainFrm = Started("AdvancedInfo", "Swordsmanship=100", "Tactics=100", "Anatomy=100")
-        C(main, "str").Tag = 100 : C(main, "dex").Tag = 100 : C(main, "int").Tag = 25
+        Member(main, "str").Tag = 100 : Member(main, "dex").Tag = 100 : Member(main, "int").Tag = 25
         main.sommaStat()
         ' Str 100 gives 35, Tactics 100 68.75, Anatomy 100 55: on the default 1-4 weapon 2 - 10.
-        Assert.Equal("158.75 %", C(main, "TotalDI").Text)
-        Assert.Equal("2 - 10", C(main, "damage").Text)
-        Assert.Equal("N/A", C(main, "blockChance").Text)
-        Assert.Equal("0.20/s", C(main, "MRnonmed").Text)
+        Assert.Equal("158.75 %", Member(main, "TotalDI").Text)
+        Assert.Equal("2 - 10", Member(main, "damage").Text)
+        Assert.Equal("N/A", Member(main, "blockChance").Text)
+        Assert.Equal("0.20/s", Member(main, "MRnonmed").Text)
         ' A typed enemy value counts when the box is left; text that is no number becomes 0.
         For Each box As String In {"enemySkill=100", "enemyHCI=abc", "enemyDCI=0"}
-            Dim tb As TextBox = C(main, box.Split("="c)(0))
+            Dim tb As TextBox = Member(main, box.Split("="c)(0))
             tb.Text = box.Split("="c)(1)
             Fire(tb, "OnLostFocus")
         Next
-        Assert.Equal("0", C(main, "enemyHCI").Text)
-        Assert.Equal("50.0 %", C(main, "chancetoHit").Text)
+        Assert.Equal("0", Member(main, "enemyHCI").Text)
+        Assert.Equal("50.0 %", Member(main, "chancetoHit").Text)
         ' A 3.5 s weapon: (14 - stamina / 30) / 4, at the full 100 stamina and at 30 on the bar.
-        C(main, "txtweaponSpeed").Text = "3.5"
+        Member(main, "txtweaponSpeed").Text = "3.5"
         main.calcSpeed()
-        Assert.Equal("2.75 s", C(main, "SwingDelay").Text)
-        CType(C(main, "StaminaTestbar"), TrackBar).Value = 30
-        Fire(C(main, "StaminaTestbar"), "OnScroll")
-        Assert.Equal("3.25 s", C(main, "SwingDelay").Text)
+        Assert.Equal("2.75 s", Member(main, "SwingDelay").Text)
+        CType(Member(main, "StaminaTestbar"), TrackBar).Value = 30
+        Fire(Member(main, "StaminaTestbar"), "OnScroll")
+        Assert.Equal("3.25 s", Member(main, "SwingDelay").Text)
     End Sub
 
     <Fact>
     Public Sub MagicSchoolAndSpellGiveChanceCappedManaCostAndHelp()
         Dim main As MainFrm = Started("AdvancedInfo", "Magery=80")
         SetTotal(main, main.LMC, "50")
-        Dim school As ComboBox = C(main, "cmbskill")
-        Dim spell As ComboBox = C(main, "cmbspell")
+        Dim school As ComboBox = Member(main, "cmbskill")
+        Dim spell As ComboBox = Member(main, "cmbspell")
         school.SelectedItem = "Spellweaving"
         Assert.Contains("Nature's Fury", spell.Items.Cast(Of String))
         school.SelectedItem = "Magery"
         Assert.Equal(64, spell.Items.Count)
         spell.SelectedItem = "Flamestrike"
         ' Difficulty 66 over 40 points: (80 - 66) * 100 / 40; mana 40 less the 40 % LMC cap.
-        Assert.Equal("35%", C(main, "lblsuccesschance").Text)
-        Assert.Equal("24", C(main, "lblmanacost").Text)
-        Dim tip As ToolTip = C(main, "infospell")
-        CType(C(main, "btnSpellHelp"), Button).PerformClick()
+        Assert.Equal("35%", Member(main, "lblsuccesschance").Text)
+        Assert.Equal("24", Member(main, "lblmanacost").Text)
+        Dim tip As ToolTip = Member(main, "infospell")
+        CType(Member(main, "btnSpellHelp"), Button).PerformClick()
         ' Mono keeps the tip it shows in its tooltip_window.
         Dim shown As Control = GetType(ToolTip).GetField("tooltip_window", Flags).GetValue(tip)
         Assert.StartsWith("Flamestrike: ", shown.Text)
@@ -93,8 +85,8 @@ Public Class CalculationsTests
     <Fact>
     Public Sub CraftingListsChancesSortsShowsRequirementsAndOpensTheTraining()
         Dim main As MainFrm = Started("CraftingInfo", "Blacksmith=100")
-        CType(C(main, "cmbCraftSkills"), ComboBox).SelectedItem = "Blacksmith"
-        Dim items As ListView = C(main, "lstcraftitems")
+        CType(Member(main, "cmbCraftSkills"), ComboBox).SelectedItem = "Blacksmith"
+        Dim items As ListView = Member(main, "lstcraftitems")
         Fire(items, "OnColumnClick", New ColumnClickEventArgs(2))
         Dim rows = items.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))).ToList()
         ' Sorted by minimum skill; Platemail: (100 - 68.8) * 100 / 50 and 62.4 - 50 - 10 + 15.
@@ -103,12 +95,12 @@ Public Class CalculationsTests
         Assert.Contains("Bone Crusher|Yes|70|60%|15%", rows)
         items.Items(0).Focused = True
         items.Items(0).Selected = True
-        Assert.Equal("Requirements:" & vbCrLf & "3 Iron Ingots", C(main, "lblrequirements").Text)
-        CType(C(main, "learnskillmenu"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Requirements:" & vbCrLf & "3 Iron Ingots", Member(main, "lblrequirements").Text)
+        CType(Member(main, "learnskillmenu"), ToolStripMenuItem).PerformClick()
         Dim guide As Skill_Training = Application.OpenForms.OfType(Of Skill_Training).Single()
         Try
             Assert.Equal("Learn This Skill Blacksmith", guide.Text)
-            Assert.Contains("Platemail", CType(C(guide, "guidetxt"), RichTextBox).Text)
+            Assert.Contains("Platemail", CType(Member(guide, "guidetxt"), RichTextBox).Text)
         Finally
             guide.Close()
         End Try
@@ -130,7 +122,7 @@ Public Class CalculationsTests
                             End Sub
         tm.Start()
         Try
-            Dim skills As ComboBox = C(main, "cmbCraftSkills")
+            Dim skills As ComboBox = Member(main, "cmbCraftSkills")
             skills.SelectedIndex = skills.Items.Add("h9Broken")
             skills.Items.Remove("h9Broken")
         Finally
@@ -145,45 +137,45 @@ Public Class CalculationsTests
     Public Sub SpellDamageFollowsSlayerCircleEmpowermentAndReaperForm()
         Dim main As MainFrm = Started("SpellDamage", "Spellweaving=120")
         SetTotal(main, main.SDI, "20")
-        Fire(C(main, "SpellDamage"), "OnClick")
-        Dim weaving As ListView = C(main, "SpellweavingSDI")
+        Fire(Member(main, "SpellDamage"), "OnClick")
+        Dim weaving As ListView = Member(main, "SpellweavingSDI")
         Assert.Equal({"Arcane Circle", "120 %"}, {weaving.Items(0).Text, weaving.Items(0).SubItems(1).Text})
-        CType(C(main, "rdbSuperslayer"), RadioButton).Checked = True
+        CType(Member(main, "rdbSuperslayer"), RadioButton).Checked = True
         Assert.Equal("240 %", weaving.Items(0).SubItems(1).Text)
         ' Two spellweavers join the circle, one leaves.
-        Fire(C(main, "empty1"), "OnClick")
-        Fire(C(main, "empty2"), "OnClick")
-        Fire(C(main, "mago1"), "OnClick")
-        Assert.Equal({"1", "False", "True"}, {C(main, "lblCircleLevel").Text, C(main, "mago1").Visible.ToString, C(main, "mago2").Visible.ToString})
+        Fire(Member(main, "empty1"), "OnClick")
+        Fire(Member(main, "empty2"), "OnClick")
+        Fire(Member(main, "mago1"), "OnClick")
+        Assert.Equal({"1", "False", "True"}, {Member(main, "lblCircleLevel").Text, Member(main, "mago1").Visible.ToString, Member(main, "mago2").Visible.ToString})
         ' Empowerment: 120 / 12 + focus 1; Reaper Form: 10.
-        CType(C(main, "chkArcaneempowerment"), CheckBox).Checked = True
-        CType(C(main, "chkReaperform"), CheckBox).Checked = True
-        Assert.Equal("41 %", C(main, "lbltotalSDI").Text)
-        CType(C(main, "rdbSlayer"), RadioButton).Checked = True
+        CType(Member(main, "chkArcaneempowerment"), CheckBox).Checked = True
+        CType(Member(main, "chkReaperform"), CheckBox).Checked = True
+        Assert.Equal("41 %", Member(main, "lbltotalSDI").Text)
+        CType(Member(main, "rdbSlayer"), RadioButton).Checked = True
         Assert.Equal("423 %", weaving.Items(0).SubItems(1).Text)
-        CType(C(main, "btnResetCircle"), Button).PerformClick()
-        CType(C(main, "RadioButton1"), RadioButton).Checked = True
-        Assert.Equal({"0", "140 %"}, {C(main, "lblCircleLevel").Text, weaving.Items(0).SubItems(1).Text})
-        CType(C(main, "chkArcaneempowerment"), CheckBox).Checked = False
-        CType(C(main, "chkReaperform"), CheckBox).Checked = False
+        CType(Member(main, "btnResetCircle"), Button).PerformClick()
+        CType(Member(main, "RadioButton1"), RadioButton).Checked = True
+        Assert.Equal({"0", "140 %"}, {Member(main, "lblCircleLevel").Text, weaving.Items(0).SubItems(1).Text})
+        CType(Member(main, "chkArcaneempowerment"), CheckBox).Checked = False
+        CType(Member(main, "chkReaperform"), CheckBox).Checked = False
     End Sub
 
     <Fact>
     Public Sub NotesKeepTheirFormattingThroughSaveAndLoad()
         Dim main As MainFrm = Started("Notes")
-        C(main, "CharName").Text = "h9 notes " & Guid.NewGuid.ToString("N")
-        Dim notes As RichTextBox = C(main, "Notepad")
+        Member(main, "CharName").Text = "h9 notes " & Guid.NewGuid.ToString("N")
+        Dim notes As RichTextBox = Member(main, "Notepad")
         ' Formatting chosen first, then the text typed.
-        CType(C(main, "Bold"), Button).PerformClick()
-        CType(C(main, "Italic"), Button).PerformClick()
-        C(main, "Fontsize").Text = "14"
-        Fire(C(main, "Fontsize"), "OnSelectedIndexChanged")
-        CType(C(main, "ColorPicker1"), Object).Color = Color.Red
+        CType(Member(main, "Bold"), Button).PerformClick()
+        CType(Member(main, "Italic"), Button).PerformClick()
+        Member(main, "Fontsize").Text = "14"
+        Fire(Member(main, "Fontsize"), "OnSelectedIndexChanged")
+        CType(Member(main, "ColorPicker1"), Object).Color = Color.Red
         notes.SelectedText = "Guard at Britain"
-        CType(C(main, "aligncenter"), Button).PerformClick()
+        CType(Member(main, "aligncenter"), Button).PerformClick()
         ' Mono's RTF keeps no paragraph alignment, so it is checked before the save.
         Assert.Equal(HorizontalAlignment.Center, notes.SelectionAlignment)
-        Dim file As String = Application.StartupPath & "\Characters\" & C(main, "CharName").Text & ".uteChar"
+        Dim file As String = Application.StartupPath & "\Characters\" & Member(main, "CharName").Text & ".uteChar"
         Try
             Assert.True(main.Save())
             main.FileCall(main, EventArgs.Empty, file)
@@ -203,22 +195,22 @@ Public Class CalculationsTests
         Dim guide As New Skill_Training With {.skillFile = Application.StartupPath & "\Crafting\Blacksmith.xml"}
         guide.Show()
         Try
-            Dim text As RichTextBox = C(guide, "guidetxt")
-            Dim editing As ToolStripMenuItem = C(guide, "EnabeBeastsEditingToolStripMenuItem")
+            Dim text As RichTextBox = Member(guide, "guidetxt")
+            Dim editing As ToolStripMenuItem = Member(guide, "EnabeBeastsEditingToolStripMenuItem")
             Assert.True(text.ReadOnly)
             editing.PerformClick()
             Assert.False(text.ReadOnly)
             text.AppendText("Train on iron first.")
             ' No path: nothing is written, and the guide stays unsaved.
             guide.skillFile = ""
-            CType(C(guide, "SaveCurrentBeastToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            CType(Member(guide, "SaveCurrentBeastToolStripMenuItem"), ToolStripMenuItem).PerformClick()
             Assert.True(guide.changed)
             guide.skillFile = saved
-            CType(C(guide, "SaveCurrentBeastToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            CType(Member(guide, "SaveCurrentBeastToolStripMenuItem"), ToolStripMenuItem).PerformClick()
             Assert.False(guide.changed)
             Dim again As New Skill_Training With {.skillFile = saved}
             again.Show()
-            Assert.Contains("Train on iron first.", CType(C(again, "guidetxt"), RichTextBox).Text)
+            Assert.Contains("Train on iron first.", CType(Member(again, "guidetxt"), RichTextBox).Text)
             again.Close()
         Finally
             guide.changed = False

@@ -10,7 +10,6 @@ Imports UO_Template_Editor
 <Collection("UOTemplateEditor")>
 Public Class CharacterTests
     Implements IDisposable
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     <DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
@@ -41,30 +40,14 @@ Public Class CharacterTests
         Return Path.Combine(Application.StartupPath, folder)
     End Function
 
-    ' Friend controls, default instances and Private handlers are reached by reflection.
-    Private Shared Function C(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
-    Private Shared Sub Raise(ByVal owner As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing, Optional ByVal e As EventArgs = Nothing)
-        owner.GetType().GetMethod(handler, Flags).Invoke(owner, New Object() {sender, If(e, EventArgs.Empty)})
-    End Sub
-
-    ' A click on a button or menu item, through the handlers joined to its Click event.
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Dim ctl As Object = C(owner, name)
-        ctl.GetType().GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
-    End Sub
-
     ''' <summary>The main window after the program's start, emptied for a new character.</summary>
     Private Shared Function Started() As MainFrm
-        Dim forms As Object = C(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms")
-        Dim main As MainFrm = CType(C(forms, "MainFrm"), MainFrm)
+        Dim forms As Object = Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms")
+        Dim main As MainFrm = CType(Member(forms, "MainFrm"), MainFrm)
         ' As My.MyApplication's Startup: the splash's timer shows this main form.
-        CType(C(forms, "Splash"), Splash).main = main
+        CType(Member(forms, "Splash"), Splash).main = main
         If Not main.Visible Then main.PreLoad() : main.Show() : Application.DoEvents()
-        CType(C(main, "TabControl1"), TabControl).SelectedIndex = 0
+        CType(Member(main, "TabControl1"), TabControl).SelectedIndex = 0
         main.clear()
         Return main
     End Function
@@ -95,11 +78,11 @@ Public Class CharacterTests
     End Sub
 
     Private Shared Function Skills(ByVal main As MainFrm) As ListViewEx.ListViewEx
-        Return CType(C(main, "SkillListView"), ListViewEx.ListViewEx)
+        Return CType(Member(main, "SkillListView"), ListViewEx.ListViewEx)
     End Function
 
     Private Shared Function Stones(ByVal main As MainFrm) As ListView
-        Return CType(C(main, "SoulstoneView"), ListView)
+        Return CType(Member(main, "SoulstoneView"), ListView)
     End Function
 
     Private Shared Function Row(ByVal list As ListView, ByVal text As String) As ListViewItem
@@ -118,7 +101,7 @@ Public Class CharacterTests
     Private Shared Sub EditCell(ByVal main As MainFrm, ByVal r As ListViewItem, ByVal column As Integer, ByVal text As String)
         Dim list As ListViewEx.ListViewEx = Skills(main)
         Raise(main, "SkillListView_SubItemClicked", list, New ListViewEx.SubItemEventArgs(r, column))
-        CType(C(main, {"SkillList", "TextBox1", "", "SopCaps"}(column)), Control).Text = text
+        CType(Member(main, {"SkillList", "TextBox1", "", "SopCaps"}(column)), Control).Text = text
         list.EndEditing(True)
     End Sub
 
@@ -131,13 +114,13 @@ Public Class CharacterTests
     Private Shared Function Character(ByVal main As MainFrm) As String
         Dim s As New List(Of String)
         For Each n In {"CharName", "ShardList", "StatCap", "Skillcap", "HeadItem", "Slot1"}
-            s.Add(n & "=" & CType(C(main, n), Control).Text)
+            s.Add(n & "=" & CType(Member(main, n), Control).Text)
         Next
         For Each n In {"human", "elf", "gargoyle", "Protection", "MagicReflection", "LichForm", "DivineFury"}
-            s.Add(n & "=" & CObj(C(main, n)).Checked)
+            s.Add(n & "=" & CObj(Member(main, n)).Checked)
         Next
         For Each n In {"str", "dex", "int", "Slot1"}
-            s.Add(n & "=" & CObj(C(main, n)).Tag.ToString())
+            s.Add(n & "=" & CObj(Member(main, n)).Tag.ToString())
         Next
         For Each r As ListViewItem In Skills(main).Items
             s.Add(r.Text & "=" & r.SubItems(1).Text & "|" & r.SubItems(3).Text)
@@ -145,7 +128,7 @@ Public Class CharacterTests
         For Each r As ListViewItem In Stones(main).Items
             s.Add(r.Text & "=" & r.SubItems(2).Text & "|" & r.SubItems(4).Text)
         Next
-        s.Add(CType(C(main, "Notepad"), RichTextBox).Text.Trim())
+        s.Add(CType(Member(main, "Notepad"), RichTextBox).Text.Trim())
         Return String.Join("; ", s)
     End Function
 
@@ -156,14 +139,14 @@ Public Class CharacterTests
     <Fact>
     Public Sub NewCharacterEmptiesTheForm()
         Dim main As MainFrm = Started()
-        CType(C(main, "CharName"), TextBox).Text = "h12 New"
-        CObj(C(main, "elf")).Checked = True
+        CType(Member(main, "CharName"), TextBox).Text = "h12 New"
+        CObj(Member(main, "elf")).Checked = True
         AddSkills(main, "Magery=80")
         Answer("No")
         Click(main, "NewCharMenu")
         Assert.Equal({"Save Changes"}, seen)
-        Assert.Equal("", CType(C(main, "CharName"), TextBox).Text)
-        Assert.False(CObj(C(main, "elf")).Checked)
+        Assert.Equal("", CType(Member(main, "CharName"), TextBox).Text)
+        Assert.False(CObj(Member(main, "elf")).Checked)
         Assert.Empty(Skills(main).Items)
         Assert.False(main.changed)
     End Sub
@@ -175,25 +158,25 @@ Public Class CharacterTests
         File.WriteAllText(Path.Combine(Dir("Items"), "Head_h12 Cap.uteItem"), "<?xml version=""1.0""?><Item></Item>")
         File.WriteAllText(Path.Combine(Dir("PlayerPets"), "PlayerPet_h12 Rex.xml"), "<?xml version=""1.0""?><Pet></Pet>")
         ' A dot in the name: the file name, not the path, gives the name back.
-        CType(C(main, "CharName"), TextBox).Text = "h12 Mr. Round"
-        CType(C(main, "ShardList"), ComboBox).Text = "Atlantic"
-        CObj(C(main, "elf")).Checked = True
-        CObj(C(main, "str")).Tag = 100 : CObj(C(main, "dex")).Tag = 80 : CObj(C(main, "int")).Tag = 45
-        CType(C(main, "Skillcap"), ComboBox).SelectedIndex = 4
+        CType(Member(main, "CharName"), TextBox).Text = "h12 Mr. Round"
+        CType(Member(main, "ShardList"), ComboBox).Text = "Atlantic"
+        CObj(Member(main, "elf")).Checked = True
+        CObj(Member(main, "str")).Tag = 100 : CObj(Member(main, "dex")).Tag = 80 : CObj(Member(main, "int")).Tag = 45
+        CType(Member(main, "Skillcap"), ComboBox).SelectedIndex = 4
         Skills(main).Items.Add(New ListViewItem({"Magery", "110.5", "0", "115", "0"}))
         AddSkills(main, "Anatomy=50")
         Stones(main).Items.Add(New ListViewItem({"Tactics (90)", "Tactics", "90", "0", "100"}))
-        main.LoadItem(CType(C(main, "HeadItem"), Button), "Head_h12 Cap.uteItem")
-        CObj(C(main, "Slot1")).Tag = "PlayerPet_h12 Rex.xml"
-        CObj(C(main, "MagicReflection")).Checked = True
-        CObj(C(main, "Protection")).Checked = True
-        CType(C(main, "Notepad"), RichTextBox).Text = "h12 notes"
+        main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Cap.uteItem")
+        CObj(Member(main, "Slot1")).Tag = "PlayerPet_h12 Rex.xml"
+        CObj(Member(main, "MagicReflection")).Checked = True
+        CObj(Member(main, "Protection")).Checked = True
+        CType(Member(main, "Notepad"), RichTextBox).Text = "h12 notes"
         Dim before As String = Character(main)
         Click(main, "SaveCurrentCharacterToolStripMenuItem")
         Assert.True(File.Exists(CharFile("h12 Mr. Round_Atlantic")))
         Click(main, "NewCharMenu")
         Click(main, "LoadRecentCharacterToolStripMenuItem")
-        Dim recent = CType(C(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems
+        Dim recent = CType(Member(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems
         recent.Cast(Of ToolStripItem)().First(Function(i) i.Text = "h12 Mr. Round (Atlantic)").PerformClick()
         Assert.Equal(before.Replace("Slot1=<Slot1>", "Slot1=h12 Rex"), Character(main))
         Assert.False(main.changed)
@@ -205,16 +188,16 @@ Public Class CharacterTests
         Answer("OK")
         Assert.False(main.Save())
         Assert.Equal({"Missing Name"}, seen)
-        CType(C(main, "CharName"), TextBox).Text = "h12 Twin"
+        CType(Member(main, "CharName"), TextBox).Text = "h12 Twin"
         main.Save()
         ' No keeps the first file and numbers the new one; the loaded name follows.
         Answer("No")
         main.Save()
-        Assert.Equal("h12 Twin (1)", CType(C(main, "CharName"), TextBox).Text)
+        Assert.Equal("h12 Twin (1)", CType(Member(main, "CharName"), TextBox).Text)
         Assert.True(File.Exists(CharFile("h12 Twin")) And File.Exists(CharFile("h12 Twin (1)")))
         Answer(CharFile("h12 Twin"))
         Click(main, "LoadCharacterToolStripMenuItem")
-        Assert.Equal("h12 Twin", CType(C(main, "CharName"), TextBox).Text)
+        Assert.Equal("h12 Twin", CType(Member(main, "CharName"), TextBox).Text)
         Assert.Equal("", BaseTools.XMLOP.ReadElement(CharFile("h12 Twin"), "Avatar"))
         File.WriteAllText(Path.Combine(Path.GetTempPath(), "h12.txt"), "")
         Answer("OK")
@@ -225,18 +208,18 @@ Public Class CharacterTests
     <Fact>
     Public Sub StatScrollKeepsTheStatCapAndRecalculates()
         Dim main As MainFrm = Started()
-        Dim scroll As TrackBar = CType(C(main, "StatScroll"), TrackBar)
-        Raise(main, "stat_Click", C(main, "str"))
+        Dim scroll As TrackBar = CType(Member(main, "StatScroll"), TrackBar)
+        Raise(main, "stat_Click", Member(main, "str"))
         Assert.True(scroll.Visible)
         Assert.Equal(125, scroll.Maximum)
         scroll.Value = 110
         Raise(main, "StatScroll_Scroll", scroll)
-        Assert.Equal(110.0, CDbl(CObj(C(main, "str")).Tag))
-        Assert.Equal("105", CType(C(main, "HP"), Label).Text)
-        Assert.Equal("0 / 425", CType(C(main, "Weight"), Label).Text)
+        Assert.Equal(110.0, CDbl(CObj(Member(main, "str")).Tag))
+        Assert.Equal("105", CType(Member(main, "HP"), Label).Text)
+        Assert.Equal("0 / 425", CType(Member(main, "Weight"), Label).Text)
         ' 225 - 110 - 10 - 10 leaves 95 for dex above its 10; a 5 bonus raises both limits.
-        CObj(C(main, "dexBonus")).Tag = 5
-        Raise(main, "stat_Click", C(main, "dex"))
+        CObj(Member(main, "dexBonus")).Tag = 5
+        Raise(main, "stat_Click", Member(main, "dex"))
         Assert.Equal(110, scroll.Maximum)
         Assert.Equal(15, scroll.Value)
     End Sub
@@ -244,19 +227,19 @@ Public Class CharacterTests
     <Fact>
     Public Sub StatsOverALowerCapComeOffTheLargest()
         Dim main As MainFrm = Started()
-        Dim cap As ComboBox = CType(C(main, "StatCap"), ComboBox)
+        Dim cap As ComboBox = CType(Member(main, "StatCap"), ComboBox)
         cap.SelectedIndex = cap.Items.IndexOf("235")
-        CObj(C(main, "str")).Tag = 125 : CObj(C(main, "dex")).Tag = 100 : CObj(C(main, "int")).Tag = 10
+        CObj(Member(main, "str")).Tag = 125 : CObj(Member(main, "dex")).Tag = 100 : CObj(Member(main, "int")).Tag = 10
         cap.SelectedIndex = cap.Items.IndexOf("225")
-        Assert.Equal(115.0, CDbl(CObj(C(main, "str")).Tag))
-        Assert.Equal("115", CType(C(main, "str"), TextBox).Text)
+        Assert.Equal(115.0, CDbl(CObj(Member(main, "str")).Tag))
+        Assert.Equal("115", CType(Member(main, "str"), TextBox).Text)
     End Sub
 
     <Fact>
     Public Sub SkillsAreAddedEditedShownAndRemoved()
         Dim main As MainFrm = Started()
         Click(main, "AddSkill")
-        CType(C(main, "SkillList"), ComboBox).Text = "Magery"
+        CType(Member(main, "SkillList"), ComboBox).Text = "Magery"
         Skills(main).EndEditing(True)
         Dim magery As ListViewItem = Row(Skills(main), "Magery")
         EditCell(main, magery, 1, "120")
@@ -266,13 +249,13 @@ Public Class CharacterTests
         EditCell(main, magery, 1, "120")
         Assert.Equal("120", magery.SubItems(1).Text)
         magery.SubItems(2).Text = "15"
-        CObj(C(main, "ShowReal")).Checked = True
+        CObj(Member(main, "ShowReal")).Checked = True
         Assert.Equal("120", magery.SubItems(4).Text)
-        CObj(C(main, "ShowReal")).Checked = False
+        CObj(Member(main, "ShowReal")).Checked = False
         Assert.Equal("120", magery.SubItems(4).Text)
-        CObj(C(main, "ShowOvercap")).Checked = True
+        CObj(Member(main, "ShowOvercap")).Checked = True
         Assert.Equal("135", magery.SubItems(4).Text)
-        CObj(C(main, "ShowOvercap")).Checked = False
+        CObj(Member(main, "ShowOvercap")).Checked = False
         Choose(Skills(main), "Magery")
         Answer("Yes")
         Click(main, "Removeskill")
@@ -292,7 +275,7 @@ Public Class CharacterTests
         Assert.Equal("50", armsLore.SubItems(1).Text)
         ' A row renamed to a skill another row has is dropped.
         Raise(main, "SkillListView_BeforeLabelEdit", Skills(main), New LabelEditEventArgs(Row(Skills(main), "Focus").Index))
-        CType(C(main, "SkillList"), ComboBox).Text = "Anatomy"
+        CType(Member(main, "SkillList"), ComboBox).Text = "Anatomy"
         Skills(main).EndEditing(True)
         Assert.Equal(7, Skills(main).Items.Count)
     End Sub
@@ -302,7 +285,7 @@ Public Class CharacterTests
         Dim main As MainFrm = Started()
         Directory.CreateDirectory(Dir("Items"))
         File.WriteAllText(Path.Combine(Dir("Items"), "Head_h12 Hat.uteItem"), "<?xml version=""1.0""?><Item><Magery>10</Magery></Item>")
-        main.LoadItem(CType(C(main, "HeadItem"), Button), "Head_h12 Hat.uteItem")
+        main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Hat.uteItem")
         Choose(Skills(main), "Magery")
         Answer("OK")
         Click(main, "Removeskill")
@@ -336,19 +319,19 @@ Public Class CharacterTests
     <Fact>
     Public Sub RacesGiveTheirBonusesAndSlotLimits()
         Dim main As MainFrm = Started()
-        Dim total As ListView = CType(C(main, "PropertyTotal"), ListView)
-        CObj(C(main, "human")).Checked = True
+        Dim total As ListView = CType(Member(main, "PropertyTotal"), ListView)
+        CObj(Member(main, "human")).Checked = True
         Assert.Equal("2", Row(total, "Hit Point Regeneration").SubItems(1).Text)
-        Assert.Equal("0 / 135", CType(C(main, "Weight"), Label).Text)
+        Assert.Equal("0 / 135", CType(Member(main, "Weight"), Label).Text)
         main.clear()
-        CObj(C(main, "elf")).Checked = True
-        Assert.Equal("30", CType(C(main, "Mana"), Label).Text)
+        CObj(Member(main, "elf")).Checked = True
+        Assert.Equal("30", CType(Member(main, "Mana"), Label).Text)
         main.clear()
-        CType(C(main, "HeadItem"), Button).Text = "h12 Helm"
-        CObj(C(main, "gargoyle")).Checked = True
+        CType(Member(main, "HeadItem"), Button).Text = "h12 Helm"
+        CObj(Member(main, "gargoyle")).Checked = True
         Assert.Equal("5", Row(total, "Hit Chance Increase").SubItems(1).Text)
         Assert.Equal("2", Row(total, "Mana Regeneration").SubItems(1).Text)
-        Assert.Equal(main.NONEtext, CType(C(main, "HeadItem"), Button).Text)
+        Assert.Equal(main.NONEtext, CType(Member(main, "HeadItem"), Button).Text)
     End Sub
 
     <Fact>
@@ -356,7 +339,7 @@ Public Class CharacterTests
         Dim main As MainFrm = Started()
         Dim sop As String = Path.Combine(Application.StartupPath, "SopSkills.ute")
         Dim shipped As String = File.ReadAllText(sop)
-        Dim menu As ToolStripMenuItem = CType(C(main, "EnableCapsEditingToolStripMenuItem"), ToolStripMenuItem)
+        Dim menu As ToolStripMenuItem = CType(Member(main, "EnableCapsEditingToolStripMenuItem"), ToolStripMenuItem)
         Try
             Click(main, "EnableCapsEditingToolStripMenuItem")
             Assert.Equal("Disable Caps Editing", menu.Text)
@@ -376,19 +359,19 @@ Public Class CharacterTests
     <Fact>
     Public Sub SpellsFollowSkillsAndManaAndApplyTheirEffects()
         Dim main As MainFrm = Started()
-        CObj(C(main, "int")).Tag = 30
+        CObj(Member(main, "int")).Tag = 30
         main.sommaStat()
         AddSkills(main, "Necromancy=100", "Resisting Spells=80")
-        Dim lich As CheckBox = CType(C(main, "LichForm"), CheckBox)
-        Dim vampire As CheckBox = CType(C(main, "VampiricEmbrace"), CheckBox)
+        Dim lich As CheckBox = CType(Member(main, "LichForm"), CheckBox)
+        Dim vampire As CheckBox = CType(Member(main, "VampiricEmbrace"), CheckBox)
         Assert.True(lich.Enabled And vampire.Enabled)
         lich.Checked = True
         vampire.Checked = True
         Assert.False(lich.Checked)
         Dim resist As ListViewItem = Row(Skills(main), "Resisting Spells")
-        CObj(C(main, "Protection")).Checked = True
+        CObj(Member(main, "Protection")).Checked = True
         Assert.Equal("45", resist.SubItems(4).Text)
-        CObj(C(main, "Protection")).Checked = False
+        CObj(Member(main, "Protection")).Checked = False
         Assert.Equal("80", resist.SubItems(4).Text)
         Assert.True(main.changed)
     End Sub
@@ -400,12 +383,12 @@ Public Class CharacterTests
         Using b As New Bitmap(4, 4)
             b.Save(picture, ImageFormat.Png)
         End Using
-        CType(C(main, "CharName"), TextBox).Text = "h12 Face"
+        CType(Member(main, "CharName"), TextBox).Text = "h12 Face"
         Answer(picture)
         Click(main, "ChangeAvatarToolStripMenuItem")
-        Dim avatar As PictureBox = CType(C(main, "avatar"), PictureBox)
+        Dim avatar As PictureBox = CType(Member(main, "avatar"), PictureBox)
         Raise(main, "avatarmenu_Opening", Nothing, New CancelEventArgs())
-        Assert.True(CType(C(main, "SaveAsToolStripMenuItem"), ToolStripMenuItem).Enabled)
+        Assert.True(CType(Member(main, "SaveAsToolStripMenuItem"), ToolStripMenuItem).Enabled)
         Answer(Path.Combine(Path.GetTempPath(), "h12 copy.png"))
         Click(main, "SaveAsToolStripMenuItem")
         Assert.True(File.Exists(Path.Combine(Path.GetTempPath(), "h12 copy.png")))
@@ -427,8 +410,8 @@ Public Class CharacterTests
         Directory.CreateDirectory(Dir("Items"))
         Dim item As String = Path.Combine(Dir("Items"), "Head_h12 Crown.uteItem")
         File.WriteAllText(item, "<?xml version=""1.0""?><Item></Item>")
-        CType(C(main, "CharName"), TextBox).Text = "h12 Packed"
-        main.LoadItem(CType(C(main, "HeadItem"), Button), "Head_h12 Crown.uteItem")
+        CType(Member(main, "CharName"), TextBox).Text = "h12 Packed"
+        main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Crown.uteItem")
         main.Save()
         Dim pack As String = Path.Combine(Path.GetTempPath(), "h12 pack.utePack")
         Answer(pack, "OK")
@@ -438,7 +421,7 @@ Public Class CharacterTests
         main.importChar(pack)
         Assert.Equal({"Save As", "Export", "Import Character", "Done"}, seen)
         Assert.True(File.Exists(CharFile("h12 Packed")) And File.Exists(item))
-        Assert.Contains("h12 Packed", CType(C(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
+        Assert.Contains("h12 Packed", CType(Member(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
     End Sub
 
     <Fact>
@@ -455,12 +438,12 @@ Public Class CharacterTests
         Finally
             Environment.SetEnvironmentVariable("UOASSIST_STANDIN", Nothing)
         End Try
-        Assert.Equal("h12 Bob", CType(C(main, "CharName"), TextBox).Text)
-        Assert.Equal("Atlantic", CType(C(main, "ShardList"), ComboBox).Text)
+        Assert.Equal("h12 Bob", CType(Member(main, "CharName"), TextBox).Text)
+        Assert.Equal("Atlantic", CType(Member(main, "ShardList"), ComboBox).Text)
         ' 125 + 25 + 110 = 260 is over 255: the 5 come off str, the largest; the stat cap is 255.
-        Assert.Equal("120|25|110|255", String.Join("|", CObj(C(main, "str")).Tag, CObj(C(main, "int")).Tag, CObj(C(main, "dex")).Tag, CType(C(main, "StatCap"), ComboBox).Text))
+        Assert.Equal("120|25|110|255", String.Join("|", CObj(Member(main, "str")).Tag, CObj(Member(main, "int")).Tag, CObj(Member(main, "dex")).Tag, CType(Member(main, "StatCap"), ComboBox).Text))
         Assert.Equal("110.5|115", Row(Skills(main), "Magery").SubItems(1).Text & "|" & Row(Skills(main), "Magery").SubItems(3).Text)
         Assert.Equal("100|100", Row(Skills(main), "Anatomy").SubItems(1).Text & "|" & Row(Skills(main), "Anatomy").SubItems(3).Text)
-        Assert.Equal("700", CType(C(main, "Skillcap"), ComboBox).Text)
+        Assert.Equal("700", CType(Member(main, "Skillcap"), ComboBox).Text)
     End Sub
 End Class

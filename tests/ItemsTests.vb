@@ -9,7 +9,6 @@ Imports UO_Template_Editor
 <Collection("UOTemplateEditor")>
 Public Class ItemsTests
     Implements IDisposable
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     <DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
@@ -37,24 +36,8 @@ Public Class ItemsTests
         Return Path.Combine(Application.StartupPath, folder)
     End Function
 
-    ' Friend controls, default instances and Private handlers are reached by reflection.
-    Private Shared Function C(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
-    Private Shared Sub Raise(ByVal owner As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing, Optional ByVal e As EventArgs = Nothing)
-        owner.GetType().GetMethod(handler, Flags).Invoke(owner, New Object() {sender, If(e, EventArgs.Empty)})
-    End Sub
-
-    ' A click on a button or menu item, through the handlers joined to its Click event.
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Dim ctl As Object = C(owner, name)
-        ctl.GetType().GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
-    End Sub
-
     Private Shared Function DefaultForm(ByVal name As String) As Object
-        Return C(C(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), name)
+        Return Member(Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), name)
     End Function
 
     ''' <summary>
@@ -62,7 +45,7 @@ Public Class ItemsTests
     ''' main form shown), emptied for a new character.
     ''' </summary>
     Private Shared Function Started() As MainFrm
-        Dim app As Object = C(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Application")
+        Dim app As Object = Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Application")
         app.GetType().GetProperty("InternalCommandLine", Flags).SetValue(app, New ReadOnlyCollection(Of String)(New String() {}))
         Dim main As MainFrm = CType(DefaultForm("MainFrm"), MainFrm)
         If Not main.Visible Then
@@ -109,14 +92,14 @@ Public Class ItemsTests
 
     ' Add, then the name picked in the editor, then the value typed in its cell, as the user does.
     Private Shared Function AddProperty(ByVal im As Item_Maker, ByVal name As String, Optional ByVal value As String = Nothing) As ListViewItem
-        Dim list As ListViewEx.ListViewEx = C(im, "PropertyList")
+        Dim list As ListViewEx.ListViewEx = Member(im, "PropertyList")
         Click(im, "Add")
-        CType(C(im, "ModList"), ComboBox).Text = name
+        CType(Member(im, "ModList"), ComboBox).Text = name
         list.EndEditing(True)
         Dim r As ListViewItem = Row(list, name)
         If value IsNot Nothing Then
             Raise(im, "PropertyList_SubItemClicked", list, New ListViewEx.SubItemEventArgs(r, 1))
-            CType(C(im, "TextBox"), TextBox).Text = value
+            CType(Member(im, "TextBox"), TextBox).Text = value
             list.EndEditing(True)
         End If
         Return r
@@ -132,40 +115,40 @@ Public Class ItemsTests
         Click(main, "ItemMakerToolStripMenuItem")
         Dim im As Item_Maker = DefaultForm("Item_Maker")
         Click(im, "NewItemToolStripMenuItem")
-        C(im, "ItemName").Text = "h11 Plate"
-        Pick(C(im, "LangLayersList"), main.langLayers(6))
-        Assert.Equal("Armor", C(im, "Layers").Text)
-        Dim armour As ComboBox = C(im, "cmbArmorType")
+        Member(im, "ItemName").Text = "h11 Plate"
+        Pick(Member(im, "LangLayersList"), main.langLayers(6))
+        Assert.Equal("Armor", Member(im, "Layers").Text)
+        Dim armour As ComboBox = Member(im, "cmbArmorType")
         Assert.True(armour.Visible)
         Pick(armour, "Platemail")
         Dim fire As ListViewItem = AddProperty(im, "Fire Resist", "10")
         ' The fire cap is 15 plus Platemail's base 3; 10 of 18 weighs 56 of 450.
         Assert.Equal("18", fire.SubItems(2).Text)
-        Assert.Equal("56/450", CType(C(im, "lblweight"), Label).Text)
+        Assert.Equal("56/450", CType(Member(im, "lblweight"), Label).Text)
         ' A chosen property shows its imbuing materials.
         fire.Selected = True
-        Assert.Equal("Magical Residue" & vbCrLf & "Ruby" & vbCrLf & "Boura Pelt", CType(C(im, "lblMaterials"), Label).Text)
+        Assert.Equal("Magical Residue" & vbCrLf & "Ruby" & vbCrLf & "Boura Pelt", CType(Member(im, "lblMaterials"), Label).Text)
         ' A property without a value keeps its value cell empty; Remove asks first.
-        Dim list As ListView = C(im, "PropertyList")
+        Dim list As ListView = Member(im, "PropertyList")
         AddProperty(im, "Mage Armor").Selected = True
         Assert.Equal("", list.SelectedItems(0).SubItems(1).Text)
         Answer("Yes")
         Click(im, "Remove")
         Assert.Null(Row(list, "Mage Armor"))
         Assert.False(im.saved)
-        CType(C(im, "txtDesc"), TextBox).Text = "A test"
-        CType(C(im, "chkStealable"), CheckBox).Checked = True
+        CType(Member(im, "txtDesc"), TextBox).Text = "A test"
+        CType(Member(im, "chkStealable"), CheckBox).Checked = True
         ' A picture chosen through the image menu is saved beside the items, and Save As copies it.
         Dim jpg As String = Path.Combine(Path.GetTempPath(), "h11.jpg")
         Using b As New Bitmap(20, 10)
             b.Save(jpg, Imaging.ImageFormat.Jpeg)
         End Using
-        CType(C(im, "ofdimg"), OpenFileDialog).FileName = jpg
+        CType(Member(im, "ofdimg"), OpenFileDialog).FileName = jpg
         Answer("Open")
         Click(im, "ChangeImageToolStripMenuItem")
         Dim copies As String = Path.Combine(Path.GetTempPath(), "h11" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(copies)
-        CType(C(im, "sfd2"), SaveFileDialog).InitialDirectory = copies
+        CType(Member(im, "sfd2"), SaveFileDialog).InitialDirectory = copies
         Answer("Save")
         Click(im, "SaveAsToolStripMenuItem")
         Assert.True(IO.File.Exists(Path.Combine(copies, "h11 Plate.jpg")))
@@ -181,13 +164,13 @@ Public Class ItemsTests
         Dim again As New Item_Maker
         again.Show()
         again.FileCall(file)
-        Assert.Equal("h11 Plate", C(again, "ItemName").Text)
-        Assert.Equal(main.langLayers(6), C(again, "LangLayersList").Text)
-        Assert.Equal("10", Row(C(again, "PropertyList"), "Fire Resist").SubItems(1).Text)
-        Assert.Equal("A test", CType(C(again, "txtDesc"), TextBox).Text)
-        Assert.Equal(New Size(20, 10), CType(C(again, "creatureImage"), PictureBox).Image.Size)
+        Assert.Equal("h11 Plate", Member(again, "ItemName").Text)
+        Assert.Equal(main.langLayers(6), Member(again, "LangLayersList").Text)
+        Assert.Equal("10", Row(Member(again, "PropertyList"), "Fire Resist").SubItems(1).Text)
+        Assert.Equal("A test", CType(Member(again, "txtDesc"), TextBox).Text)
+        Assert.Equal(New Size(20, 10), CType(Member(again, "creatureImage"), PictureBox).Image.Size)
         ' An unsaved change asks before the window goes: Cancel keeps it, No lets it close.
-        C(again, "ItemName").Text = "h11 Plate 2"
+        Member(again, "ItemName").Text = "h11 Plate 2"
         Answer("Cancel", "No")
         Click(again, "ExitToolStripMenuItem")
         Assert.True(again.Visible)
@@ -203,10 +186,10 @@ Public Class ItemsTests
         im.Show()
         Answer("OK", "OK", "OK")
         Assert.False(im.Save())
-        C(im, "ItemName").Text = "h11 Nothing"
-        CType(C(im, "LangLayersList"), ComboBox).SelectedIndex = -1
+        Member(im, "ItemName").Text = "h11 Nothing"
+        CType(Member(im, "LangLayersList"), ComboBox).SelectedIndex = -1
         Assert.False(im.Save())
-        Pick(C(im, "LangLayersList"), main.langLayers(12))
+        Pick(Member(im, "LangLayersList"), main.langLayers(12))
         Assert.False(im.Save())
         Assert.Equal({"Missing Name", "Missing Layer", "No Properties"}, seen)
         Assert.Empty(Directory.GetFiles(Dir("Items"), "*h11*"))
@@ -219,15 +202,15 @@ Public Class ItemsTests
         Dim im As New Item_Maker
         im.Show()
         ' A ring halves the damage increase cap and allows 500.
-        Pick(C(im, "LangLayersList"), main.langLayers(12))
+        Pick(Member(im, "LangLayersList"), main.langLayers(12))
         Dim di As ListViewItem = AddProperty(im, "Damage Increase", "25")
         Assert.Equal("25", di.SubItems(2).Text)
-        Assert.Equal("100/500", CType(C(im, "lblweight"), Label).Text)
+        Assert.Equal("100/500", CType(Member(im, "lblweight"), Label).Text)
         ' A weapon type brings its speed, damage, skill and strength requirement.
-        Pick(C(im, "LangLayersList"), main.langLayers(14))
-        Pick(C(im, "cmbWeaponsType"), "Katana")
-        Assert.Equal({"2.50", "11", "13", "Swordsmanship"}, {"SpeedList", "cmbMin", "cmbMax", "lblSkill"}.Select(Function(n) CStr(C(im, n).Text)))
-        Assert.Equal("25", Row(C(im, "PropertyList"), main.StrReq).SubItems(1).Text)
+        Pick(Member(im, "LangLayersList"), main.langLayers(14))
+        Pick(Member(im, "cmbWeaponsType"), "Katana")
+        Assert.Equal({"2.50", "11", "13", "Swordsmanship"}, {"SpeedList", "cmbMin", "cmbMax", "lblSkill"}.Select(Function(n) CStr(Member(im, n).Text)))
+        Assert.Equal("25", Row(Member(im, "PropertyList"), main.StrReq).SubItems(1).Text)
         Assert.Equal("50", di.SubItems(2).Text)
         ' Leech caps come from the speed (2.5 s: 62) less swing speed increase, halved when ranged.
         Dim hll As ListViewItem = AddProperty(im, "Hit Life Leech", "10")
@@ -235,15 +218,15 @@ Public Class ItemsTests
         AddProperty(im, "Swing Speed Increase", "30")
         Dim hci As ListViewItem = AddProperty(im, "Hit Chance Increase", "5")
         Assert.Equal({"47", "15"}, {hll.SubItems(2).Text, hci.SubItems(2).Text})
-        CType(C(im, "ranged"), CheckBox).Checked = True
+        CType(Member(im, "ranged"), CheckBox).Checked = True
         Assert.Equal({"23", "25"}, {hll.SubItems(2).Text, hci.SubItems(2).Text})
         ' A two-handed bow adds its row; a checked row weighs nothing.
-        Pick(C(im, "cmbWeaponsType"), "Bow")
-        Assert.NotNull(Row(C(im, "PropertyList"), main.TwoHanded))
-        Dim before As String = CType(C(im, "lblweight"), Label).Text
+        Pick(Member(im, "cmbWeaponsType"), "Bow")
+        Assert.NotNull(Row(Member(im, "PropertyList"), main.TwoHanded))
+        Dim before As String = CType(Member(im, "lblweight"), Label).Text
         di.Checked = True
         im.calcWeight()
-        Assert.NotEqual(before, CType(C(im, "lblweight"), Label).Text)
+        Assert.NotEqual(before, CType(Member(im, "lblweight"), Label).Text)
         im.saved = True : im.Close()
     End Sub
 
@@ -252,31 +235,31 @@ Public Class ItemsTests
         Dim main As MainFrm = Started()
         Dim im As New Item_Maker
         im.Show()
-        Pick(C(im, "LangLayersList"), main.langLayers(6))
-        Dim list As ListView = C(im, "PropertyList")
-        Pick(C(im, "cmbArmorType"), "Woodland")
+        Pick(Member(im, "LangLayersList"), main.langLayers(6))
+        Dim list As ListView = Member(im, "PropertyList")
+        Pick(Member(im, "cmbArmorType"), "Woodland")
         Dim phys As ListViewItem = AddProperty(im, "Physical Resist", "5")
         Assert.Equal("20", phys.SubItems(2).Text)
         Assert.NotNull(Row(list, main.ElfOnly))
-        Pick(C(im, "cmbArmorType"), "Gargish Leather")
+        Pick(Member(im, "cmbArmorType"), "Gargish Leather")
         Assert.Null(Row(list, main.ElfOnly))
         Row(list, main.GargoyleOnly).Selected = True
         ' A tag the user removes stays removed.
         Answer("Yes")
         Click(im, "Remove")
-        Pick(C(im, "cmbArmorType"), "Gargish Platemail")
+        Pick(Member(im, "cmbArmorType"), "Gargish Platemail")
         Assert.Null(Row(list, main.GargoyleOnly))
         ' Exceptional raises the maximum from 450 to 500; over it the weight turns red.
-        Assert.Equal("22/450", CType(C(im, "lblweight"), Label).Text)
+        Assert.Equal("22/450", CType(Member(im, "lblweight"), Label).Text)
         AddProperty(im, "Exceptional")
         AddProperty(im, "Luck", "100")
-        Assert.Equal("122/500", CType(C(im, "lblweight"), Label).Text)
+        Assert.Equal("122/500", CType(Member(im, "lblweight"), Label).Text)
         AddProperty(im, "Hit Point Increase", "5")
         AddProperty(im, "Faster Casting", "1")
         AddProperty(im, "Lower Mana Cost", "8")
-        Assert.Equal(Color.Black, CType(C(im, "lblweight"), Label).ForeColor)
+        Assert.Equal(Color.Black, CType(Member(im, "lblweight"), Label).ForeColor)
         AddProperty(im, "Mana Increase", "8")
-        Assert.Equal(Color.DarkRed, CType(C(im, "lblweight"), Label).ForeColor)
+        Assert.Equal(Color.DarkRed, CType(Member(im, "lblweight"), Label).ForeColor)
         im.saved = True : im.Close()
     End Sub
 
@@ -287,7 +270,7 @@ Public Class ItemsTests
         im.Show()
         Click(im, "WeaponsLibraryToolStripMenuItem")
         Dim wl As WeaponLibrary = DefaultForm("WeaponLibrary")
-        Dim list As ListView = C(wl, "lstWeapons")
+        Dim list As ListView = Member(wl, "lstWeapons")
         Dim table As XElement = XElement.Load(Path.Combine(Application.StartupPath, "BaseWeapons.xml"))
         Assert.Equal(table.Elements.Count, list.Items.Count)
         ' Name, skill, speed, damage, two-handed, special moves.
@@ -320,21 +303,21 @@ Public Class ItemsTests
             Dim im As New Item_Maker
             im.Show()
             Raise(im, "Item_Maker_Activated")
-            Assert.True(CType(C(im, "ECItemImportToolStripMenuItem"), ToolStripMenuItem).Enabled)
+            Assert.True(CType(Member(im, "ECItemImportToolStripMenuItem"), ToolStripMenuItem).Enabled)
             Click(im, "ECItemImportToolStripMenuItem")
-            Assert.Equal({"Exceptional Katana", "Weapon", "Katana", "2.50", "11", "13"}, {"ItemName", "Layers", "cmbWeaponsType", "SpeedList", "cmbMin", "cmbMax"}.Select(Function(n) CStr(C(im, n).Text)))
-            Dim list As ListView = C(im, "PropertyList")
+            Assert.Equal({"Exceptional Katana", "Weapon", "Katana", "2.50", "11", "13"}, {"ItemName", "Layers", "cmbWeaponsType", "SpeedList", "cmbMin", "cmbMax"}.Select(Function(n) CStr(Member(im, n).Text)))
+            Dim list As ListView = Member(im, "PropertyList")
             Assert.Equal({"15", "80", ""}, {"Hit Chance Increase", "Luck", "Spell Channeling"}.Select(Function(n) Row(list, n).SubItems(1).Text))
             Assert.False(IO.File.Exists(Path.Combine(logs, "Item.log")))
             ' From the list: the unsaved import asks first (No drops it).
             Click(im, "ImportItemFromAListToolStripMenuItem")
             Dim el As ECItemsList = DefaultForm("ECItemsList")
             Assert.False(im.Enabled)
-            CType(C(el, "ItemsList"), ListBox).SelectedIndex = 1
+            CType(Member(el, "ItemsList"), ListBox).SelectedIndex = 1
             Answer("No")
             Click(el, "OK")
             Assert.True(im.Enabled)
-            Assert.Equal({"Leather Gloves", "Gloves"}, {"ItemName", "Layers"}.Select(Function(n) CStr(C(im, n).Text)))
+            Assert.Equal({"Leather Gloves", "Gloves"}, {"ItemName", "Layers"}.Select(Function(n) CStr(Member(im, n).Text)))
             Assert.Equal({"10", "5"}, {"Physical Resist", "Strength Bonus"}.Select(Function(n) Row(list, n).SubItems(1).Text))
             Assert.Equal({"Save Changes"}, seen)
             im.saved = True : im.Close()
@@ -359,7 +342,7 @@ Public Class ItemsTests
     End Sub
 
     Private Shared Function Total(ByVal main As MainFrm, ByVal prop As String) As String
-        Dim r As ListViewItem = Row(C(main, "VisibleMods"), prop)
+        Dim r As ListViewItem = Row(Member(main, "VisibleMods"), prop)
         Return If(r Is Nothing, "0", r.SubItems(1).Text)
     End Function
 
@@ -367,18 +350,18 @@ Public Class ItemsTests
     Public Sub EquipmentSlotsPickShowAndTotalTheItems()
         WriteItems()
         Dim main As MainFrm = Started()
-        Dim box As GroupBox = C(main, "ItemBox")
-        Dim items As ListBox = C(main, "ItemList")
-        Dim head As Button = C(main, "HeadItem")
-        Dim weapon As Button = C(main, "WeaponItem")
-        CType(C(main, "TabControl1"), TabControl).SelectedTab = C(main, "Equipment")
+        Dim box As GroupBox = Member(main, "ItemBox")
+        Dim items As ListBox = Member(main, "ItemList")
+        Dim head As Button = Member(main, "HeadItem")
+        Dim weapon As Button = Member(main, "WeaponItem")
+        CType(Member(main, "TabControl1"), TabControl).SelectedTab = Member(main, "Equipment")
         ' A slot lists <NEW>, <NONE> and its layer's items; typing selects, Enter equips.
         Click(main, "HeadItem")
         Assert.True(box.Visible)
         Assert.Equal({main.NEWtext, main.NONEtext}, items.Items.Cast(Of String)().Take(2))
-        C(main, "QuickSearch").Text = "h11 c"
+        Member(main, "QuickSearch").Text = "h11 c"
         Assert.Equal("h11 Cap", items.SelectedItem)
-        Raise(main, "ItemList_KeyDown", C(main, "QuickSearch"), New KeyEventArgs(Keys.Enter))
+        Raise(main, "ItemList_KeyDown", Member(main, "QuickSearch"), New KeyEventArgs(Keys.Enter))
         Assert.Equal("h11 Cap", head.Text)
         Assert.False(box.Visible)
         Assert.Equal({"5", "40"}, {Total(main, main.PhR), Total(main, "Luck")})
@@ -386,22 +369,22 @@ Public Class ItemsTests
         Click(main, "WeaponItem")
         items.SelectedItem = "h11 Axe"
         Raise(main, "ItemList_MouseDoubleClick", items, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-        Assert.Equal({"h11 Axe", "3.50", "60"}, {weapon.Text, C(main, "txtweaponSpeed").Text, Total(main, "Luck")})
+        Assert.Equal({"h11 Axe", "3.50", "60"}, {weapon.Text, Member(main, "txtweaponSpeed").Text, Total(main, "Luck")})
         Assert.Equal(Color.Red, weapon.ForeColor)
         ' Hovering shows the properties, and the picture of an item that has one.
-        Dim pic As PictureBox = C(main, "ProprsPic")
+        Dim pic As PictureBox = Member(main, "ProprsPic")
         Raise(main, "Item_MouseEnter", weapon)
         Assert.False(pic.Visible)
         Raise(main, "Item_MouseEnter", head)
-        Assert.True(CType(C(main, "PropsPanel"), Panel).Visible)
+        Assert.True(CType(Member(main, "PropsPanel"), Panel).Visible)
         Assert.Equal(New Size(30, 20), pic.Size)
-        Assert.Equal(2, CType(C(main, "PropertyList"), ListView).Items.Count)
+        Assert.Equal(2, CType(Member(main, "PropertyList"), ListView).Items.Count)
         Raise(main, "ArmorItem_MouseLeave", head)
         ' Right-click Edit opens the item in an Item Maker of its own.
-        C(main, "ContextMain").Tag = head
+        Member(main, "ContextMain").Tag = head
         Click(main, "EditItemToolStripMenuItem")
         Dim edited As Item_Maker = Application.OpenForms.OfType(Of Item_Maker)().Last()
-        Assert.Equal({"h11 Cap", "Leather"}, {C(edited, "ItemName").Text, C(edited, "cmbArmorType").Text})
+        Assert.Equal({"h11 Cap", "Leather"}, {Member(edited, "ItemName").Text, Member(edited, "cmbArmorType").Text})
         edited.Close()
         ' The two-handed axe leaves no hand for a shield.
         Answer("OK")
@@ -409,15 +392,15 @@ Public Class ItemsTests
         Assert.Equal({main.error5.Split("|"c)(1)}, seen)
         Assert.False(box.Visible)
         ' Right-click Remove empties the slot; right-click New makes an item for it.
-        C(main, "ContextMain").Tag = weapon
+        Member(main, "ContextMain").Tag = weapon
         Click(main, "RemoveToolStripMenuItem")
         Assert.Equal({main.NONEtext, "40"}, {weapon.Text, Total(main, "Luck")})
-        Dim ring As Button = C(main, "RingItem")
-        C(main, "ContextMain").Tag = ring
+        Dim ring As Button = Member(main, "RingItem")
+        Member(main, "ContextMain").Tag = ring
         Click(main, "NewItemToolStripMenuItem")
         Dim im As Item_Maker = DefaultForm("Item_Maker")
-        Assert.Equal("Ring", C(im, "Layers").Text)
-        C(im, "ItemName").Text = "h11 New Ring"
+        Assert.Equal("Ring", Member(im, "Layers").Text)
+        Member(im, "ItemName").Text = "h11 New Ring"
         AddProperty(im, "Luck", "30")
         Click(im, "SaveCurrentItemToolStripMenuItem")
         Assert.Equal({"h11 New Ring", "70"}, {ring.Text, Total(main, "Luck")})
@@ -426,7 +409,7 @@ Public Class ItemsTests
         Assert.DoesNotContain("h11 Elf Ring", items.Items.Cast(Of String)())
         Raise(main, "ItemList_KeyDown", items, New KeyEventArgs(Keys.Escape))
         Assert.False(box.Visible)
-        CType(C(main, "elf"), RadioButton).Checked = True
+        CType(Member(main, "elf"), RadioButton).Checked = True
         Click(main, "RingItem")
         Assert.Contains("h11 Elf Ring", items.Items.Cast(Of String)())
         Raise(main, "ItemList_KeyDown", items, New KeyEventArgs(Keys.Escape))
@@ -436,8 +419,8 @@ Public Class ItemsTests
     Public Sub EquipmentIsDroppedClonedAndFollowsTheRace()
         WriteItems()
         Dim main As MainFrm = Started()
-        Dim head As Button = C(main, "HeadItem")
-        Dim weapon As Button = C(main, "WeaponItem")
+        Dim head As Button = Member(main, "HeadItem")
+        Dim weapon As Button = Member(main, "WeaponItem")
         main.LoadItem(head, "Head_h11 Cap.uteItem", True)
         main.LoadItem(weapon, "Weapon_h11 Axe.uteItem", True)
         Answer("OK")
@@ -447,12 +430,12 @@ Public Class ItemsTests
         Directory.CreateDirectory(Dir("Characters"))
         Dim other As String = Path.Combine(Dir("Characters"), "h11 Other.uteChar")
         Xml(other, "Character", "<Head>Head_h11 Cap.uteItem</Head><Weapon>Weapon_h11 Axe.uteItem</Weapon>")
-        CType(C(main, "OFD"), OpenFileDialog).FileName = other
+        CType(Member(main, "OFD"), OpenFileDialog).FileName = other
         Answer("OK", "Open")
         Click(main, "btnCloneEquipment")
         Assert.Equal({"h11 Cap", "h11 Axe", "60"}, {head.Text, weapon.Text, Total(main, "Luck")})
         ' Gargoyles wear nothing on the head, and only gargoyle weapons or 1.25 s ones.
-        CType(C(main, "gargoyle"), RadioButton).Checked = True
+        CType(Member(main, "gargoyle"), RadioButton).Checked = True
         Assert.Equal({main.NONEtext, main.NONEtext, "0"}, {head.Text, weapon.Text, Total(main, "Luck")})
         Assert.Equal({main.question21.Split("|"c)(1), main.question21.Split("|"c)(1), "Open"}, seen)
     End Sub
@@ -464,46 +447,46 @@ Public Class ItemsTests
         Dim main As MainFrm = Started()
         Click(main, "ItemSetMakerToolStripMenuItem")
         Dim sm As Item_Set_Maker = DefaultForm("Item_Set_Maker")
-        Dim rows As ListViewEx.ListViewEx = C(sm, "ItemsList")
-        Dim props As ListViewEx.ListViewEx = C(sm, "PropertyTotal")
+        Dim rows As ListViewEx.ListViewEx = Member(sm, "ItemsList")
+        Dim props As ListViewEx.ListViewEx = Member(sm, "PropertyTotal")
         ' One row per equipment slot, its item picked from that layer's items.
         Assert.Equal(19, rows.Items.Count)
         For Each piece In {"0=h11 Cap", "18=h11 Boots"}
             Raise(sm, "ItemsList_SubItemClicked", rows, New ListViewEx.SubItemEventArgs(rows.Items(CInt(piece.Split("="c)(0))), 1))
-            CType(C(sm, "ItemList"), ComboBox).Text = piece.Split("="c)(1)
+            CType(Member(sm, "ItemList"), ComboBox).Text = piece.Split("="c)(1)
             rows.EndEditing(True)
         Next
         ' Set properties: a value given once (Total) or to every piece (Per Piece).
-        Dim apply As ComboBox = C(sm, "ApplyTO")
+        Dim apply As ComboBox = Member(sm, "ApplyTO")
         For Each prop In {"Luck=20=1", "Hit Point Increase=2=0"}
             Dim f As String() = prop.Split("="c)
             Click(sm, "Add")
-            CType(C(sm, "ModList"), ComboBox).Text = f(0)
+            CType(Member(sm, "ModList"), ComboBox).Text = f(0)
             props.EndEditing(True)
             Raise(sm, "PropertyTotal_SubItemClicked", props, New ListViewEx.SubItemEventArgs(Row(props, f(0)), 1))
-            CType(C(sm, "TextBox"), TextBox).Text = f(1)
+            CType(Member(sm, "TextBox"), TextBox).Text = f(1)
             props.EndEditing(True)
             Raise(sm, "PropertyTotal_SubItemClicked", props, New ListViewEx.SubItemEventArgs(Row(props, f(0)), 2))
             apply.Text = apply.Items(CInt(f(2))).ToString
             props.EndEditing(True)
         Next
-        C(sm, "SetName").Text = "h11 Set"
+        Member(sm, "SetName").Text = "h11 Set"
         Click(sm, "SaveCurrentSetToolStripMenuItem")
         Dim file As String = Path.Combine(Dir("Sets"), "h11 Set.uteSet")
         Assert.Equal({"Head_h11 Cap.uteItem", "Ears_<NONE>.uteItem", "20|Total", "2|Per Piece"}, {"Head", "Ears", "Luck", "Hit_Point_Increase"}.Select(Function(n) BaseTools.XMLOP.ReadElement(file, n)))
         sm.FileCall(file)
-        Assert.Equal({"h11 Set", "h11 Cap"}, {C(sm, "SetName").Text, rows.Items(0).SubItems(1).Text})
+        Assert.Equal({"h11 Set", "h11 Cap"}, {Member(sm, "SetName").Text, rows.Items(0).SubItems(1).Text})
         Assert.Equal("20", Row(props, "Luck").SubItems(1).Text)
         Assert.NotEqual("", Row(props, "Luck").ToolTipText)
         sm.Close()
         ' The set counts once all its pieces are worn, and stops with one taken off.
-        Dim sets As ListView = C(main, "Sets")
-        main.LoadItem(C(main, "HeadItem"), "Head_h11 Cap.uteItem", True)
+        Dim sets As ListView = Member(main, "Sets")
+        main.LoadItem(Member(main, "HeadItem"), "Head_h11 Cap.uteItem", True)
         Assert.Equal(0, sets.Items.Count)
-        main.LoadItem(C(main, "ShoesItem"), "Shoes_h11 Boots.uteItem", True)
+        main.LoadItem(Member(main, "ShoesItem"), "Shoes_h11 Boots.uteItem", True)
         Assert.Equal("h11 Set", sets.Items(0).Text)
         Assert.Equal({"65", "4"}, {Total(main, "Luck"), Total(main, "Hit Point Increase")})
-        main.RemoveItem(C(main, "ShoesItem"))
+        main.RemoveItem(Member(main, "ShoesItem"))
         Assert.Equal(0, sets.Items.Count)
         Assert.Equal({"40", "0"}, {Total(main, "Luck"), Total(main, "Hit Point Increase")})
     End Sub

@@ -3,24 +3,6 @@ Imports UO_Template_Editor
 
 <Collection("UOTemplateEditor")>
 Public Class PetsTests
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ' Friend controls, default instances and Private handlers are reached by reflection.
-    Private Shared Function Member(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
-    Private Shared Sub Handler(ByVal owner As Object, ByVal name As String, ByVal sender As Object)
-        owner.GetType().GetMethod(name, Flags).Invoke(owner, New Object() {sender, EventArgs.Empty})
-    End Sub
-
-    ' A click on a button or menu item, through the handlers joined to its Click event.
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Dim c As Object = Member(owner, name)
-        c.GetType().GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     Private Shared Function Forms() As Object
         Return Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms")
     End Function
@@ -169,10 +151,10 @@ Public Class PetsTests
         Dim min As TextBox = CType(Member(maker, "minTaming"), TextBox)
         Dim max As TextBox = CType(Member(maker, "maxTaming"), TextBox)
         min.Text = "70" : max.Text = "50"
-        Handler(maker, "minTaming_LostFocus", max)
+        Raise(maker, "minTaming_LostFocus", max)
         Assert.Equal("88", max.Text)
         max.Text = "x"
-        Handler(maker, "minTaming_LostFocus", max)
+        Raise(maker, "minTaming_LostFocus", max)
         Assert.Equal("0", max.Text)
     End Sub
 End Class

@@ -10,7 +10,6 @@ Imports UO_Template_Editor
 <Collection("UOTemplateEditor")>
 Public Class ToolWindowsTests
     Implements IDisposable
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     <DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
@@ -43,28 +42,12 @@ Public Class ToolWindowsTests
         Return Path.Combine(Application.StartupPath, folder)
     End Function
 
-    ' Friend controls, default instances and Private handlers are reached by reflection.
-    Private Shared Function C(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
-    Private Shared Sub Raise(ByVal owner As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing, Optional ByVal e As EventArgs = Nothing)
-        owner.GetType().GetMethod(handler, Flags).Invoke(owner, New Object() {sender, If(e, EventArgs.Empty)})
-    End Sub
-
-    ' A click on a button or menu item, through the handlers joined to its Click event.
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Dim ctl As Object = C(owner, name)
-        ctl.GetType().GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
-    End Sub
-
     Private Shared Function App() As Object
-        Return C(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Application")
+        Return Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Application")
     End Function
 
     Private Shared Function DefaultForm(ByVal name As String) As Object
-        Return C(C(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), name)
+        Return Member(Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), name)
     End Function
 
     Private Shared Function Open(Of T As Form)() As T
@@ -153,10 +136,10 @@ Public Class ToolWindowsTests
         Xml(Path.Combine(Dir("PlayerPets"), "PlayerPet_h13 Rex.xml"), "Pet", "")
         Click(main, "CleanerToolStripMenuItem")
         Dim cl As Cleaner = DefaultForm("Cleaner")
-        Dim list As ListBox = C(cl, "FileList")
-        CType(C(cl, "LangLayersList"), ComboBox).SelectedIndex = 0
+        Dim list As ListBox = Member(cl, "FileList")
+        CType(Member(cl, "LangLayersList"), ComboBox).SelectedIndex = 0
         Assert.Contains("h13 Cap", Names(list.Items))
-        CType(C(cl, "LangCleanerType"), ComboBox).SelectedIndex = 2
+        CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 2
         Assert.Contains("h13 Bob", Names(list.Items))
         ' Nothing chosen: nothing is asked or deleted.
         list.SelectedIndex = -1
@@ -178,8 +161,8 @@ Public Class ToolWindowsTests
         Dim main As MainFrm = Started()
         Click(main, "PasswordsGeneratorToolStripMenuItem")
         Dim pw As Passwords = Open(Of Passwords)()
-        Dim length As MaskedTextBox = C(pw, "CharNum")
-        Dim text As TextBox = C(pw, "txtPassword")
+        Dim length As MaskedTextBox = Member(pw, "CharNum")
+        Dim text As TextBox = Member(pw, "txtPassword")
         ' An empty length is taken as the least, 4.
         length.Text = ""
         Assert.Equal(4, CInt(Val(length.Text)))
@@ -187,14 +170,14 @@ Public Class ToolWindowsTests
         Click(pw, "btnGenerate")
         Assert.Equal(12, text.Text.Length)
         Assert.True(text.Text.Any(AddressOf Char.IsLower) And text.Text.Any(AddressOf Char.IsUpper) And text.Text.Any(AddressOf Char.IsDigit))
-        Assert.True(CType(C(pw, "excellentlbl"), Label).Font.Bold)
+        Assert.True(CType(Member(pw, "excellentlbl"), Label).Font.Bold)
         text.Text = "abc"
-        Assert.True(CType(C(pw, "badlbl"), Label).Font.Bold)
-        CType(C(pw, "chkPassword"), CheckBox).Checked = True
+        Assert.True(CType(Member(pw, "badlbl"), Label).Font.Bold)
+        CType(Member(pw, "chkPassword"), CheckBox).Checked = True
         Assert.Equal(ChrW(0), text.PasswordChar)
-        CType(C(pw, "chkPassword"), CheckBox).Checked = False
+        CType(Member(pw, "chkPassword"), CheckBox).Checked = False
         Assert.True(text.UseSystemPasswordChar)
-        Dim link As String = CType(C(pw, "lblHome"), Label).Text
+        Dim link As String = CType(Member(pw, "lblHome"), Label).Text
         Assert.Equal(link, OpenedBy(Sub() Click(pw, "lblHome")))
         pw.Close()
     End Sub
@@ -205,8 +188,8 @@ Public Class ToolWindowsTests
         Click(main, "InfoToolStripMenuItem")
         Dim inf As Info = DefaultForm("Info")
         Assert.True(inf.Visible)
-        Assert.Equal("Core Version " & main.version, CType(C(inf, "CoreVersion"), Label).Text)
-        Assert.Equal("English", CType(C(inf, "LangCredits"), Label).Text)
+        Assert.Equal("Core Version " & main.version, CType(Member(inf, "CoreVersion"), Label).Text)
+        Assert.Equal("English", CType(Member(inf, "LangCredits"), Label).Text)
         Answer("Yes")
         Assert.Contains("paypal.com", OpenedBy(Sub() Raise(inf, "DonateLbl_LinkClicked", Nothing, New LinkLabelLinkClickedEventArgs(Nothing))))
         Assert.Equal({"Donate"}, seen)
@@ -221,7 +204,7 @@ Public Class ToolWindowsTests
         Click(main, "CollectorsLibraryToolStripMenuItem")
         Dim lib1 As collectorlibrary = DefaultForm("collectorlibrary")
         Application.DoEvents()
-        Dim tree As TreeView = C(lib1, "Library")
+        Dim tree As TreeView = Member(lib1, "Library")
         Assert.Equal("Collections", tree.Nodes(0).Text)
         tree.SelectedNode = tree.Nodes(0)
         Click(lib1, "NewCategoryToolStripMenuItem")
@@ -230,15 +213,15 @@ Public Class ToolWindowsTests
         Click(lib1, "LinkAnItemToolStripMenuItem")
         Assert.False(lib1.Enabled)
         Dim pick As selectItem = Open(Of selectItem)()
-        CType(C(pick, "LangLayersList"), ComboBox).SelectedIndex = 0
-        Assert.Contains("h13 Cap", Names(CType(C(pick, "itemlist"), ComboBox).Items))
-        CType(C(pick, "itemlist"), ComboBox).Text = "h13 Cap"
+        CType(Member(pick, "LangLayersList"), ComboBox).SelectedIndex = 0
+        Assert.Contains("h13 Cap", Names(CType(Member(pick, "itemlist"), ComboBox).Items))
+        CType(Member(pick, "itemlist"), ComboBox).Text = "h13 Cap"
         Click(pick, "btnOK")
         Assert.True(lib1.Enabled)
         Dim item As TreeNode = tree.SelectedNode
         Assert.Equal({"h13 Hats", "h13 Cap", "Head_h13_Cap"}, {item.Parent.Text, item.Text, item.Name})
-        Assert.Equal("Description: A red cap", CType(C(lib1, "lbldescription"), Label).Text)
-        Assert.Equal("Stealable: " & main.yes, CType(C(lib1, "lblstealableinfo"), Label).Text)
+        Assert.Equal("Description: A red cap", CType(Member(lib1, "lbldescription"), Label).Text)
+        Assert.Equal("Stealable: " & main.yes, CType(Member(lib1, "lblstealableinfo"), Label).Text)
         Click(lib1, "PutInMyCollectionToolStripMenuItem")
         lib1.Close()
 
@@ -246,7 +229,7 @@ Public Class ToolWindowsTests
         Click(main, "CollectorsLibraryToolStripMenuItem")
         Dim lib2 As collectorlibrary = DefaultForm("collectorlibrary")
         Application.DoEvents()
-        tree = C(lib2, "Library")
+        tree = Member(lib2, "Library")
         item = tree.Nodes.Find("Head_h13_Cap", True).Single()
         Assert.Equal("Owned", item.StateImageKey)
         Raise(lib2, "ShowMyCollectionToolStripMenuItem_Click")
@@ -275,9 +258,9 @@ Public Class ToolWindowsTests
         Click(main, "AdvancedSearch")
         Dim asm As AutoSuitMaker = DefaultForm("AutoSuitMaker")
         Assert.True(asm.Visible)
-        C(asm, "Mod1").Text = "Luck"
-        C(asm, "ModVal1").Text = "50"
-        C(asm, "FiR").Text = "10"
+        Member(asm, "Mod1").Text = "Luck"
+        Member(asm, "ModVal1").Text = "50"
+        Member(asm, "FiR").Text = "10"
         Click(asm, "Search")
         Dim results As ListView = asm.Controls.OfType(Of ListView)().Single()
         Dim found As List(Of String) = Names(results.Items).Where(Function(n) n.StartsWith("h13")).ToList()
@@ -285,10 +268,10 @@ Public Class ToolWindowsTests
         Dim cap As ListViewItem = results.Items.Cast(Of ListViewItem)().First(Function(r) r.Text = "h13 Cap")
         Assert.Equal("100", cap.SubItems(1).Text)
         Click(asm, "X1")
-        Assert.Equal({"", "0"}, {C(asm, "Mod1").Text, C(asm, "ModVal1").Text})
+        Assert.Equal({"", "0"}, {Member(asm, "Mod1").Text, Member(asm, "ModVal1").Text})
         cap.Selected = True
         Click(asm, "Ok")
-        Assert.Equal("h13 Cap", C(main, "HeadItem").Text)
+        Assert.Equal("h13 Cap", Member(main, "HeadItem").Text)
         Assert.False(asm.Visible)
     End Sub
 
@@ -298,7 +281,7 @@ Public Class ToolWindowsTests
         CommandLine()
         Dim m As MainFrm = Preloaded(New MainFrm)
         Try
-            Dim tool As ToolStripItem = CType(C(m, "ThirdPartyToolsToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "h13 Tool (By h13)")
+            Dim tool As ToolStripItem = CType(Member(m, "ThirdPartyToolsToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "h13 Tool (By h13)")
             Assert.Equal(Application.StartupPath & "\ExternalTools\h13 tool.xml", OpenedBy(Sub() tool.PerformClick()))
             Assert.Equal("http://www.uoherald.com", OpenedBy(Sub() Click(m, "UOHeraldToolStripMenuItem")))
             Assert.Equal("http://ultimaonline.jp/", OpenedBy(Sub() Click(m, "UOJapanToolStripMenuItem")))
@@ -318,13 +301,13 @@ Public Class ToolWindowsTests
         CommandLine(file)
         Raise(main, "Form1_Load")
         Dim im As Item_Maker = main.loadfile
-        Assert.Equal("h13 Cap", C(im, "ItemName").Text)
+        Assert.Equal("h13 Cap", Member(im, "ItemName").Text)
         im.Close()
         main.loadfile = Nothing
 
         Dim later = Sub(args As String()) App().GetType().GetMethod("MyApplication_StartupNextInstance", Flags).Invoke(App(), New Object() {App(), New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)(args), False)})
         later({"equip", "head|Head_h13 Cap.uteItem"})
-        Assert.Equal("h13 Cap", C(main, "HeadItem").Text)
+        Assert.Equal("h13 Cap", Member(main, "HeadItem").Text)
         Answer("OK")
         later({})
         Assert.Equal({"Already Open!"}, seen)
@@ -340,7 +323,7 @@ Public Class ToolWindowsTests
             File.WriteAllText(Dir("language.zz.xml"), en.Replace("<Version>0.0</Version>", "<Version>" & v & "</Version>"))
             Dim m As MainFrm = Preloaded(New MainFrm)
             Dim expected As String = If(v = ver, "Pulitore", "Cleaner")
-            Assert.Equal(expected, CType(C(m, "CleanerToolStripMenuItem"), ToolStripMenuItem).Text)
+            Assert.Equal(expected, CType(Member(m, "CleanerToolStripMenuItem"), ToolStripMenuItem).Text)
             Assert.Equal(expected, CType(DefaultForm("Cleaner"), Form).Text)
             m.Dispose()
         Next

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Runtime.InteropServices
 
 ' Shared by the 005 tests (collection "UOTemplateEditor"): before the first of them runs, the
@@ -15,3 +16,25 @@ Public Class UOTemplateEditorFixture
         mono_runtime_set_main_args(1, New String() {GetType(UO_Template_Editor.MainFrm).Assembly.Location})
     End Sub
 End Class
+
+' Also shared by the 005 tests: Friend controls, default instances and Private handlers are
+' reached by reflection.
+Friend Module Reflected
+    Friend Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Friend Function Member(ByVal owner As Object, ByVal name As String) As Object
+        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
+        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
+    End Function
+
+    ' A handler called as its event calls it.
+    Friend Sub Raise(ByVal owner As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing, Optional ByVal e As EventArgs = Nothing)
+        owner.GetType().GetMethod(handler, Flags).Invoke(owner, New Object() {sender, If(e, EventArgs.Empty)})
+    End Sub
+
+    ' A click on a button or menu item, through the handlers joined to its Click event.
+    Friend Sub Click(ByVal owner As Object, ByVal name As String)
+        Dim ctl As Object = Member(owner, name)
+        ctl.GetType().GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
+    End Sub
+End Module

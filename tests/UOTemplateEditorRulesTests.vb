@@ -3,14 +3,6 @@ Imports UO_Template_Editor
 
 <Collection("UOTemplateEditor")>
 Public Class UOTemplateEditorRulesTests
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ' Friend members (controls, default instances) are read by reflection.
-    Private Shared Function Member(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
-        Return t.GetProperty(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
-    End Function
-
     Private Shared Function DefaultMainFrm() As MainFrm
         Return CType(Member(Member(GetType(MainFrm).Assembly.GetType("UO_Template_Editor.My.MyProject"), "Forms"), "MainFrm"), MainFrm)
     End Function
