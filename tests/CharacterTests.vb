@@ -15,15 +15,14 @@ Public Class CharacterTests
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
     End Function
 
-    Private presser As Timer
-    Private ReadOnly seen As New List(Of String)
+    Private ReadOnly modal As New ModalAnswers
 
     Public Sub New()
         mono_runtime_set_main_args(1, New String() {GetType(MainFrm).Assembly.Location})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If presser IsNot Nothing Then presser.Stop()
+        modal.Stop()
         For Each folder In {"Characters", "Items", "PlayerPets"}
             If Directory.Exists(Dir(folder)) Then
                 For Each f In Directory.GetFiles(Dir(folder), "*h12*")
@@ -51,31 +50,6 @@ Public Class CharacterTests
         main.clear()
         Return main
     End Function
-
-    ' Answers, in turn, each modal window that opens with the given button, as the user would, and
-    ' notes its caption; an answer starting with "/" is a path typed into a file dialog.
-    Private Sub Answer(ByVal ParamArray answers As String())
-        Dim queue As New Queue(Of String)(answers)
-        presser = New Timer With {.Interval = 100}
-        AddHandler presser.Tick, Sub()
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                         If Not f.Modal Then Continue For
-                                         Dim a As String = queue.Peek()
-                                         If a.StartsWith("/") Then
-                                             f.Controls.OfType(Of ComboBox)().First(Function(x) x.GetType() Is GetType(ComboBox) AndAlso x.DropDownStyle = ComboBoxStyle.DropDown).Text = a
-                                             a = If(f.Controls.OfType(Of Button)().Any(Function(x) x.Text = "Save"), "Save", "Open")
-                                         End If
-                                         Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = a)
-                                         If b Is Nothing Then Continue For
-                                         seen.Add(f.Text)
-                                         queue.Dequeue()
-                                         If queue.Count = 0 Then presser.Stop()
-                                         b.PerformClick()
-                                         Return
-                                     Next
-                                 End Sub
-        presser.Start()
-    End Sub
 
     Private Shared Function Skills(ByVal main As MainFrm) As ListViewEx.ListViewEx
         Return CType(Member(main, "SkillListView"), ListViewEx.ListViewEx)
@@ -142,9 +116,9 @@ Public Class CharacterTests
         CType(Member(main, "CharName"), TextBox).Text = "h12 New"
         CObj(Member(main, "elf")).Checked = True
         AddSkills(main, "Magery=80")
-        Answer("No")
+        modal.Answer("No")
         Click(main, "NewCharMenu")
-        Assert.Equal({"Save Changes"}, seen)
+        Assert.Equal({"Save Changes"}, modal.Seen)
         Assert.Equal("", CType(Member(main, "CharName"), TextBox).Text)
         Assert.False(CObj(Member(main, "elf")).Checked)
         Assert.Empty(Skills(main).Items)
@@ -185,24 +159,24 @@ Public Class CharacterTests
     <Fact>
     Public Sub SavingOverAnExistingCharacterAsksAndNeedsAName()
         Dim main As MainFrm = Started()
-        Answer("OK")
+        modal.Answer("OK")
         Assert.False(main.Save())
-        Assert.Equal({"Missing Name"}, seen)
+        Assert.Equal({"Missing Name"}, modal.Seen)
         CType(Member(main, "CharName"), TextBox).Text = "h12 Twin"
         main.Save()
         ' No keeps the first file and numbers the new one; the loaded name follows.
-        Answer("No")
+        modal.Answer("No")
         main.Save()
         Assert.Equal("h12 Twin (1)", CType(Member(main, "CharName"), TextBox).Text)
         Assert.True(File.Exists(CharFile("h12 Twin")) And File.Exists(CharFile("h12 Twin (1)")))
-        Answer(CharFile("h12 Twin"))
+        modal.Answer(CharFile("h12 Twin"))
         Click(main, "LoadCharacterToolStripMenuItem")
         Assert.Equal("h12 Twin", CType(Member(main, "CharName"), TextBox).Text)
         Assert.Equal("", BaseTools.XMLOP.ReadElement(CharFile("h12 Twin"), "Avatar"))
         File.WriteAllText(Path.Combine(Path.GetTempPath(), "h12.txt"), "")
-        Answer("OK")
+        modal.Answer("OK")
         main.FileCall(main, EventArgs.Empty, Path.Combine(Path.GetTempPath(), "h12.txt"))
-        Assert.Equal("Invalid File", seen.Last())
+        Assert.Equal("Invalid File", modal.Seen.Last())
     End Sub
 
     <Fact>
@@ -257,7 +231,7 @@ Public Class CharacterTests
         Assert.Equal("135", magery.SubItems(4).Text)
         CObj(Member(main, "ShowOvercap")).Checked = False
         Choose(Skills(main), "Magery")
-        Answer("Yes")
+        modal.Answer("Yes")
         Click(main, "Removeskill")
         Assert.Empty(Skills(main).Items)
     End Sub
@@ -287,9 +261,9 @@ Public Class CharacterTests
         File.WriteAllText(Path.Combine(Dir("Items"), "Head_h12 Hat.uteItem"), "<?xml version=""1.0""?><Item><Magery>10</Magery></Item>")
         main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Hat.uteItem")
         Choose(Skills(main), "Magery")
-        Answer("OK")
+        modal.Answer("OK")
         Click(main, "Removeskill")
-        Assert.Equal({"Skill Needed"}, seen)
+        Assert.Equal({"Skill Needed"}, modal.Seen)
         Assert.Equal("10", Row(Skills(main), "Magery").SubItems(2).Text)
     End Sub
 
@@ -298,22 +272,22 @@ Public Class CharacterTests
         Dim main As MainFrm = Started()
         AddSkills(main, "Magery=80")
         Choose(Skills(main), "Magery")
-        Answer("Yes")
+        modal.Answer("Yes")
         Click(main, "soulstoneSkill")
         Assert.Empty(Skills(main).Items)
         Assert.Equal("Magery", Stones(main).Items(0).SubItems(1).Text)
         Choose(Stones(main), "Magery (80)")
-        Answer("Yes")
+        modal.Answer("Yes")
         Click(main, "Absorb")
         Assert.Empty(Stones(main).Items)
         Assert.Equal("80", Row(Skills(main), "Magery").SubItems(1).Text)
         Choose(Skills(main), "Magery")
-        Answer("Yes", "Yes")
+        modal.Answer("Yes", "Yes")
         Click(main, "soulstoneSkill")
         Choose(Stones(main), "Magery (80)")
         Click(main, "Destroy")
         Assert.Empty(Stones(main).Items)
-        Assert.Equal({"Soulstone", "Soulstone", "Soulstone", "Soulstone"}, seen)
+        Assert.Equal({"Soulstone", "Soulstone", "Soulstone", "Soulstone"}, modal.Seen)
     End Sub
 
     <Fact>
@@ -384,12 +358,12 @@ Public Class CharacterTests
             b.Save(picture, ImageFormat.Png)
         End Using
         CType(Member(main, "CharName"), TextBox).Text = "h12 Face"
-        Answer(picture)
+        modal.Answer(picture)
         Click(main, "ChangeAvatarToolStripMenuItem")
         Dim avatar As PictureBox = CType(Member(main, "avatar"), PictureBox)
         Raise(main, "avatarmenu_Opening", Nothing, New CancelEventArgs())
         Assert.True(CType(Member(main, "SaveAsToolStripMenuItem"), ToolStripMenuItem).Enabled)
-        Answer(Path.Combine(Path.GetTempPath(), "h12 copy.png"))
+        modal.Answer(Path.Combine(Path.GetTempPath(), "h12 copy.png"))
         Click(main, "SaveAsToolStripMenuItem")
         Assert.True(File.Exists(Path.Combine(Path.GetTempPath(), "h12 copy.png")))
         main.Save()
@@ -398,7 +372,7 @@ Public Class CharacterTests
         main.FileCall(main, EventArgs.Empty, CharFile("h12 Face"))
         Assert.Equal(4, avatar.Image.Width)
         Click(main, "RemoveToolStripMenuItem1")
-        Answer("Yes")
+        modal.Answer("Yes")
         main.Save()
         Assert.Equal("", BaseTools.XMLOP.ReadElement(CharFile("h12 Face"), "Avatar"))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h12 Face.png")))
@@ -414,12 +388,12 @@ Public Class CharacterTests
         main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Crown.uteItem")
         main.Save()
         Dim pack As String = Path.Combine(Path.GetTempPath(), "h12 pack.utePack")
-        Answer(pack, "OK")
+        modal.Answer(pack, "OK")
         Click(main, "ExportCharacterToolStripMenuItem")
         File.Delete(CharFile("h12 Packed")) : File.Delete(item)
-        Answer("Yes", "OK")
+        modal.Answer("Yes", "OK")
         main.importChar(pack)
-        Assert.Equal({"Save As", "Export", "Import Character", "Done"}, seen)
+        Assert.Equal({"Save As", "Export", "Import Character", "Done"}, modal.Seen)
         Assert.True(File.Exists(CharFile("h12 Packed")) And File.Exists(item))
         Assert.Contains("h12 Packed", CType(Member(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
     End Sub
@@ -433,7 +407,7 @@ Public Class CharacterTests
                           ids.IndexOf("Magery") & " = 110.5" & vbLf & ids.IndexOf("Anatomy") & " = 100" & vbLf)
         Environment.SetEnvironmentVariable("UOASSIST_STANDIN", standin)
         Try
-            Answer("OK")
+            modal.Answer("OK")
             Click(main, "UOAImport")
         Finally
             Environment.SetEnvironmentVariable("UOASSIST_STANDIN", Nothing)

@@ -14,15 +14,14 @@ Public Class ItemsTests
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
     End Function
 
-    Private presser As Timer
-    Private ReadOnly seen As New List(Of String)
+    Private ReadOnly modal As New ModalAnswers
 
     Public Sub New()
         mono_runtime_set_main_args(1, New String() {GetType(MainFrm).Assembly.Location})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If presser IsNot Nothing Then presser.Stop()
+        modal.Stop()
         For Each folder In {"Items", Path.Combine("Items", "Images"), "Sets", "Characters"}
             If Directory.Exists(Dir(folder)) Then
                 For Each f In Directory.GetFiles(Dir(folder), "*h11*")
@@ -57,30 +56,6 @@ Public Class ItemsTests
         main.clear()
         Return main
     End Function
-
-    ' Answers, in turn, each modal window that opens (message box, file dialog) with the given
-    ' button, as the user would, and notes its caption.
-    Private Sub Answer(ByVal ParamArray buttons As String())
-        Dim queue As New Queue(Of String)(buttons)
-        Dim ticks As Integer = 0
-        presser = New Timer With {.Interval = 100}
-        AddHandler presser.Tick, Sub()
-                                     ticks += 1
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                         If Not f.Modal Then Continue For
-                                         Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = queue.Peek())
-                                         ' One that never offers the button is closed after a few seconds.
-                                         If b Is Nothing And ticks > 50 Then seen.Add("?" & f.Text) : f.Close() : Return
-                                         If b Is Nothing Then Continue For
-                                         seen.Add(f.Text)
-                                         queue.Dequeue()
-                                         If queue.Count = 0 Then presser.Stop()
-                                         b.PerformClick()
-                                         Return
-                                     Next
-                                 End Sub
-        presser.Start()
-    End Sub
 
     Private Shared Sub Xml(ByVal file As String, ByVal root As String, ByVal body As String)
         IO.File.WriteAllText(file, "<?xml version=""1.0"" encoding=""utf-8""?><" & root & ">" & body & "</" & root & ">")
@@ -132,7 +107,7 @@ Public Class ItemsTests
         Dim list As ListView = Member(im, "PropertyList")
         AddProperty(im, "Mage Armor").Selected = True
         Assert.Equal("", list.SelectedItems(0).SubItems(1).Text)
-        Answer("Yes")
+        modal.Answer("Yes")
         Click(im, "Remove")
         Assert.Null(Row(list, "Mage Armor"))
         Assert.False(im.saved)
@@ -144,12 +119,12 @@ Public Class ItemsTests
             b.Save(jpg, Imaging.ImageFormat.Jpeg)
         End Using
         CType(Member(im, "ofdimg"), OpenFileDialog).FileName = jpg
-        Answer("Open")
+        modal.Answer("Open")
         Click(im, "ChangeImageToolStripMenuItem")
         Dim copies As String = Path.Combine(Path.GetTempPath(), "h11" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(copies)
         CType(Member(im, "sfd2"), SaveFileDialog).InitialDirectory = copies
-        Answer("Save")
+        modal.Answer("Save")
         Click(im, "SaveAsToolStripMenuItem")
         Assert.True(IO.File.Exists(Path.Combine(copies, "h11 Plate.jpg")))
         Directory.Delete(copies, True)
@@ -171,12 +146,12 @@ Public Class ItemsTests
         Assert.Equal(New Size(20, 10), CType(Member(again, "creatureImage"), PictureBox).Image.Size)
         ' An unsaved change asks before the window goes: Cancel keeps it, No lets it close.
         Member(again, "ItemName").Text = "h11 Plate 2"
-        Answer("Cancel", "No")
+        modal.Answer("Cancel", "No")
         Click(again, "ExitToolStripMenuItem")
         Assert.True(again.Visible)
         Click(again, "ExitToolStripMenuItem")
         Assert.False(again.Visible)
-        Assert.Equal({"Remove Property", "Open", "Save As", "Save Changes", "Save Changes"}, seen)
+        Assert.Equal({"Remove Property", "Open", "Save As", "Save Changes", "Save Changes"}, modal.Seen)
     End Sub
 
     <Fact>
@@ -184,14 +159,14 @@ Public Class ItemsTests
         Dim main As MainFrm = Started()
         Dim im As New Item_Maker
         im.Show()
-        Answer("OK", "OK", "OK")
+        modal.Answer("OK", "OK", "OK")
         Assert.False(im.Save())
         Member(im, "ItemName").Text = "h11 Nothing"
         CType(Member(im, "LangLayersList"), ComboBox).SelectedIndex = -1
         Assert.False(im.Save())
         Pick(Member(im, "LangLayersList"), main.langLayers(12))
         Assert.False(im.Save())
-        Assert.Equal({"Missing Name", "Missing Layer", "No Properties"}, seen)
+        Assert.Equal({"Missing Name", "Missing Layer", "No Properties"}, modal.Seen)
         Assert.Empty(Directory.GetFiles(Dir("Items"), "*h11*"))
         im.saved = True : im.Close()
     End Sub
@@ -245,7 +220,7 @@ Public Class ItemsTests
         Assert.Null(Row(list, main.ElfOnly))
         Row(list, main.GargoyleOnly).Selected = True
         ' A tag the user removes stays removed.
-        Answer("Yes")
+        modal.Answer("Yes")
         Click(im, "Remove")
         Pick(Member(im, "cmbArmorType"), "Gargish Platemail")
         Assert.Null(Row(list, main.GargoyleOnly))
@@ -314,12 +289,12 @@ Public Class ItemsTests
             Dim el As ECItemsList = DefaultForm("ECItemsList")
             Assert.False(im.Enabled)
             CType(Member(el, "ItemsList"), ListBox).SelectedIndex = 1
-            Answer("No")
+            modal.Answer("No")
             Click(el, "OK")
             Assert.True(im.Enabled)
             Assert.Equal({"Leather Gloves", "Gloves"}, {"ItemName", "Layers"}.Select(Function(n) CStr(Member(im, n).Text)))
             Assert.Equal({"10", "5"}, {"Physical Resist", "Strength Bonus"}.Select(Function(n) Row(list, n).SubItems(1).Text))
-            Assert.Equal({"Save Changes"}, seen)
+            Assert.Equal({"Save Changes"}, modal.Seen)
             im.saved = True : im.Close()
         Finally
             Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(keyName)
@@ -387,9 +362,9 @@ Public Class ItemsTests
         Assert.Equal({"h11 Cap", "Leather"}, {Member(edited, "ItemName").Text, Member(edited, "cmbArmorType").Text})
         edited.Close()
         ' The two-handed axe leaves no hand for a shield.
-        Answer("OK")
+        modal.Answer("OK")
         Click(main, "ShieldItem")
-        Assert.Equal({main.error5.Split("|"c)(1)}, seen)
+        Assert.Equal({main.error5.Split("|"c)(1)}, modal.Seen)
         Assert.False(box.Visible)
         ' Right-click Remove empties the slot; right-click New makes an item for it.
         Member(main, "ContextMain").Tag = weapon
@@ -423,7 +398,7 @@ Public Class ItemsTests
         Dim weapon As Button = Member(main, "WeaponItem")
         main.LoadItem(head, "Head_h11 Cap.uteItem", True)
         main.LoadItem(weapon, "Weapon_h11 Axe.uteItem", True)
-        Answer("OK")
+        modal.Answer("OK")
         Click(main, "btnDropItems")
         Assert.Equal({main.NONEtext, main.NONEtext, "0"}, {head.Text, weapon.Text, Total(main, "Luck")})
         ' Another character's equipment, from its saved file.
@@ -431,13 +406,13 @@ Public Class ItemsTests
         Dim other As String = Path.Combine(Dir("Characters"), "h11 Other.uteChar")
         Xml(other, "Character", "<Head>Head_h11 Cap.uteItem</Head><Weapon>Weapon_h11 Axe.uteItem</Weapon>")
         CType(Member(main, "OFD"), OpenFileDialog).FileName = other
-        Answer("OK", "Open")
+        modal.Answer("OK", "Open")
         Click(main, "btnCloneEquipment")
         Assert.Equal({"h11 Cap", "h11 Axe", "60"}, {head.Text, weapon.Text, Total(main, "Luck")})
         ' Gargoyles wear nothing on the head, and only gargoyle weapons or 1.25 s ones.
         CType(Member(main, "gargoyle"), RadioButton).Checked = True
         Assert.Equal({main.NONEtext, main.NONEtext, "0"}, {head.Text, weapon.Text, Total(main, "Luck")})
-        Assert.Equal({main.question21.Split("|"c)(1), main.question21.Split("|"c)(1), "Open"}, seen)
+        Assert.Equal({main.question21.Split("|"c)(1), main.question21.Split("|"c)(1), "Open"}, modal.Seen)
     End Sub
 
     <Fact>
@@ -496,7 +471,7 @@ Public Class ItemsTests
         Dim main As MainFrm = Started()
         ' UOAssist's item stream as copied: one item a line; Yes saves them at once.
         Clipboard.SetText("h11 Gold Ring Weight 1 Luck 80 Faster Casting 1" & vbCrLf)
-        Answer("Yes", "OK")
+        modal.Answer("Yes", "OK")
         Click(main, "ImportUOAssistItemStreamToolStripMenuItem")
         Dim ring As String = Path.Combine(Dir("Items"), "Ring_h11 gold ring.uteItem")
         Assert.Equal({"80|False", "1|False"}, {"Luck", "Faster_Casting"}.Select(Function(n) BaseTools.XMLOP.ReadElement(ring, n)))
@@ -509,6 +484,6 @@ Public Class ItemsTests
         Assert.False(main.Enabled)
         main.CreateEUOItem(New ReadOnlyCollection(Of String)({"endofitems"}))
         Assert.True(main.Enabled)
-        Assert.Equal(2, seen.Count)
+        Assert.Equal(2, modal.Seen.Count)
     End Sub
 End Class

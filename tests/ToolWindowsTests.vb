@@ -15,8 +15,7 @@ Public Class ToolWindowsTests
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
     End Function
 
-    Private presser As Timer
-    Private ReadOnly seen As New List(Of String)
+    Private ReadOnly modal As New ModalAnswers
     Private ReadOnly opened As String = Path.Combine(Path.GetTempPath(), "h13 opened.txt")
 
     Public Sub New()
@@ -24,7 +23,7 @@ Public Class ToolWindowsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If presser IsNot Nothing Then presser.Stop()
+        modal.Stop()
         CommandLine()
         For Each folder In {"Characters", "Items", "PlayerPets", "ExternalTools", "."}
             If Directory.Exists(Dir(folder)) Then
@@ -77,26 +76,6 @@ Public Class ToolWindowsTests
         Return main
     End Function
 
-    ' Answers, in turn, each modal window that opens with the given button, as the user would, and
-    ' notes its caption.
-    Private Sub Answer(ByVal ParamArray buttons As String())
-        Dim queue As New Queue(Of String)(buttons)
-        presser = New Timer With {.Interval = 100}
-        AddHandler presser.Tick, Sub()
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                         If Not f.Modal Then Continue For
-                                         Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = queue.Peek())
-                                         If b Is Nothing Then Continue For
-                                         seen.Add(f.Text)
-                                         queue.Dequeue()
-                                         If queue.Count = 0 Then presser.Stop()
-                                         b.PerformClick()
-                                         Return
-                                     Next
-                                 End Sub
-        presser.Start()
-    End Sub
-
     ' What the desktop's opener (a host program, here a script in PATH) is given by the action.
     Private Function OpenedBy(ByVal action As Action) As String
         Dim bin As String = Path.Combine(Path.GetTempPath(), "h13bin")
@@ -146,9 +125,9 @@ Public Class ToolWindowsTests
         Click(cl, "Delete")
         Assert.True(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.uteChar")))
         list.SelectedIndex = list.Items.IndexOf("h13 Bob")
-        Answer("Yes")
+        modal.Answer("Yes")
         Click(cl, "Delete")
-        Assert.Equal({"Delete"}, seen)
+        Assert.Equal({"Delete"}, modal.Seen)
         Assert.DoesNotContain("h13 Bob", Names(list.Items))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.uteChar")))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.png")))
@@ -190,9 +169,9 @@ Public Class ToolWindowsTests
         Assert.True(inf.Visible)
         Assert.Equal("Core Version " & main.version, CType(Member(inf, "CoreVersion"), Label).Text)
         Assert.Equal("English", CType(Member(inf, "LangCredits"), Label).Text)
-        Answer("Yes")
+        modal.Answer("Yes")
         Assert.Contains("paypal.com", OpenedBy(Sub() Raise(inf, "DonateLbl_LinkClicked", Nothing, New LinkLabelLinkClickedEventArgs(Nothing))))
-        Assert.Equal({"Donate"}, seen)
+        Assert.Equal({"Donate"}, modal.Seen)
         Click(inf, "ExitBt")
         Assert.False(inf.Visible)
     End Sub
@@ -308,9 +287,9 @@ Public Class ToolWindowsTests
         Dim later = Sub(args As String()) App().GetType().GetMethod("MyApplication_StartupNextInstance", Flags).Invoke(App(), New Object() {App(), New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)(args), False)})
         later({"equip", "head|Head_h13 Cap.uteItem"})
         Assert.Equal("h13 Cap", Member(main, "HeadItem").Text)
-        Answer("OK")
+        modal.Answer("OK")
         later({})
-        Assert.Equal({"Already Open!"}, seen)
+        Assert.Equal({"Already Open!"}, modal.Seen)
     End Sub
 
     <Fact>
@@ -341,9 +320,9 @@ Public Class ToolWindowsTests
         Dim sp As Splash = Open(Of Splash)()
         Assert.True(sp.Visible)
         Assert.Same(main, sp.main)
-        Answer("Yes")
+        modal.Answer("Yes")
         Assert.Contains("paypal.com", OpenedBy(Sub() Click(sp, "Button24")))
-        Assert.Equal({"Donate"}, seen)
+        Assert.Equal({"Donate"}, modal.Seen)
         Assert.True(sp.allowShow)
         ' The splash swaps its logo after 1.8 s; it is closed once that is done.
         Dim sw = Stopwatch.StartNew()

@@ -38,3 +38,41 @@ Friend Module Reflected
         ctl.GetType().GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
     End Sub
 End Module
+
+' Answers, in turn, each modal window that opens (message box, file dialog) with the given button,
+' as the user would, and notes its caption in Seen; an answer starting with "/" is a path typed into
+' a file dialog. One that never offers the button is closed after a few seconds.
+Friend Class ModalAnswers
+    Friend ReadOnly Seen As New List(Of String)
+    Private presser As Timer
+
+    Friend Sub Answer(ByVal ParamArray answers As String())
+        Dim queue As New Queue(Of String)(answers)
+        Dim ticks As Integer = 0
+        presser = New Timer With {.Interval = 100}
+        AddHandler presser.Tick, Sub()
+                                     ticks += 1
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                         If Not f.Modal Then Continue For
+                                         Dim a As String = queue.Peek()
+                                         If a.StartsWith("/") Then
+                                             f.Controls.OfType(Of ComboBox)().First(Function(x) x.GetType() Is GetType(ComboBox) AndAlso x.DropDownStyle = ComboBoxStyle.DropDown).Text = a
+                                             a = If(f.Controls.OfType(Of Button)().Any(Function(x) x.Text = "Save"), "Save", "Open")
+                                         End If
+                                         Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = a)
+                                         If b Is Nothing And ticks > 50 Then Seen.Add("?" & f.Text) : f.Close() : Return
+                                         If b Is Nothing Then Continue For
+                                         Seen.Add(f.Text)
+                                         queue.Dequeue()
+                                         If queue.Count = 0 Then presser.Stop()
+                                         b.PerformClick()
+                                         Return
+                                     Next
+                                 End Sub
+        presser.Start()
+    End Sub
+
+    Friend Sub [Stop]()
+        If presser IsNot Nothing Then presser.Stop()
+    End Sub
+End Class
