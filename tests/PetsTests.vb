@@ -83,8 +83,9 @@ Public Class PetsTests
     <Fact>
     Public Sub PetMakerSavesATemplateAndLoadsItBackAlsoUnderTheOldName()
         Dim main As MainFrm = StartedMain()
-        Dim saved As String = Application.StartupPath & "\Pets\h10 Drake.utePet"
-        Dim old As String = Application.StartupPath & "\Pets\Pet_h10Old.xml"
+        ' Paths as the open dialog gives them, with this system's separators.
+        Dim saved As String = Path.Combine(Application.StartupPath, "Pets", "h10 Drake.utePet")
+        Dim old As String = Path.Combine(Application.StartupPath, "Pets", "Pet_h10Old.xml")
         If File.Exists(saved) Then File.Delete(saved)
         Click(main, "PetMakerToolStripMenuItem")
         Dim maker As Pet_Maker = CType(Member(Forms(), "Pet_Maker"), Pet_Maker)
@@ -107,15 +108,15 @@ Public Class PetsTests
             rows.Items(0).SubItems(2).Text = "999"
             ' A template of the old name and form: Has_Breath True/False, missing rows.
             File.WriteAllText(old, "<?xml version=""1.0""?><Pet><Taming_Required>80|100</Taming_Required><Base_Damage>12-18</Base_Damage><Has_Breath>True</Has_Breath><Physical_Resistance>45|60</Physical_Resistance></Pet>")
-            For Each f As String In {saved, old}
-                maker.filecall(f)
+            For Each f In {(saved, "h10 Drake"), (old, "h10Old")}
+                maker.filecall(f.Item1)
+                Assert.Equal(f.Item2, CType(Member(maker, "PetName"), TextBox).Text)
                 Assert.Equal("80|100|12|18", String.Join("|", {"minTaming", "maxTaming", "cmbMin", "cmbMax"}.Select(Function(c) CType(Member(maker, c), Control).Text)))
                 Assert.True(CType(Member(maker, "chkbreath"), CheckBox).Checked)
                 Assert.Equal({"45", "60"}, {1, 2}.Select(Function(c) rows.Items(7).SubItems(c).Text).ToArray())
                 Assert.Equal("0", rows.Items(0).SubItems(2).Text)
                 rows.Items(0).SubItems(2).Text = "999"
             Next
-            Assert.Equal("h10Old", CType(Member(maker, "PetName"), TextBox).Text)
         Finally
             maker.Hide()
             If File.Exists(saved) Then File.Delete(saved)

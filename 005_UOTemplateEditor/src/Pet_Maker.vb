@@ -153,7 +153,7 @@ Public Class Pet_Maker
                 newtime.LastAccessTime = DateTime.Now
                 MainFrm.SHAddToRecentDocs(MainFrm.SHARD_PATH, pathfile)
                 ' This keeps only the file name, up to its first dot.
-                pathfile = pathfile.Split("\")(pathfile.Split("\").Length - 1)
+                pathfile = IO.Path.GetFileName(pathfile)
                 pathfile = pathfile.Split(".")(0)
                 If OFD.FileName.EndsWith(".xml") Then
                     ' Files matching the "Pet_*.xml" filter carry the name after the first
@@ -253,7 +253,7 @@ Public Class Pet_Maker
             Dim newtime As IO.FileInfo = New IO.FileInfo(pathfile)
             newtime.LastAccessTime = DateTime.Now
             MainFrm.SHAddToRecentDocs(MainFrm.SHARD_PATH, pathfile)
-            pathfile = pathfile.Split("\")(pathfile.Split("\").Length - 1)
+            pathfile = IO.Path.GetFileName(pathfile)
             pathfile = pathfile.Split(".")(0)
             If OFD.FileName.EndsWith(".xml") Then
                 PetName.Text = pathfile.Split("_")(1)
