@@ -81,14 +81,26 @@ Public Class BestiaryTests
             ' Taming 80 in 70 - 90; control (10 * 6 - 10 * 14) / 2 + 70.
             Assert.Equal("50%", Cell(beasts, "TamingSuccess"))
             Assert.Equal("30%", Cell(beasts, "ControlChance"))
-            ' Editing on, the name cell renamed in place, then saved: the old file goes, the new one comes.
-            Click(beasts, "EnabeBeastsEditingToolStripMenuItem")
             Dim grid As ListViewEx.ListViewEx = CType(Member(beasts, "DataView"), ListViewEx.ListViewEx)
+            Assert.Equal("Bard Immune", grid.Items("Bardable").SubItems(1).Text)
+            ' Tamable set to No, then back to Yes: the chances follow the choice being made.
+            Click(beasts, "EnabeBeastsEditingToolStripMenuItem")
+            Dim yesno As ComboBox = CType(Member(beasts, "yesnocombo"), ComboBox)
+            For Each c In {(1, "0%"), (0, "50%")}
+                beasts.GetType().GetMethod("DataView_SubItemClicked", Flags).Invoke(beasts, {grid, New ListViewEx.SubItemEventArgs(grid.Items("Tamable"), 2)})
+                yesno.SelectedIndex = c.Item1
+                grid.EndEditing(True)
+                Assert.Equal(c.Item2, Cell(beasts, "TamingSuccess"))
+            Next
+            ' The name cell renamed in place, a picture given, then saved: the old file goes, the new one comes.
             beasts.GetType().GetMethod("DataView_SubItemClicked", Flags).Invoke(beasts, {grid, New ListViewEx.SubItemEventArgs(grid.Items("Name"), 2)})
             CType(Member(beasts, "PlainTXT"), TextBox).Text = "H14 Wyrm"
             grid.EndEditing(True)
             Assert.True(beasts.changed)
+            CType(Member(beasts, "creatureImage"), PictureBox).Image = New Bitmap(4, 4)
+            CType(Member(beasts, "noImage"), CheckBox).Checked = False
             Click(beasts, "SaveCurrentBeastToolStripMenuItem")
+            Assert.True(IO.File.Exists(Path.Combine(Application.StartupPath, "Bestiary", "Images", "H14 Wyrm.jpg")))
             Assert.False(beasts.changed)
             Assert.False(IO.File.Exists(Path.Combine(Application.StartupPath, "Pets", "H14 Drake.utePet")))
             Dim saved As String = Path.Combine(Application.StartupPath, "Pets", "H14 Wyrm.utePet")

@@ -75,7 +75,7 @@ Partial Public Class Bestiary
             Catch ex As Exception
             End Try
             If Not (File.Exists(imagePath)) Then
-                creatureImage.Image.Save(imagePath, imageform)
+                creatureImage.Image.Save(imagePath.Replace("\", Path.DirectorySeparatorChar), imageform)
             End If
             ' Only the file name is stored, not the full path. It stays empty when noImage is
             ' checked.

@@ -5,10 +5,9 @@ Partial Public Class Bestiary
 
     Public Sub calcSuccessTM(Optional ByVal actualTM As String = "", Optional ByVal tamableChange As String = "")
         If isloading Then Return
-        ' Zeroes both chances when Tamable does not show the first yes/no entry, or when a pending
-        ' tamableChange equals that first entry. A pending change is checked before the list is
-        ' updated.
-        If IIf(DataView.Items("Tamable").SubItems.Item(2).Text = yesnocombo.Items(0), "yes", "no") = "no" Or (Not tamableChange = "" And IIf(tamableChange = yesnocombo.Items(0), "yes", "no") = "yes") Then
+        ' Zeroes both chances when Tamable does not show the first yes/no entry. A pending
+        ' tamableChange is checked in place of the cell, which is updated only after this.
+        If IIf(IIf(tamableChange = "", DataView.Items("Tamable").SubItems.Item(2).Text, tamableChange) = yesnocombo.Items(0), "yes", "no") = "no" Then
             DataView.Items("TamingSuccess").SubItems.Item(2).Text = "0%"
             DataView.Items("ControlChance").SubItems.Item(2).Text = "0%"
             Exit Sub
