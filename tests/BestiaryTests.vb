@@ -171,9 +171,11 @@ Public Class BestiaryTests
         Try
             Click(champs, "EnabeBeastsEditingToolStripMenuItem")
             CType(Member(champs, "txtname"), TextBox).Text = "H14 Spawn"
-            ' A creature added to the first level as the empty row below the list adds it.
+            ' A creature added to the first level by a click on the empty row below the list.
             Dim first As ListViewEx.ListViewEx = CType(Member(champs, "lst1st"), ListViewEx.ListViewEx)
-            champs.GetType().GetMethod("add_Click", Flags, Nothing, {GetType(Object), GetType(EventArgs)}, Nothing).Invoke(champs, {first, EventArgs.Empty})
+            Dim slot As Rectangle = first.Items.Add("").Bounds
+            first.Items.Clear()
+            first.GetType().GetMethod("OnMouseUp", Flags).Invoke(first, {New MouseEventArgs(MouseButtons.Left, 1, slot.X + 2, slot.Y + 2, 0)})
             CType(Member(champs, "creaturelist"), ComboBox).Text = "H14 Drake"
             first.EndEditing(True)
             Assert.True(champs.save())

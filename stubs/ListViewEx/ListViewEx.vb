@@ -121,6 +121,8 @@ Namespace ListViewEx
 
         ''' <summary>Puts the editor over the cell with the cell's text; Enter or leaving it ends the edit, Esc cancels.</summary>
         Public Sub StartEditing(ByVal editor As Control, ByVal item As ListViewItem, ByVal subItem As Integer)
+            ' An edit of this cell already running goes on (a click on a row just added to edit).
+            If m_editor IsNot Nothing AndAlso m_item Is item AndAlso m_subItem = subItem Then Return
             EndEditing(True)
             Dim row As Rectangle = item.GetBounds(ItemBoundsPortion.Entire)
             Dim cell As New Rectangle(row.Left + CellLeft(Columns(subItem)), row.Top, Columns(subItem).Width, row.Height)
