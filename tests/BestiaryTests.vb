@@ -212,12 +212,26 @@ Public Class BestiaryTests
             CType(Member(guide, "PeerlessList"), ListView).FindItemWithText("H14 Lair").Selected = True
             Dim rtf As RichTextBox = CType(Member(guide, "rtfGuide"), RichTextBox)
             Assert.StartsWith("Kill the H14 Drake, then the H14 Ettin.", rtf.Text)
+            Dim creatures As ListView = CType(Member(guide, "lstmostri"), ListView)
+            Assert.Equal({"H14 Drake", "H14 Ettin"}, Texts(creatures))
             Assert.False(guide.changed)
             ' Edited: the creatures named in the text are listed again.
             Click(guide, "EnabeBeastsEditingToolStripMenuItem")
             rtf.Text &= " Beware the H14 Ettin's club."
-            Assert.Equal({"H14 Drake", "H14 Ettin"}, Texts(CType(Member(guide, "lstmostri"), ListView)))
+            Assert.Equal({"H14 Drake", "H14 Ettin"}, Texts(creatures))
             Assert.True(guide.changed)
+            ' Saved under the name typed into the question: the file holds rich text.
+            Dim typer As New Timer With {.Interval = 100}
+            AddHandler typer.Tick, Sub()
+                                       Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                                       If box Is Nothing Then Return
+                                       typer.Stop()
+                                       box.Controls.OfType(Of TextBox)().First().Text = "H14 Saved"
+                                       box.AcceptButton.PerformClick()
+                                   End Sub
+            typer.Start()
+            Assert.True(guide.save())
+            Assert.StartsWith("{\rtf", IO.File.ReadAllText(Path.Combine(Application.StartupPath, "Peerless", "H14 Saved.utePrls")))
             ' The guide's context menu (link a monster) opens only while editing.
             Assert.Same(Member(guide, "rtfMenu"), rtf.ContextMenuStrip)
         Finally

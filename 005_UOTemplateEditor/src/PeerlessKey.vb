@@ -235,7 +235,7 @@ Public Class PeerlessKey
 
             wait(False)
 
-            rtfGuide.SaveFile(entryBeast)
+            rtfGuide.SaveFile(entryBeast, RichTextBoxStreamType.RichText)
 
             wait(True)
 
@@ -422,8 +422,9 @@ Public Class PeerlessKey
             ' Tag holds the full path set in loadFiles. LoadFile with only a path expects RTF
             ' content, matching SaveFile in save().
             rtfGuide.LoadFile(PeerlessList.SelectedItems.Item(0).Tag)
-            ' LoadFile and clear() both raise TextChanged, which sets changed to True. It has to
-            ' be reset after loading.
+            ' Mono's LoadFile raises no TextChanged, so the creature list is refreshed here. That
+            ' and clear() set changed to True. It has to be reset after loading.
+            rtfGuide_TextChanged(rtfGuide, EventArgs.Empty)
             changed = False
             wait(True)
         End If
