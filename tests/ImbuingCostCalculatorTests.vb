@@ -15,7 +15,8 @@ Public Class ImbuingCostCalculatorTests
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
     End Function
 
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "icc" & Guid.NewGuid().ToString("N"))
+    ' A folder whose name has a dot, as a checkout may be.
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "icc." & Guid.NewGuid().ToString("N"))
     ' The program's folder (Settings.XML, Reagents.XML) and the editor's folder (UOTE_Path).
     Private ReadOnly exeDir As String = Path.Combine(dir, "Other", "Tools", "Calc")
     Private ReadOnly editor As String = Path.Combine(dir, "Editor")

@@ -97,7 +97,7 @@ Public Class MainFrm
             ' The part of the file name after the first underscore becomes the display name. The
             ' part before it is the group, which AddItemRegs uses to choose resist files and
             ' weapon rules.
-            Dim temp As String = OFD.FileName.Split(".")(0)
+            Dim temp As String = IO.Path.GetFileNameWithoutExtension(OFD.FileName)
             temp = temp.Split("\"c, "/"c)(temp.Split("\"c, "/"c).Length - 1)
             item.Text = temp.Split("_")(1)
             Randomize(100)
@@ -120,7 +120,7 @@ Public Class MainFrm
 
         OFD.FileName = Items.Items.Item(idx).Tag
         Dim tempity = OFD.FileName
-        Dim path As String = tempity.Split(".")(0)
+        Dim path As String = IO.Path.GetFileNameWithoutExtension(tempity)
         path = path.Split("\"c, "/"c)(path.Split("\"c, "/"c).Length - 1)
 
         Dim xml As New XmlDocument
@@ -396,7 +396,7 @@ Public Class MainFrm
 
         OFD.FileName = Items.Items.Item(idx).Tag
         Dim tempity = OFD.FileName
-        Dim path As String = tempity.Split(".")(0)
+        Dim path As String = IO.Path.GetFileNameWithoutExtension(tempity)
         path = path.Split("\"c, "/"c)(path.Split("\"c, "/"c).Length - 1)
 
         Dim xml As New XmlDocument
@@ -835,7 +835,7 @@ Public Class MainFrm
                 If File.Exists(crap) Then
                     Dim item As New ListViewItem
                     item.Tag = crap
-                    Dim temp As String = crap.Split(".")(0)
+                    Dim temp As String = IO.Path.GetFileNameWithoutExtension(crap)
                     temp = temp.Split("\"c, "/"c)(temp.Split("\"c, "/"c).Length - 1)
                     item.Text = temp.Split("_")(1)
                     Items.Items.Add(item)
