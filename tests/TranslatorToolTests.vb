@@ -78,8 +78,10 @@ Public Class TranslatorToolTests
         Return String.Join(" ", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text & If(i.ForeColor = Color.Red, "(red)", "")))
     End Function
 
+    ' Ends with a line break, as the shipped files do.
     Private Function Write(ByVal name As String, ByVal xml As XElement) As String
         xml.Save(Path.Combine(dir, name))
+        File.AppendAllText(Path.Combine(dir, name), vbLf)
         Return Path.Combine(dir, name)
     End Function
 
@@ -97,6 +99,8 @@ Public Class TranslatorToolTests
         Assert.Equal("Italian", lang.Text)
         Dim other = Write("skills.it.xml", <Skills><A>b</A></Skills>)
         Assert.Equal("Open;File Not Supported;", Answer(Sub() Menu("OpenToolStripMenuItem"), other, "OK"))
+        ' The dots are counted in the file's name, not in its folder's (this one has a dot).
+        Assert.Equal("Open;Invalid File;", Answer(Sub() Menu("OpenToolStripMenuItem"), Write("language.xml", <Language><A>b</A></Language>), "OK"))
     End Sub
 
     <Fact>
@@ -104,6 +108,7 @@ Public Class TranslatorToolTests
         Dim en = Write("language.en.xml", <Language><Version>2.0</Version><Hello>Hello</Hello><Added>New</Added><Bye>Goodbye</Bye></Language>)
         Dim it = Write("language.it.xml", <Language><Version>1.0</Version><Hello>Ciao</Hello><Bye>Addio</Bye></Language>)
         Assert.Equal("RECENT VERSION;Invalid File;", Answer(Sub() Menu("MergeFilesToolStripMenuItem"), it, "OK"))
+        Assert.Equal("RECENT VERSION;OLD VERSION;Invalid File;", Answer(Sub() Menu("MergeFilesToolStripMenuItem"), en, Write("language.xml", <Language/>), "OK"))
         Assert.Equal("RECENT VERSION;OLD VERSION;", Answer(Sub() Menu("MergeFilesToolStripMenuItem"), en, it))
         Assert.Equal("Version=1.0 Hello=Ciao Added=New(red) Bye=Addio", Rows())
         Assert.Equal("Italian", lang.Text)
@@ -143,13 +148,17 @@ Public Class TranslatorToolTests
 
     <Fact>
     Public Sub Translate_fills_the_rows_through_the_service_keeping_Version_and_crediting_Google()
-        Answer(Sub() Menu("OpenToolStripMenuItem"), Write("language.en.xml", <Language><Version>1.0</Version><Credits>Me</Credits><Hello>Don't "stop"</Hello></Language>))
+        ' Ten rows: more requests than the two connections one server is allowed at a time.
+        Dim more = Enumerable.Range(1, 7).Select(Function(n) New XElement("Row" & n, "Text " & n))
+        Answer(Sub() Menu("OpenToolStripMenuItem"), Write("language.en.xml", <Language><Version>1.0</Version><Credits>Me</Credits><Hello>Don't "stop"</Hello><%= more %></Language>))
         Assert.Equal("Wrong Language;", Answer(Sub() Menu("TranslateWithGoogleToolStripMenuItem"), "OK"))
         lang.SelectedItem = "Italian"
         Menu("TranslateWithGoogleToolStripMenuItem")
-        Assert.Equal("Version=1.0 Credits=By Google Hello=[it] Don't ""stop""", Rows())
+        Assert.Equal("Version=1.0 Credits=By Google Hello=[it] Don't ""stop""" & String.Concat(more.Select(Function(r) " " & r.Name.LocalName & "=[it] " & r.Value)), Rows())
         Dim ed = Edit(0)
-        CType(ed.Controls("Button3"), Button).PerformClick()
-        Assert.Equal("[it] 1.0", ed.Controls("TextBox1").Text)
+        For i As Integer = 1 To 3
+            CType(ed.Controls("Button3"), Button).PerformClick()
+        Next
+        Assert.Equal("[it] [it] [it] 1.0", ed.Controls("TextBox1").Text)
     End Sub
 End Class

@@ -66,6 +66,7 @@ Public Class Editbox
         ' Each assignment to TextBox1 fires TextChanged, so a fetched translation counts as an
         ' unsaved change.
         Me.TextBox1.Text = oSR.ReadToEnd()
+        oWResp.Close()
         Dim oTmp As Object = TextBox1.Text.Split("{")
         ' Index 2 is the text after the second "{", e.g. {"responseData":
         ' {"translatedText":"Hola"}} gives the translatedText part; fewer than two "{" throws

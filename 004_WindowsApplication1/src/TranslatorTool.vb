@@ -34,6 +34,8 @@ Public Class TranslatorTool
         Dim newitm As ListViewItem
         Do While x.Read
             descr = x.ReadString
+            ' At the end of the file the name is empty too; it is not a comment.
+            If x.EOF Then Exit Do
 
             tagname = x.LocalName
             newitm = New ListViewItem(tagname.Trim)
@@ -66,6 +68,7 @@ Public Class TranslatorTool
 
         Do While x.Read
             descr = x.ReadString
+            If x.EOF Then Exit Do
 
             tagname_old = x.LocalName
             newitm = New ListViewItem(tagname_old.Trim)
@@ -95,6 +98,7 @@ Public Class TranslatorTool
 
         Do While x.Read
             descr = x.ReadString
+            If x.EOF Then Exit Do
 
             Dim tagname_new As String = x.LocalName
             newitm = New ListViewItem(tagname_new.Trim)
@@ -136,7 +140,7 @@ Public Class TranslatorTool
         Me.filetype = [Enum].Parse(GetType(SupportedTypes), IO.Path.GetFileName(file).Split(".")(0).ToLower)
         loadedlang.Text = IO.Path.GetFileName(file).Split(".")(1)
 
-        If file.Split(".").Length < 3 Then
+        If IO.Path.GetFileName(file).Split(".").Length < 3 Then
             MsgBox("This is not a valid UO Template Editor localized language file", MsgBoxStyle.Critical, "Invalid File")
             Exit Sub
         End If
@@ -268,6 +272,7 @@ fin:
             Dim response As WebResponse = request.GetResponse()
             Dim reader As New StreamReader(response.GetResponseStream())
             TextBox1.Text = reader.ReadToEnd()
+            response.Close()
             ' The tag text sits in the third "{" chunk, up to the first "}". For example,
             ' {"responseData": {"translatedText":"Ciao"}} gives "translatedText":"Ciao", then
             ' Ciao"; a trailing quote strips every quote, so Ciao.
@@ -300,7 +305,7 @@ fin:
         Dim file As String = ofd1.FileName
         Dim oldfile As String = ""
         Me.filetype = [Enum].Parse(GetType(SupportedTypes), IO.Path.GetFileName(file).Split(".")(0).ToLower)
-        If file.Split(".").Length < 3 Then
+        If IO.Path.GetFileName(file).Split(".").Length < 3 Then
             MsgBox("This is not a valid UO Template Editor localized language file", MsgBoxStyle.Critical, "Invalid File")
             Exit Sub
         End If
@@ -320,7 +325,7 @@ fin:
         oldfile = ofd1.FileName
         Me.filetype = [Enum].Parse(GetType(SupportedTypes), IO.Path.GetFileName(oldfile).Split(".")(0).ToLower)
         loadedlang.Text = IO.Path.GetFileName(oldfile).Split(".")(1)
-        If oldfile.Split(".").Length < 3 Then
+        If IO.Path.GetFileName(oldfile).Split(".").Length < 3 Then
             MsgBox("This is not a valid UO Template Editor localized language file", MsgBoxStyle.Critical, "Invalid File")
             Exit Sub
         End If
