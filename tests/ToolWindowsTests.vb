@@ -261,11 +261,11 @@ Public Class ToolWindowsTests
         Dim m As MainFrm = Preloaded(New MainFrm)
         Try
             Dim tool As ToolStripItem = CType(Member(m, "ThirdPartyToolsToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "h13 Tool (By h13)")
-            Assert.Equal(Application.StartupPath & "\ExternalTools\h13 tool.xml", OpenedBy(Sub() tool.PerformClick()))
+            Assert.Equal(Application.StartupPath & "/ExternalTools/h13 tool.xml", OpenedBy(Sub() tool.PerformClick()))
             Assert.Equal("http://www.uoherald.com", OpenedBy(Sub() Click(m, "UOHeraldToolStripMenuItem")))
             Assert.Equal("http://ultimaonline.jp/", OpenedBy(Sub() Click(m, "UOJapanToolStripMenuItem")))
             Dim manual As String = OpenedBy(Sub() Raise(m, "MainFrm_HelpRequested", m, New HelpEventArgs(Point.Empty)))
-            Assert.Equal(Application.StartupPath & "\Manual.pdf", manual)
+            Assert.Equal(Application.StartupPath & "/Manual.pdf", manual)
             Assert.True(File.Exists(Dir("Manual.pdf")))
         Finally
             m.Dispose()

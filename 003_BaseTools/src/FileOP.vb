@@ -6,7 +6,8 @@ Public Class FileOP
     Public Shared Sub ShellDocument(ByVal path As String)
         If Environment.OSVersion.Platform = PlatformID.Unix Then
             ' Mono's shell execute does not reach the desktop's opener (xdg-open): it is called
-            ' directly.
+            ' directly, and a local path gets "/" in place of the Windows "\".
+            If Not path.Contains("://") Then path = path.Replace("\", "/")
             Process.Start(New ProcessStartInfo("xdg-open", """" & path & """") With {.UseShellExecute = False})
         Else
             Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
