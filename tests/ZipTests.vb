@@ -13,6 +13,8 @@ Public Class ZipTests
         Directory.CreateDirectory(src)
         File.WriteAllText(Path.Combine(src, "a.txt"), "alpha alpha alpha")
         File.WriteAllText(Path.Combine(src, "b.txt"), "beta")
+        Directory.CreateDirectory(Path.Combine(src, "sub"))
+        File.WriteAllText(Path.Combine(src, "sub", "c.txt"), "gamma")
         Return src
     End Function
 
@@ -26,6 +28,7 @@ Public Class ZipTests
         Assert.True(Zip.ExtractAllEntries(archive, outDir))
         Assert.Equal("alpha alpha alpha", File.ReadAllText(Path.Combine(outDir, "a.txt")))
         Assert.Equal("beta", File.ReadAllText(Path.Combine(outDir, "b.txt")))
+        Assert.Equal("gamma", File.ReadAllText(Path.Combine(outDir, "sub", "c.txt")))
     End Sub
 
     <Fact>

@@ -527,15 +527,15 @@ Public NotInheritable Class Zip
                 currentEntry = zf.EntryByIndex(indices(i))
                 Select Case includePath
                     Case PathType.None
-                        ' Zip entry names use forward slashes; they are turned into
-                        ' backslashes so the Path functions split them correctly.
-                        originalPath = Path.Combine(destinationFolder, Path.GetFileName(currentEntry.Name.Replace("/"c, "\"c)))
+                        ' Zip entry names use forward slashes; they are turned into this
+                        ' system's separator so the Path functions split them correctly.
+                        originalPath = Path.Combine(destinationFolder, Path.GetFileName(currentEntry.Name.Replace("/"c, Path.DirectorySeparatorChar)))
                     Case PathType.Relative
-                        originalPath = Path.Combine(destinationFolder, currentEntry.Name.Replace("/"c, "\"c))
+                        originalPath = Path.Combine(destinationFolder, currentEntry.Name.Replace("/"c, Path.DirectorySeparatorChar))
                     Case PathType.Full
                         ' Full places the entry name under the root of the destination's
                         ' drive: destination C:\out and entry data/x.txt give C:\data\x.txt.
-                        originalPath = Path.Combine(Path.GetPathRoot(destinationFolder), currentEntry.Name.Replace("/"c, "\"c))
+                        originalPath = Path.Combine(Path.GetPathRoot(destinationFolder), currentEntry.Name.Replace("/"c, Path.DirectorySeparatorChar))
                 End Select
                 Dim baseFolder As String
                 ' For Full the containment check uses the drive root, because in that mode the
