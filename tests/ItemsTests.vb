@@ -340,6 +340,9 @@ Public Class ItemsTests
         Assert.Equal("h11 Cap", head.Text)
         Assert.False(box.Visible)
         Assert.Equal({"5", "40"}, {Total(main, main.PhR), Total(main, "Luck")})
+        ' Each total is drawn on its own property's row.
+        Dim luck As ListViewItem = Row(Member(main, "VisibleMods"), "Luck")
+        Assert.True(luck.Bounds.Contains(luck.SubItems(1).Bounds))
         ' A double-click equips; 80 strength needed against 10 turns the slot red.
         Click(main, "WeaponItem")
         items.SelectedItem = "h11 Axe"
@@ -354,6 +357,8 @@ Public Class ItemsTests
         Assert.True(CType(Member(main, "PropsPanel"), Panel).Visible)
         Assert.Equal(New Size(30, 20), pic.Size)
         Assert.Equal(2, CType(Member(main, "PropertyList"), ListView).Items.Count)
+        luck = Row(Member(main, "PropertyList"), "Luck")
+        Assert.True(luck.Bounds.Contains(luck.SubItems(1).Bounds))
         Raise(main, "ArmorItem_MouseLeave", head)
         ' Right-click Edit opens the item in an Item Maker of its own.
         Member(main, "ContextMain").Tag = head

@@ -15,7 +15,7 @@ Partial Public Class MainFrm
             If PropertyTotal.Items(i).Text <> "" Then
                 ' Rows whose total is zero are left out.
                 If PropertyTotal.Items(i).SubItems(1).Text <> 0 Then
-                    Dim it As ListViewItem = VisibleMods.Items.Add(PropertyTotal.Items(i).Clone)
+                    Dim it As ListViewItem = VisibleMods.Items.Add(CopyRow(PropertyTotal.Items(i)))
                     it.ForeColor = ColorizeItem(PropertyTotal.Items(i).Text)
                 End If
             Else
@@ -23,7 +23,7 @@ Partial Public Class MainFrm
                 ' leading blank row and two blanks in a row.
                 If VisibleMods.Items.Count >= 1 Then
                     If VisibleMods.Items(VisibleMods.Items.Count - 1).Text <> "" Then
-                        Dim it As ListViewItem = VisibleMods.Items.Add(PropertyTotal.Items(i).Clone)
+                        Dim it As ListViewItem = VisibleMods.Items.Add(CopyRow(PropertyTotal.Items(i)))
                         it.ForeColor = ColorizeItem(PropertyTotal.Items(i).Text)
                     End If
                 End If
@@ -48,6 +48,15 @@ Partial Public Class MainFrm
         calcMR()
         calcHitChance()
     End Sub
+
+    ''' <summary>
+    ''' A row for another list built from its cell texts, colours and tag. Under Mono a Clone keeps
+    ''' its cells on the source row, so they are drawn where the source list has them.
+    ''' </summary>
+    Private Function CopyRow(ByVal row As ListViewItem) As ListViewItem
+        CopyRow = New ListViewItem((From s As ListViewItem.ListViewSubItem In row.SubItems Select s.Text).ToArray, row.ImageIndex, row.ForeColor, row.BackColor, row.Font)
+        CopyRow.Tag = row.Tag
+    End Function
 
     ''' <summary>
     ''' Checks the item in a slot against the chosen race and current strength. A race mismatch

@@ -351,8 +351,8 @@ Partial Public Class MainFrm
             If My.Computer.Info.OSFullName.Contains("Vista") Or My.Computer.Info.OSFullName.Contains("Windows 7") Then mag = 15 'Scrollbar is bigger on Vista/Win7
             For i = 0 To lista.Items.Count - 1 Step 1
                 ' A ListViewItem can belong to only one ListView. Adding the slot's own rows here
-                ' would throw, so clones are shown.
-                Dim item1 As ListViewItem = PropertyList.Items.Add(lista.Items(i).Clone)
+                ' would throw, so copies are shown.
+                Dim item1 As ListViewItem = PropertyList.Items.Add(CopyRow(lista.Items(i)))
                 item1.ForeColor = ColorizeItem(lista.Items(i).Text)
                 item1.BackColor = PropsPanel.BackColor
                 item1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point)
