@@ -375,6 +375,11 @@ Public Class ItemsTests
         Member(main, "ContextMain").Tag = weapon
         Click(main, "RemoveToolStripMenuItem")
         Assert.Equal({main.NONEtext, "40"}, {weapon.Text, Total(main, "Luck")})
+        ' With a shield on, the two-handed axe is refused and adds nothing to the totals.
+        main.LoadItem(Member(main, "ShieldItem"), "Shield_h11 Buckler.uteItem", True)
+        modal.Answer("OK")
+        main.LoadItem(weapon, "Weapon_h11 Axe.uteItem", True)
+        Assert.Equal(main.NONEtext, weapon.Text)
         Dim ring As Button = Member(main, "RingItem")
         Member(main, "ContextMain").Tag = ring
         Click(main, "NewItemToolStripMenuItem")

@@ -184,6 +184,17 @@ Partial Public Class MainFrm
                 Next
             End If
         End If
+        ' A two-handed weapon is refused while a shield is equipped, before any of its values are
+        ' added.
+        If bt Is WeaponItem And TypeOf (ShieldItem.Tag) Is ListView Then
+            If XMLOP.ReadElement(finad, TwoHanded.Replace(" ", "_")) <> "" Then
+                MsgBox(error5.Split("|")(0), MsgBoxStyle.Exclamation, _
+                error5.Split("|")(1))
+                isloading = False
+                wait(True)
+                Exit Sub
+            End If
+        End If
         Dim xmld As New Xml.XmlDocument
         xmld.Load(finad)
         ' ChildNodes(1) is taken as the root element after the XML declaration. Element names use
@@ -297,21 +308,9 @@ Partial Public Class MainFrm
                 lv.Items.Add(lvi1)
             End If
         Next
-        ' Only the weapon slot is checked against an equipped shield and gets a display-only
-        ' "Weapon Speed" row with an "s" suffix.
+        ' Only the weapon slot gets a display-only "Weapon Speed" row with an "s" suffix.
         If Not bt Is WeaponItem Then
         Else
-            If TypeOf (ShieldItem.Tag) Is ListView Then
-                For i = 0 To lv.Items.Count - 1
-                    If lv.Items(i).Text = TwoHanded Then
-                        MsgBox(error5.Split("|")(0), MsgBoxStyle.Exclamation, _
-                        error5.Split("|")(1))
-                        isloading = False
-                        wait(True)
-                        Exit Sub
-                    End If
-                Next
-            End If
             Dim lvi As New ListViewItem("Weapon Speed")
             lvi.SubItems.Add(XMLOP.ReadElement(finad, ("Weapon_Speed")) + "s")
             lv.Items.Add(lvi)
