@@ -251,6 +251,7 @@ Public Class ItemsTests
         ' Name, skill, speed, damage, two-handed, special moves.
         Assert.Equal({"Katana", "Swordsmanship", "2.50", "11-13", "No", "Double Strike", "Armor Ignore"}, Row(list, "Katana").SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text))
         Assert.NotNull(Row(list, "Executioner's Axe"))
+        Assert.Equal(Member(im, "lblWeaponDamage").Text, list.Columns(3).Text)
         For Each order In {"▼", "▲"}
             Raise(wl, "lstTaming_ColumnClick", list, New ColumnClickEventArgs(2))
             Dim speeds = list.Items.Cast(Of ListViewItem)().Select(Function(r) CDbl(r.SubItems(2).Text)).ToList()

@@ -903,7 +903,7 @@ Partial Public Class MainFrm
             WeaponLibrary.lstWeapons.Columns(1).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
             WeaponLibrary.lstWeapons.Columns(2).Text = ReadElement(languageFile, Item_Maker.lblWeaponSpeed.Name)
             WeaponLibrary.lstWeapons.Columns(2).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
-            WeaponLibrary.lstWeapons.Columns(3).Text = ReadElement(languageFile, Item_Maker.lblWeaponSpeed.Name)
+            WeaponLibrary.lstWeapons.Columns(3).Text = ReadElement(languageFile, Item_Maker.lblWeaponDamage.Name)
             WeaponLibrary.lstWeapons.Columns(3).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
             ' TwoHanded is the field read earlier in this pass.
             WeaponLibrary.lstWeapons.Columns(4).Text = TwoHanded
@@ -972,7 +972,7 @@ Partial Public Class MainFrm
                 f.lstWeapons.Columns(1).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
                 f.lstWeapons.Columns(2).Text = ReadElement(languageFile, Item_Maker.lblWeaponSpeed.Name)
                 f.lstWeapons.Columns(2).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
-                f.lstWeapons.Columns(3).Text = ReadElement(languageFile, Item_Maker.lblWeaponSpeed.Name)
+                f.lstWeapons.Columns(3).Text = ReadElement(languageFile, Item_Maker.lblWeaponDamage.Name)
                 f.lstWeapons.Columns(3).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
                 ' TwoHanded comes from an earlier full pass; this branch does not read it.
                 f.lstWeapons.Columns(4).Text = TwoHanded
