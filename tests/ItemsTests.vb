@@ -280,10 +280,15 @@ Public Class ItemsTests
             im.Show()
             Raise(im, "Item_Maker_Activated")
             Assert.True(CType(Member(im, "ECItemImportToolStripMenuItem"), ToolStripMenuItem).Enabled)
+            ' The form held a plate armour piece before.
+            Pick(Member(im, "LangLayersList"), main.langLayers(6))
+            Pick(Member(im, "cmbArmorType"), "Platemail")
             Click(im, "ECItemImportToolStripMenuItem")
             Assert.Equal({"Exceptional Katana", "Weapon", "Katana", "2.50", "11", "13"}, {"ItemName", "Layers", "cmbWeaponsType", "SpeedList", "cmbMin", "cmbMax"}.Select(Function(n) CStr(Member(im, n).Text)))
             Dim list As ListView = Member(im, "PropertyList")
             Assert.Equal({"15", "80", ""}, {"Hit Chance Increase", "Luck", "Spell Channeling"}.Select(Function(n) Row(list, n).SubItems(1).Text))
+            ' The imported item is weighed and capped as a loaded one.
+            Assert.Equal({"297/450", "120"}, {CType(Member(im, "lblweight"), Label).Text, Row(list, "Luck").SubItems(2).Text})
             Assert.False(IO.File.Exists(Path.Combine(logs, "Item.log")))
             ' From the list: the unsaved import asks first (No drops it).
             Click(im, "ImportItemFromAListToolStripMenuItem")
@@ -295,6 +300,7 @@ Public Class ItemsTests
             Assert.True(im.Enabled)
             Assert.Equal({"Leather Gloves", "Gloves"}, {"ItemName", "Layers"}.Select(Function(n) CStr(Member(im, n).Text)))
             Assert.Equal({"10", "5"}, {"Physical Resist", "Strength Bonus"}.Select(Function(n) Row(list, n).SubItems(1).Text))
+            Assert.Equal({"", "136/450", "15"}, {CType(Member(im, "cmbArmorType"), ComboBox).Text, CType(Member(im, "lblweight"), Label).Text, Row(list, "Physical Resist").SubItems(2).Text})
             Assert.Equal({"Save Changes"}, modal.Seen)
             im.saved = True : im.Close()
         Finally
@@ -496,5 +502,15 @@ Public Class ItemsTests
         main.CreateEUOItem(New ReadOnlyCollection(Of String)({"endofitems"}))
         Assert.True(main.Enabled)
         Assert.Equal(2, modal.Seen.Count)
+        ' Items shown without saving are weighed and capped as loaded ones.
+        Clipboard.SetText("h11 Copper Ring Weight 1 Luck 80" & vbCrLf)
+        modal.Answer("No")
+        Click(main, "ImportUOAssistItemStreamToolStripMenuItem")
+        main.CreateEUOItem(New ReadOnlyCollection(Of String)({"h11 Silver Ring$Luck 50"}))
+        For Each shown In {"h11 copper ring=80/500", "h11 Silver Ring=50/500"}
+            Dim im As Item_Maker = Application.OpenForms.OfType(Of Item_Maker)().Last(Function(f) Member(f, "ItemName").Text = shown.Split("="c)(0))
+            Assert.Equal({shown.Split("="c)(1), "100"}, {CStr(Member(im, "lblweight").Text), Row(Member(im, "PropertyList"), "Luck").SubItems(2).Text})
+            im.saved = True : im.Close()
+        Next
     End Sub
 End Class

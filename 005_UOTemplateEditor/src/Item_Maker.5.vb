@@ -190,6 +190,7 @@ Partial Public Class Item_Maker
                 Next
             End If
         Next
+        calcWeight()
     End Sub
 
     Private Sub ImportItemFromAListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportItemFromAListToolStripMenuItem.Click

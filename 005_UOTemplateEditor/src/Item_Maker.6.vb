@@ -72,6 +72,7 @@ Partial Public Class Item_Maker
         txtDesc.Text = ""
         chkStealable.Checked = False
         ranged.Checked = False
+        cmbArmorType.Text = ""
         lblMaterials.Text = ""
         elfRemoved = False
         gargRemoved = False

@@ -486,6 +486,7 @@ Partial Public Class MainFrm
             End If
         Next
 
+        ist.calcWeight()
         If autosave Then
             ist.Save(True)
         End If

@@ -146,6 +146,7 @@ Partial Public Class MainFrm
             End If
         Next
 
+        p.calcWeight()
         If autosave Then p.Save(True)
     End Sub
 
