@@ -364,8 +364,11 @@ Public Class ItemsTests
         Assert.True(CType(Member(main, "PropsPanel"), Panel).Visible)
         Assert.Equal(New Size(30, 20), pic.Size)
         Assert.Equal(2, CType(Member(main, "PropertyList"), ListView).Items.Count)
-        luck = Row(Member(main, "PropertyList"), "Luck")
+        ' Every value shows inside the hover list, on its own row.
+        Dim shown As ListView = Member(main, "PropertyList")
+        luck = Row(shown, "Luck")
         Assert.True(luck.Bounds.Contains(luck.SubItems(1).Bounds))
+        Assert.True(shown.ClientRectangle.Contains(shown.Items(shown.Items.Count - 1).SubItems(1).Bounds))
         Raise(main, "ArmorItem_MouseLeave", head)
         ' Right-click Edit opens the item in an Item Maker of its own.
         Member(main, "ContextMain").Tag = head

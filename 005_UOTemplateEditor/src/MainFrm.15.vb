@@ -384,8 +384,11 @@ Partial Public Class MainFrm
             List_ColumnClick(PropertyList, New System.Windows.Forms.ColumnClickEventArgs(0))
             PropertyList.Columns(0).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
             PropertyList.Columns(1).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
-            PropertyList.Height = CInt(panelH) * PropertyList.Items.Count
-            PropertyList.Width = PropertyList.Columns(0).Width + PropertyList.Columns(1).Width + mag
+            ' Under Mono the rows are taller than the measured text, and the list's border is added
+            ' so that every row and both columns show without scroll bars.
+            If PropertyList.Items.Count > 0 Then panelH = Math.Max(panelH, PropertyList.GetItemRect(0).Height)
+            PropertyList.Height = CInt(panelH) * PropertyList.Items.Count + PropertyList.Height - PropertyList.ClientSize.Height
+            PropertyList.Width = PropertyList.Columns(0).Width + PropertyList.Columns(1).Width + mag + PropertyList.Width - PropertyList.ClientSize.Width
             ' Centres the list in the panel. A 300-wide panel and a 200-wide list give x = 50.
             Dim tempPoint As Double = ((PropsPanel.Width - PropertyList.Width) / 2)
             PropertyList.Location = New Point(tempPoint, ProprsPic.Height + 35)
