@@ -251,6 +251,7 @@ Public Class ItemsTests
         ' Name, skill, speed, damage, two-handed, special moves.
         Assert.Equal({"Katana", "Swordsmanship", "2.50", "11-13", "No", "Double Strike", "Armor Ignore"}, Row(list, "Katana").SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text))
         Assert.NotNull(Row(list, "Executioner's Axe"))
+        Assert.Equal(Member(im, "lblWeaponDamage").Text, list.Columns(3).Text)
         For Each order In {"▼", "▲"}
             Raise(wl, "lstTaming_ColumnClick", list, New ColumnClickEventArgs(2))
             Dim speeds = list.Items.Cast(Of ListViewItem)().Select(Function(r) CDbl(r.SubItems(2).Text)).ToList()
@@ -279,10 +280,15 @@ Public Class ItemsTests
             im.Show()
             Raise(im, "Item_Maker_Activated")
             Assert.True(CType(Member(im, "ECItemImportToolStripMenuItem"), ToolStripMenuItem).Enabled)
+            ' The form held a plate armour piece before.
+            Pick(Member(im, "LangLayersList"), main.langLayers(6))
+            Pick(Member(im, "cmbArmorType"), "Platemail")
             Click(im, "ECItemImportToolStripMenuItem")
             Assert.Equal({"Exceptional Katana", "Weapon", "Katana", "2.50", "11", "13"}, {"ItemName", "Layers", "cmbWeaponsType", "SpeedList", "cmbMin", "cmbMax"}.Select(Function(n) CStr(Member(im, n).Text)))
             Dim list As ListView = Member(im, "PropertyList")
             Assert.Equal({"15", "80", ""}, {"Hit Chance Increase", "Luck", "Spell Channeling"}.Select(Function(n) Row(list, n).SubItems(1).Text))
+            ' The imported item is weighed and capped as a loaded one.
+            Assert.Equal({"297/450", "120"}, {CType(Member(im, "lblweight"), Label).Text, Row(list, "Luck").SubItems(2).Text})
             Assert.False(IO.File.Exists(Path.Combine(logs, "Item.log")))
             ' From the list: the unsaved import asks first (No drops it).
             Click(im, "ImportItemFromAListToolStripMenuItem")
@@ -294,6 +300,7 @@ Public Class ItemsTests
             Assert.True(im.Enabled)
             Assert.Equal({"Leather Gloves", "Gloves"}, {"ItemName", "Layers"}.Select(Function(n) CStr(Member(im, n).Text)))
             Assert.Equal({"10", "5"}, {"Physical Resist", "Strength Bonus"}.Select(Function(n) Row(list, n).SubItems(1).Text))
+            Assert.Equal({"", "136/450", "15"}, {CType(Member(im, "cmbArmorType"), ComboBox).Text, CType(Member(im, "lblweight"), Label).Text, Row(list, "Physical Resist").SubItems(2).Text})
             Assert.Equal({"Save Changes"}, modal.Seen)
             im.saved = True : im.Close()
         Finally
@@ -340,6 +347,9 @@ Public Class ItemsTests
         Assert.Equal("h11 Cap", head.Text)
         Assert.False(box.Visible)
         Assert.Equal({"5", "40"}, {Total(main, main.PhR), Total(main, "Luck")})
+        ' Each total is drawn on its own property's row.
+        Dim luck As ListViewItem = Row(Member(main, "VisibleMods"), "Luck")
+        Assert.True(luck.Bounds.Contains(luck.SubItems(1).Bounds))
         ' A double-click equips; 80 strength needed against 10 turns the slot red.
         Click(main, "WeaponItem")
         items.SelectedItem = "h11 Axe"
@@ -354,6 +364,11 @@ Public Class ItemsTests
         Assert.True(CType(Member(main, "PropsPanel"), Panel).Visible)
         Assert.Equal(New Size(30, 20), pic.Size)
         Assert.Equal(2, CType(Member(main, "PropertyList"), ListView).Items.Count)
+        ' Every value shows inside the hover list, on its own row.
+        Dim shown As ListView = Member(main, "PropertyList")
+        luck = Row(shown, "Luck")
+        Assert.True(luck.Bounds.Contains(luck.SubItems(1).Bounds))
+        Assert.True(shown.ClientRectangle.Contains(shown.Items(shown.Items.Count - 1).SubItems(1).Bounds))
         Raise(main, "ArmorItem_MouseLeave", head)
         ' Right-click Edit opens the item in an Item Maker of its own.
         Member(main, "ContextMain").Tag = head
@@ -370,6 +385,11 @@ Public Class ItemsTests
         Member(main, "ContextMain").Tag = weapon
         Click(main, "RemoveToolStripMenuItem")
         Assert.Equal({main.NONEtext, "40"}, {weapon.Text, Total(main, "Luck")})
+        ' With a shield on, the two-handed axe is refused and adds nothing to the totals.
+        main.LoadItem(Member(main, "ShieldItem"), "Shield_h11 Buckler.uteItem", True)
+        modal.Answer("OK")
+        main.LoadItem(weapon, "Weapon_h11 Axe.uteItem", True)
+        Assert.Equal(main.NONEtext, weapon.Text)
         Dim ring As Button = Member(main, "RingItem")
         Member(main, "ContextMain").Tag = ring
         Click(main, "NewItemToolStripMenuItem")
@@ -485,5 +505,15 @@ Public Class ItemsTests
         main.CreateEUOItem(New ReadOnlyCollection(Of String)({"endofitems"}))
         Assert.True(main.Enabled)
         Assert.Equal(2, modal.Seen.Count)
+        ' Items shown without saving are weighed and capped as loaded ones.
+        Clipboard.SetText("h11 Copper Ring Weight 1 Luck 80" & vbCrLf)
+        modal.Answer("No")
+        Click(main, "ImportUOAssistItemStreamToolStripMenuItem")
+        main.CreateEUOItem(New ReadOnlyCollection(Of String)({"h11 Silver Ring$Luck 50"}))
+        For Each shown In {"h11 copper ring=80/500", "h11 Silver Ring=50/500"}
+            Dim im As Item_Maker = Application.OpenForms.OfType(Of Item_Maker)().Last(Function(f) Member(f, "ItemName").Text = shown.Split("="c)(0))
+            Assert.Equal({shown.Split("="c)(1), "100"}, {CStr(Member(im, "lblweight").Text), Row(Member(im, "PropertyList"), "Luck").SubItems(2).Text})
+            im.saved = True : im.Close()
+        Next
     End Sub
 End Class

@@ -15,7 +15,7 @@ Partial Public Class MainFrm
             If PropertyTotal.Items(i).Text <> "" Then
                 ' Rows whose total is zero are left out.
                 If PropertyTotal.Items(i).SubItems(1).Text <> 0 Then
-                    Dim it As ListViewItem = VisibleMods.Items.Add(PropertyTotal.Items(i).Clone)
+                    Dim it As ListViewItem = VisibleMods.Items.Add(CopyRow(PropertyTotal.Items(i)))
                     it.ForeColor = ColorizeItem(PropertyTotal.Items(i).Text)
                 End If
             Else
@@ -23,7 +23,7 @@ Partial Public Class MainFrm
                 ' leading blank row and two blanks in a row.
                 If VisibleMods.Items.Count >= 1 Then
                     If VisibleMods.Items(VisibleMods.Items.Count - 1).Text <> "" Then
-                        Dim it As ListViewItem = VisibleMods.Items.Add(PropertyTotal.Items(i).Clone)
+                        Dim it As ListViewItem = VisibleMods.Items.Add(CopyRow(PropertyTotal.Items(i)))
                         it.ForeColor = ColorizeItem(PropertyTotal.Items(i).Text)
                     End If
                 End If
@@ -48,6 +48,15 @@ Partial Public Class MainFrm
         calcMR()
         calcHitChance()
     End Sub
+
+    ''' <summary>
+    ''' A row for another list built from its cell texts, colours and tag. Under Mono a Clone keeps
+    ''' its cells on the source row, so they are drawn where the source list has them.
+    ''' </summary>
+    Private Function CopyRow(ByVal row As ListViewItem) As ListViewItem
+        CopyRow = New ListViewItem((From s As ListViewItem.ListViewSubItem In row.SubItems Select s.Text).ToArray, row.ImageIndex, row.ForeColor, row.BackColor, row.Font)
+        CopyRow.Tag = row.Tag
+    End Function
 
     ''' <summary>
     ''' Checks the item in a slot against the chosen race and current strength. A race mismatch
@@ -175,6 +184,17 @@ Partial Public Class MainFrm
                 Next
             End If
         End If
+        ' A two-handed weapon is refused while a shield is equipped, before any of its values are
+        ' added.
+        If bt Is WeaponItem And TypeOf (ShieldItem.Tag) Is ListView Then
+            If XMLOP.ReadElement(finad, TwoHanded.Replace(" ", "_")) <> "" Then
+                MsgBox(error5.Split("|")(0), MsgBoxStyle.Exclamation, _
+                error5.Split("|")(1))
+                isloading = False
+                wait(True)
+                Exit Sub
+            End If
+        End If
         Dim xmld As New Xml.XmlDocument
         xmld.Load(finad)
         ' ChildNodes(1) is taken as the root element after the XML declaration. Element names use
@@ -288,21 +308,9 @@ Partial Public Class MainFrm
                 lv.Items.Add(lvi1)
             End If
         Next
-        ' Only the weapon slot is checked against an equipped shield and gets a display-only
-        ' "Weapon Speed" row with an "s" suffix.
+        ' Only the weapon slot gets a display-only "Weapon Speed" row with an "s" suffix.
         If Not bt Is WeaponItem Then
         Else
-            If TypeOf (ShieldItem.Tag) Is ListView Then
-                For i = 0 To lv.Items.Count - 1
-                    If lv.Items(i).Text = TwoHanded Then
-                        MsgBox(error5.Split("|")(0), MsgBoxStyle.Exclamation, _
-                        error5.Split("|")(1))
-                        isloading = False
-                        wait(True)
-                        Exit Sub
-                    End If
-                Next
-            End If
             Dim lvi As New ListViewItem("Weapon Speed")
             lvi.SubItems.Add(XMLOP.ReadElement(finad, ("Weapon_Speed")) + "s")
             lv.Items.Add(lvi)
