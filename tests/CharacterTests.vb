@@ -247,8 +247,15 @@ Public Class CharacterTests
         ' 650 + 100 would pass the 700 skill cap by 50.
         EditCell(main, armsLore, 1, "100")
         Assert.Equal("50", armsLore.SubItems(1).Text)
-        ' A row renamed to a skill another row has is dropped.
-        Raise(main, "SkillListView_BeforeLabelEdit", Skills(main), New LabelEditEventArgs(Row(Skills(main), "Focus").Index))
+        ' A click on the selected row's value keeps the value editor, with the focus; one on its
+        ' name opens the name editor once the click is handled. A row renamed to a skill another
+        ' row has is dropped.
+        Choose(Skills(main), "Focus")
+        ClickCell(Skills(main), Row(Skills(main), "Focus"), 1)
+        Assert.True(CType(Member(main, "TextBox1"), TextBox).Focused)
+        Skills(main).EndEditing(False)
+        ClickCell(Skills(main), Row(Skills(main), "Focus"), 0)
+        Assert.True(CType(Member(main, "SkillList"), ComboBox).Visible)
         CType(Member(main, "SkillList"), ComboBox).Text = "Anatomy"
         Skills(main).EndEditing(True)
         Assert.Equal(7, Skills(main).Items.Count)

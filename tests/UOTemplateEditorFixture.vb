@@ -37,6 +37,18 @@ Friend Module Reflected
         Dim ctl As Object = Member(owner, name)
         ctl.GetType().GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
     End Sub
+
+    ' A quick click on a row's cell as Mono's ListView takes it (its rows sit at the list's top
+    ' left): the mouse-down, with the mouse-up already waiting behind it.
+    Friend Sub ClickCell(ByVal list As ListView, ByVal row As ListViewItem, ByVal column As Integer)
+        Dim rows As Control = CType(GetType(ListView).GetField("item_control", Flags).GetValue(list), Control)
+        Dim cell As Rectangle = row.SubItems(column).Bounds
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)
+        Cursor.Position = list.PointToScreen(e.Location)
+        list.BeginInvoke(New MethodInvoker(Sub() GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(rows, New Object() {e})))
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(rows, New Object() {e})
+        Application.DoEvents()
+    End Sub
 End Module
 
 ' Answers, in turn, each modal window that opens (message box, file dialog) with the given button,

@@ -239,17 +239,21 @@ Partial Public Class MainFrm
         XMLOP.AppendElement(Langfile, "DisableCaps", DisableCaps)
     End Sub
     Private Sub SkillListView_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles SkillListView.BeforeLabelEdit
-        ' Tells SubItemClicked that this column-0 request came from a label edit rather than a
-        ' plain click; it is cleared again once the call returns.
-        edit = True
-        ' The built-in label edit is cancelled; without this the ListView would open its own text
-        ' box over the combo started below.
-        e.CancelEdit = True
-
-        ' Sends the label edit to the column-0 editor with the SkillList combo instead, so a skill
-        ' name can only be picked, never typed freely.
-        SkillListView_SubItemClicked(sender, New ListViewEx.SubItemEndEditingEventArgs(SkillListView.Items(e.Item), 0, "", False))
-        edit = False
+        ' The built-in label edit is left to end when the focus goes back to the list (below or in
+        ' MouseUp): Mono asks during the mouse-down, and an edit cancelled there makes its ListView
+        ' throw. The combo opens once the click is handled, as on Windows, unless that click opened
+        ' the value or cap editor.
+        BeginInvoke(New MethodInvoker(Sub()
+                                          SkillListView.Focus()
+                                          If TextBox1.Visible Or SopCaps.Visible Then Exit Sub
+                                          ' Tells SubItemClicked that this column-0 request came from a label edit rather than a
+                                          ' plain click; it is cleared again once the call returns.
+                                          edit = True
+                                          ' Sends the label edit to the column-0 editor with the SkillList combo instead, so a skill
+                                          ' name can only be picked, never typed freely.
+                                          SkillListView_SubItemClicked(sender, New ListViewEx.SubItemEndEditingEventArgs(SkillListView.Items(e.Item), 0, "", False))
+                                          edit = False
+                                      End Sub))
     End Sub
     Private Sub SkillListView_SubItemClicked(ByVal sender As Object, ByVal e As ListViewEx.SubItemEventArgs) Handles SkillListView.SubItemClicked
         ' And binds tighter than Or, so this reads as (Text = "" And SubItem <> 0) Or (SubItem = 0

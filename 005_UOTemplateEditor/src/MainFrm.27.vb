@@ -90,9 +90,11 @@ Partial Public Class MainFrm
     End Sub
 
     ''' <summary>
-    ''' A click below the skills adds one, as Add skill does.
+    ''' A click below the skills adds one, as Add skill does. A built-in label edit still open
+    ''' (see BeforeLabelEdit) ends first, so the cell editor this click opens keeps the focus.
     ''' </summary>
     Private Sub SkillListView_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SkillListView.MouseUp
+        If SkillListView.Contains(ActiveControl) Then SkillListView.Focus()
         If e.Button = MouseButtons.Left AndAlso SkillListView.GetItemAt(e.X, e.Y) Is Nothing Then Button1_Click(sender, e)
     End Sub
 
