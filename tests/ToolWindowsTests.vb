@@ -264,7 +264,9 @@ Public Class ToolWindowsTests
             Assert.Equal(Application.StartupPath & "\ExternalTools\h13 tool.xml", OpenedBy(Sub() tool.PerformClick()))
             Assert.Equal("http://www.uoherald.com", OpenedBy(Sub() Click(m, "UOHeraldToolStripMenuItem")))
             Assert.Equal("http://ultimaonline.jp/", OpenedBy(Sub() Click(m, "UOJapanToolStripMenuItem")))
-            Dim manual As String = OpenedBy(Sub() Raise(m, "MainFrm_HelpRequested", m, New HelpEventArgs(Point.Empty)))
+            ' F1 as the message loop hands it to the focused control.
+            Dim box As TextBox = Member(m, "CharName")
+            Dim manual As String = OpenedBy(Sub() box.PreProcessMessage(Message.Create(box.Handle, &H100, New IntPtr(Keys.F1), IntPtr.Zero)))
             Assert.Equal(Application.StartupPath & "\Manual.pdf", manual)
             Assert.True(File.Exists(Dir("Manual.pdf")))
         Finally

@@ -265,6 +265,12 @@ Partial Public Class MainFrm
         BaseTools.FileOP.ShellDocument(Application.StartupPath & "\Manual.pdf")
     End Sub
 
+    ' Mono raises no HelpRequested for F1: the form takes the key before its controls do.
+    Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
+        If keyData = Keys.F1 Then MainFrm_HelpRequested(Me, Nothing) : Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     ''' <summary>
     ''' Every creature file is listed in FileList with its full path in Tag. Only files whose
     ''' Bardable element is exactly "yes" go into CreatureList. Directory.GetFiles throws if either
