@@ -342,7 +342,7 @@ Public Class CharacterTests
         Dim main As MainFrm = Started()
         CObj(Member(main, "int")).Tag = 30
         main.sommaStat()
-        AddSkills(main, "Necromancy=100", "Resisting Spells=80")
+        AddSkills(main, "Necromancy=100", "Resisting Spells=80", "Mysticism=50")
         Dim lich As CheckBox = CType(Member(main, "LichForm"), CheckBox)
         Dim vampire As CheckBox = CType(Member(main, "VampiricEmbrace"), CheckBox)
         Assert.True(lich.Enabled And vampire.Enabled)
@@ -355,6 +355,9 @@ Public Class CharacterTests
         CObj(Member(main, "Protection")).Checked = False
         Assert.Equal("80", resist.SubItems(4).Text)
         Assert.True(main.changed)
+        ' A new character has no skills: the spells that need one are closed again.
+        main.clear()
+        Assert.False(lich.Enabled Or vampire.Enabled Or CObj(Member(main, "StoneForm")).Enabled)
     End Sub
 
     <Fact>

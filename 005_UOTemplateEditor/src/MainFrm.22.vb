@@ -89,6 +89,11 @@ Partial Public Class MainFrm
         HorrificBeast.Checked = False
         DivineFury.Checked = False
         StoneForm.Checked = False
+        ' With no skills the spells that need one are closed; a human's mana opens Wraith Form and
+        ' Magic Reflection again.
+        For Each spell As CheckBox In New CheckBox() {MagicReflection, WraithForm, LichForm, VampiricEmbrace, HorrificBeast, DivineFury, StoneForm}
+            spell.Enabled = False
+        Next
 
         ItemBox.Visible = False
         PropsPanel.Visible = False
