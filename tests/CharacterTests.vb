@@ -90,7 +90,7 @@ Public Class CharacterTests
         For Each n In {"CharName", "ShardList", "StatCap", "Skillcap", "HeadItem", "Slot1"}
             s.Add(n & "=" & CType(Member(main, n), Control).Text)
         Next
-        For Each n In {"human", "elf", "gargoyle", "Protection", "MagicReflection", "LichForm", "DivineFury"}
+        For Each n In {"human", "elf", "gargoyle", "Protection", "MagicReflection", "LichForm", "DivineFury", "StoneForm"}
             s.Add(n & "=" & CObj(Member(main, n)).Checked)
         Next
         For Each n In {"str", "dex", "int", "Slot1"}
@@ -138,12 +138,13 @@ Public Class CharacterTests
         CObj(Member(main, "str")).Tag = 100 : CObj(Member(main, "dex")).Tag = 80 : CObj(Member(main, "int")).Tag = 45
         CType(Member(main, "Skillcap"), ComboBox).SelectedIndex = 4
         Skills(main).Items.Add(New ListViewItem({"Magery", "110.5", "0", "115", "0"}))
-        AddSkills(main, "Anatomy=50")
+        AddSkills(main, "Anatomy=50", "Mysticism=50")
         Stones(main).Items.Add(New ListViewItem({"Tactics (90)", "Tactics", "90", "0", "100"}))
         main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Cap.uteItem")
         CObj(Member(main, "Slot1")).Tag = "PlayerPet_h12 Rex.xml"
         CObj(Member(main, "MagicReflection")).Checked = True
         CObj(Member(main, "Protection")).Checked = True
+        CObj(Member(main, "StoneForm")).Checked = True
         CType(Member(main, "Notepad"), RichTextBox).Text = "h12 notes"
         Dim before As String = Character(main)
         Click(main, "SaveCurrentCharacterToolStripMenuItem")

@@ -160,6 +160,7 @@ Partial Public Class MainFrm
         XMLOP.AppendElement(f, "VampiricEmbrace", VampiricEmbrace.Checked)
         XMLOP.AppendElement(f, "HorrificBeast", HorrificBeast.Checked)
         XMLOP.AppendElement(f, "DivineFury", DivineFury.Checked)
+        XMLOP.AppendElement(f, "StoneForm", StoneForm.Checked)
 
         For ii As Integer = 1 To 16
             ' This expects controls named SLOTtext & 1 to 16 somewhere in the control tree. A

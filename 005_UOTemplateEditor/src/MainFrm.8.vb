@@ -240,6 +240,7 @@ Partial Public Class MainFrm
             HorrificBeast.Checked = IIf(XMLOP.ReadElement(OFD.FileName, "HorrificBeast").Trim = "", False, XMLOP.ReadElement(OFD.FileName, "HorrificBeast"))
 
             DivineFury.Checked = IIf(XMLOP.ReadElement(OFD.FileName, "DivineFury").Trim = "", False, XMLOP.ReadElement(OFD.FileName, "DivineFury"))
+            StoneForm.Checked = IIf(XMLOP.ReadElement(OFD.FileName, "StoneForm").Trim = "", False, XMLOP.ReadElement(OFD.FileName, "StoneForm"))
 
             Dim bottone As Button
             Dim tmpf As String
