@@ -25,7 +25,7 @@ Public Class ToolWindowsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         modal.Stop()
         CommandLine()
-        For Each folder In {"Characters", "Items", "PlayerPets", "ExternalTools", "."}
+        For Each folder In {"Characters", "Items", "PlayerPets", "ExternalTools", "Pets", "Bestiary", "."}
             If Directory.Exists(Dir(folder)) Then
                 For Each f In Directory.GetFiles(Dir(folder), "*h13*")
                     File.Delete(f)
@@ -110,16 +110,23 @@ Public Class ToolWindowsTests
     Public Sub CleanerListsByKindAndDeletesTheChosenCharacterWithAvatarAndStablePets()
         Dim main As MainFrm = Started()
         Xml(Path.Combine(Dir("Items"), "Head_h13 Cap.uteItem"), "Item", "<Description>x</Description>")
+        Xml(Path.Combine(Dir("Items"), "Head_h13 Aegis.uteItem"), "Item", "<Description>x</Description>")
+        Xml(Path.Combine(Dir("Pets"), "h13 Wolf.utePet"), "Pet", "")
+        Xml(Path.Combine(Dir("Bestiary"), "h13 Imp.uteBeast"), "Beast", "")
         Xml(Path.Combine(Dir("Characters"), "h13 Bob.uteChar"), "Character", "<Avatar>h13 Bob.png</Avatar><Slot1>PlayerPet_h13 Rex.xml</Slot1>")
+        Xml(Path.Combine(Dir("Characters"), "h13 Al.uteChar"), "Character", "")
         File.WriteAllText(Path.Combine(Dir("Characters"), "h13 Bob.png"), "")
         Xml(Path.Combine(Dir("PlayerPets"), "PlayerPet_h13 Rex.xml"), "Pet", "")
         Click(main, "CleanerToolStripMenuItem")
         Dim cl As Cleaner = DefaultForm("Cleaner")
         Dim list As ListBox = Member(cl, "FileList")
+        ' Each list shows the file names alone, sorted.
         CType(Member(cl, "LangLayersList"), ComboBox).SelectedIndex = 0
-        Assert.Contains("h13 Cap", Names(list.Items))
+        Assert.Equal({"h13 Aegis", "h13 Cap"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
+        CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 1
+        Assert.Equal({"h13 Imp", "h13 Wolf"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 2
-        Assert.Contains("h13 Bob", Names(list.Items))
+        Assert.Equal({"h13 Al", "h13 Bob"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         ' Nothing chosen: nothing is asked or deleted.
         list.SelectedIndex = -1
         Click(cl, "Delete")
@@ -128,7 +135,7 @@ Public Class ToolWindowsTests
         modal.Answer("Yes")
         Click(cl, "Delete")
         Assert.Equal({"Delete"}, modal.Seen)
-        Assert.DoesNotContain("h13 Bob", Names(list.Items))
+        Assert.Equal({"h13 Al"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.uteChar")))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.png")))
         Assert.False(File.Exists(Path.Combine(Dir("PlayerPets"), "PlayerPet_h13 Rex.xml")))

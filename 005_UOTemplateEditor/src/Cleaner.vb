@@ -59,7 +59,9 @@ Public Class Cleaner
         ' This reduces full paths to display names. For example, ...\Items\Head_Helm.uteItem
         ' becomes Head_Helm.uteItem, then Helm. Character names keep their underscores, so
         ' Bob_Smith.uteChar shows as Bob_Smith. The last segment is cut at either separator (Mono
-        ' puts "/" before the file name).
+        ' puts "/" before the file name). The list is unsorted meanwhile: Mono's sorted list moves an
+        ' entry as soon as it is rewritten.
+        FileList.Sorted = False
         For i = 0 To FileList.Items.Count - 1 'Cut file mamipulation, getting all * out except filename
             If FileList.Items(i).ToString.Contains("\") Then
                 FileList.Items(i) = FileList.Items(i).ToString.Split("\"c, "/"c)(FileList.Items(i).ToString.Split("\"c, "/"c).Length - 1)
@@ -73,6 +75,7 @@ Public Class Cleaner
                 FileList.Items(i) = FileList.Items(i).ToString.Split(".")(0)
             End If
         Next
+        FileList.Sorted = True
     End Sub
 
 
@@ -82,6 +85,7 @@ Public Class Cleaner
         FileList.Items.Clear()
         FileList.Items.AddRange(IO.Directory.GetFiles(Application.StartupPath & "\Items\", Layers.Text & "_*.uteItem"))
         Dim i As Integer
+        FileList.Sorted = False
         For i = 0 To FileList.Items.Count - 1 'Cut file mamipulation, getting all * out except filename
             If FileList.Items(i).ToString.Contains("\") Then
                 FileList.Items(i) = FileList.Items(i).ToString.Split("\"c, "/"c)(FileList.Items(i).ToString.Split("\"c, "/"c).Length - 1)
@@ -91,6 +95,7 @@ Public Class Cleaner
                 FileList.Items(i) = FileList.Items(i).ToString.Split(".")(0)
             End If
         Next
+        FileList.Sorted = True
     End Sub
 
 
@@ -155,6 +160,7 @@ Public Class Cleaner
             Case "Character"
                 FileList.Items.AddRange(IO.Directory.GetFiles(path & "Characters\", "*.uteChar"))
         End Select
+        FileList.Sorted = False
         For k = 0 To FileList.Items.Count - 1 'Cut file mamipulation, getting all * out except filename
             If FileList.Items(k).ToString.Contains("\") Then
                 FileList.Items(k) = FileList.Items(k).ToString.Split("\"c, "/"c)(FileList.Items(k).ToString.Split("\"c, "/"c).Length - 1)
@@ -168,6 +174,7 @@ Public Class Cleaner
                 FileList.Items(k) = FileList.Items(k).ToString.Split(".")(0)
             End If
         Next
+        FileList.Sorted = True
         Me.Cursor = Cursors.Arrow
     End Sub
     'Delets with thek ey delete
