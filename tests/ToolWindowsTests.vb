@@ -209,6 +209,10 @@ Public Class ToolWindowsTests
         Assert.Equal("Description: A red cap", CType(Member(lib1, "lbldescription"), Label).Text)
         Assert.Equal("Stealable: " & main.yes, CType(Member(lib1, "lblstealableinfo"), Label).Text)
         Click(lib1, "PutInMyCollectionToolStripMenuItem")
+        ' A right click on the category opens the category's menu, whichever node is selected.
+        Cursor.Position = tree.PointToScreen(item.Parent.Bounds.Location + New Size(2, 2))
+        Raise(lib1, "TreeMenu_Opening", Nothing, New System.ComponentModel.CancelEventArgs())
+        Assert.True(CType(Member(lib1, "NewItemToolStripMenuItem"), ToolStripMenuItem).Enabled)
         lib1.Close()
 
         ' Opened again, the tree comes from the file; my collection can be shown alone or hidden.

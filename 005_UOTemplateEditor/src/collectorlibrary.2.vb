@@ -89,7 +89,8 @@ Partial Public Class collectorlibrary
     End Sub
 
     Private Sub TreeMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TreeMenu.Opening
-        Dim node As TreeNode = Library.SelectedNode
+        ' The node under the mouse: a right click selects it only after the menu opens (Mono).
+        Dim node As TreeNode = Library.GetNodeAt(Library.PointToClient(MousePosition))
         Dim category As Boolean = node IsNot Nothing AndAlso node.Tag Is Nothing
         Dim item As Boolean = node IsNot Nothing AndAlso node.Tag IsNot Nothing
         NewCategoryToolStripMenuItem.Enabled = category
