@@ -248,7 +248,12 @@ Public Class ToolWindowsTests
         Click(main, "AdvancedSearch")
         Dim asm As AutoSuitMaker = DefaultForm("AutoSuitMaker")
         Assert.True(asm.Visible)
+        ' A property that takes a value opens its minimum; one that takes none, or none, closes it.
         Member(asm, "Mod1").Text = "Luck"
+        Assert.True(Member(asm, "ModVal1").Enabled)
+        Member(asm, "Mod2").Text = "Night Sight"
+        Assert.False(Member(asm, "ModVal2").Enabled)
+        Click(asm, "X2")
         Member(asm, "ModVal1").Text = "50"
         Member(asm, "FiR").Text = "10"
         Click(asm, "Search")
@@ -259,6 +264,7 @@ Public Class ToolWindowsTests
         Assert.Equal("100", cap.SubItems(1).Text)
         Click(asm, "X1")
         Assert.Equal({"", "0"}, {Member(asm, "Mod1").Text, Member(asm, "ModVal1").Text})
+        Assert.False(Member(asm, "ModVal1").Enabled)
         cap.Selected = True
         Click(asm, "Ok")
         Assert.Equal("h13 Cap", Member(main, "HeadItem").Text)

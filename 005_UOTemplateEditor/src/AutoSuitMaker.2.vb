@@ -64,4 +64,14 @@ Partial Public Class AutoSuitMaker
         Controls("Mod" & n).Text = ""
         Controls("ModVal" & n).Text = "0"
     End Sub
+
+    ''' <summary>
+    ''' A minimum (and its >=) can be typed only beside a property that takes a value.
+    ''' </summary>
+    Private Sub Mod_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mod1.TextChanged, Mod2.TextChanged, Mod3.TextChanged, Mod4.TextChanged, Mod5.TextChanged
+        Dim n As String = CType(sender, ComboBox).Name.Substring(3)
+        Dim takesValue As Boolean = CType(sender, ComboBox).Text <> "" AndAlso Not MainFrm.CheckIsNoValueProps(CType(sender, ComboBox).Text.Replace(" ", "_"))
+        Controls("ModVal" & n).Enabled = takesValue
+        Controls("mjeq" & n).Enabled = takesValue
+    End Sub
 End Class
