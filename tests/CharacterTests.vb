@@ -405,6 +405,7 @@ Public Class CharacterTests
         modal.Answer("Yes", "OK")
         main.importChar(pack)
         Assert.Equal({"Save As", "Export", "Import Character", "Done"}, modal.Seen)
+        Assert.Equal(main.question20.Split("|")(0) & " h12 pack.utePack?", modal.Said(2))
         Assert.True(File.Exists(CharFile("h12 Packed")) And File.Exists(item))
         Assert.Contains("h12 Packed", CType(Member(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
     End Sub
