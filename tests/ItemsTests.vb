@@ -441,7 +441,10 @@ Public Class ItemsTests
             Raise(sm, "PropertyTotal_SubItemClicked", props, New ListViewEx.SubItemEventArgs(Row(props, f(0)), 1))
             CType(Member(sm, "TextBox"), TextBox).Text = f(1)
             props.EndEditing(True)
-            Raise(sm, "PropertyTotal_SubItemClicked", props, New ListViewEx.SubItemEventArgs(Row(props, f(0)), 2))
+            ' Apply-to on the row just added, clicked as the user does once it is selected.
+            Row(props, f(0)).Selected = True
+            ClickCell(props, Row(props, f(0)), 2)
+            Assert.True(apply.Focused)
             apply.Text = apply.Items(CInt(f(2))).ToString
             props.EndEditing(True)
         Next

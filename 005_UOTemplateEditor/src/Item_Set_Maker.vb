@@ -512,14 +512,21 @@ Public Class Item_Set_Maker
     Dim edit As Boolean = False
     ''' <summary>
     ''' A label edit is redirected to the property picker; the row's own name is added back because
-    ''' loadModList removed it.
+    ''' loadModList removed it. Mono asks during the mouse-down, and its ListView throws if its own
+    ''' edit ends there: the picker opens once the click is handled, as on Windows (unless that
+    ''' click opened the value or apply-to editor), and the list's own edit ends when the list
+    ''' takes the focus back (here or in MouseUp).
     ''' </summary>
     Private Sub PropertyTotal_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles PropertyTotal.BeforeLabelEdit
-        loadModList()
-        edit = True
-        ModList.Items.Add(PropertyTotal.Items(e.Item).Text)
-        PropertyTotal_SubItemClicked(sender, New ListViewEx.SubItemEndEditingEventArgs(PropertyTotal.Items(e.Item), 0, PropertyTotal.Items(e.Item).Text, False))
-        edit = False
+        BeginInvoke(New MethodInvoker(Sub()
+                                          PropertyTotal.Focus()
+                                          If TextBox.Visible Or ApplyTO.Visible Then Exit Sub
+                                          loadModList()
+                                          edit = True
+                                          ModList.Items.Add(PropertyTotal.Items(e.Item).Text)
+                                          PropertyTotal_SubItemClicked(sender, New ListViewEx.SubItemEndEditingEventArgs(PropertyTotal.Items(e.Item), 0, PropertyTotal.Items(e.Item).Text, False))
+                                          edit = False
+                                      End Sub))
     End Sub
 
     Private Sub PropertyTotal_SubItemClicked(ByVal sender As Object, ByVal e As ListViewEx.SubItemEventArgs) Handles PropertyTotal.SubItemClicked
@@ -655,6 +662,7 @@ Public Class Item_Set_Maker
     End Sub
 
     Private Sub PropertyTotal_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PropertyTotal.MouseUp
+        If PropertyTotal.Contains(ActiveControl) Then PropertyTotal.Focus()
         Dim sender2 As ListView = CType(sender, ListView)
         ' A click on no row: a temporary row is added to test whether the click landed on the next
         ' free row position, and only then a property is added.
