@@ -90,7 +90,7 @@ Public Class CharacterTests
         For Each n In {"CharName", "ShardList", "StatCap", "Skillcap", "HeadItem", "Slot1"}
             s.Add(n & "=" & CType(Member(main, n), Control).Text)
         Next
-        For Each n In {"human", "elf", "gargoyle", "Protection", "MagicReflection", "LichForm", "DivineFury"}
+        For Each n In {"human", "elf", "gargoyle", "Protection", "MagicReflection", "LichForm", "DivineFury", "StoneForm"}
             s.Add(n & "=" & CObj(Member(main, n)).Checked)
         Next
         For Each n In {"str", "dex", "int", "Slot1"}
@@ -138,12 +138,13 @@ Public Class CharacterTests
         CObj(Member(main, "str")).Tag = 100 : CObj(Member(main, "dex")).Tag = 80 : CObj(Member(main, "int")).Tag = 45
         CType(Member(main, "Skillcap"), ComboBox).SelectedIndex = 4
         Skills(main).Items.Add(New ListViewItem({"Magery", "110.5", "0", "115", "0"}))
-        AddSkills(main, "Anatomy=50")
+        AddSkills(main, "Anatomy=50", "Mysticism=50")
         Stones(main).Items.Add(New ListViewItem({"Tactics (90)", "Tactics", "90", "0", "100"}))
         main.LoadItem(CType(Member(main, "HeadItem"), Button), "Head_h12 Cap.uteItem")
         CObj(Member(main, "Slot1")).Tag = "PlayerPet_h12 Rex.xml"
         CObj(Member(main, "MagicReflection")).Checked = True
         CObj(Member(main, "Protection")).Checked = True
+        CObj(Member(main, "StoneForm")).Checked = True
         CType(Member(main, "Notepad"), RichTextBox).Text = "h12 notes"
         Dim before As String = Character(main)
         Click(main, "SaveCurrentCharacterToolStripMenuItem")
@@ -247,8 +248,15 @@ Public Class CharacterTests
         ' 650 + 100 would pass the 700 skill cap by 50.
         EditCell(main, armsLore, 1, "100")
         Assert.Equal("50", armsLore.SubItems(1).Text)
-        ' A row renamed to a skill another row has is dropped.
-        Raise(main, "SkillListView_BeforeLabelEdit", Skills(main), New LabelEditEventArgs(Row(Skills(main), "Focus").Index))
+        ' A click on the selected row's value keeps the value editor, with the focus; one on its
+        ' name opens the name editor once the click is handled. A row renamed to a skill another
+        ' row has is dropped.
+        Choose(Skills(main), "Focus")
+        ClickCell(Skills(main), Row(Skills(main), "Focus"), 1)
+        Assert.True(CType(Member(main, "TextBox1"), TextBox).Focused)
+        Skills(main).EndEditing(False)
+        ClickCell(Skills(main), Row(Skills(main), "Focus"), 0)
+        Assert.True(CType(Member(main, "SkillList"), ComboBox).Visible)
         CType(Member(main, "SkillList"), ComboBox).Text = "Anatomy"
         Skills(main).EndEditing(True)
         Assert.Equal(7, Skills(main).Items.Count)
@@ -335,7 +343,7 @@ Public Class CharacterTests
         Dim main As MainFrm = Started()
         CObj(Member(main, "int")).Tag = 30
         main.sommaStat()
-        AddSkills(main, "Necromancy=100", "Resisting Spells=80")
+        AddSkills(main, "Necromancy=100", "Resisting Spells=80", "Mysticism=50")
         Dim lich As CheckBox = CType(Member(main, "LichForm"), CheckBox)
         Dim vampire As CheckBox = CType(Member(main, "VampiricEmbrace"), CheckBox)
         Assert.True(lich.Enabled And vampire.Enabled)
@@ -348,6 +356,9 @@ Public Class CharacterTests
         CObj(Member(main, "Protection")).Checked = False
         Assert.Equal("80", resist.SubItems(4).Text)
         Assert.True(main.changed)
+        ' A new character has no skills: the spells that need one are closed again.
+        main.clear()
+        Assert.False(lich.Enabled Or vampire.Enabled Or CObj(Member(main, "StoneForm")).Enabled)
     End Sub
 
     <Fact>
@@ -394,6 +405,7 @@ Public Class CharacterTests
         modal.Answer("Yes", "OK")
         main.importChar(pack)
         Assert.Equal({"Save As", "Export", "Import Character", "Done"}, modal.Seen)
+        Assert.Equal(main.question20.Split("|")(0) & " h12 pack.utePack?", modal.Said(2))
         Assert.True(File.Exists(CharFile("h12 Packed")) And File.Exists(item))
         Assert.Contains("h12 Packed", CType(Member(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
     End Sub

@@ -25,7 +25,7 @@ Public Class ToolWindowsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         modal.Stop()
         CommandLine()
-        For Each folder In {"Characters", "Items", "PlayerPets", "ExternalTools", "."}
+        For Each folder In {"Characters", "Items", "PlayerPets", "ExternalTools", "Pets", "Bestiary", "."}
             If Directory.Exists(Dir(folder)) Then
                 For Each f In Directory.GetFiles(Dir(folder), "*h13*")
                     File.Delete(f)
@@ -110,16 +110,23 @@ Public Class ToolWindowsTests
     Public Sub CleanerListsByKindAndDeletesTheChosenCharacterWithAvatarAndStablePets()
         Dim main As MainFrm = Started()
         Xml(Path.Combine(Dir("Items"), "Head_h13 Cap.uteItem"), "Item", "<Description>x</Description>")
+        Xml(Path.Combine(Dir("Items"), "Head_h13 Aegis.uteItem"), "Item", "<Description>x</Description>")
+        Xml(Path.Combine(Dir("Pets"), "h13 Wolf.utePet"), "Pet", "")
+        Xml(Path.Combine(Dir("Bestiary"), "h13 Imp.uteBeast"), "Beast", "")
         Xml(Path.Combine(Dir("Characters"), "h13 Bob.uteChar"), "Character", "<Avatar>h13 Bob.png</Avatar><Slot1>PlayerPet_h13 Rex.xml</Slot1>")
+        Xml(Path.Combine(Dir("Characters"), "h13 Al.uteChar"), "Character", "")
         File.WriteAllText(Path.Combine(Dir("Characters"), "h13 Bob.png"), "")
         Xml(Path.Combine(Dir("PlayerPets"), "PlayerPet_h13 Rex.xml"), "Pet", "")
         Click(main, "CleanerToolStripMenuItem")
         Dim cl As Cleaner = DefaultForm("Cleaner")
         Dim list As ListBox = Member(cl, "FileList")
+        ' Each list shows the file names alone, sorted.
         CType(Member(cl, "LangLayersList"), ComboBox).SelectedIndex = 0
-        Assert.Contains("h13 Cap", Names(list.Items))
+        Assert.Equal({"h13 Aegis", "h13 Cap"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
+        CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 1
+        Assert.Equal({"h13 Imp", "h13 Wolf"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 2
-        Assert.Contains("h13 Bob", Names(list.Items))
+        Assert.Equal({"h13 Al", "h13 Bob"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         ' Nothing chosen: nothing is asked or deleted.
         list.SelectedIndex = -1
         Click(cl, "Delete")
@@ -128,7 +135,7 @@ Public Class ToolWindowsTests
         modal.Answer("Yes")
         Click(cl, "Delete")
         Assert.Equal({"Delete"}, modal.Seen)
-        Assert.DoesNotContain("h13 Bob", Names(list.Items))
+        Assert.Equal({"h13 Al"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.uteChar")))
         Assert.False(File.Exists(Path.Combine(Dir("Characters"), "h13 Bob.png")))
         Assert.False(File.Exists(Path.Combine(Dir("PlayerPets"), "PlayerPet_h13 Rex.xml")))
@@ -202,6 +209,10 @@ Public Class ToolWindowsTests
         Assert.Equal("Description: A red cap", CType(Member(lib1, "lbldescription"), Label).Text)
         Assert.Equal("Stealable: " & main.yes, CType(Member(lib1, "lblstealableinfo"), Label).Text)
         Click(lib1, "PutInMyCollectionToolStripMenuItem")
+        ' A right click on the category opens the category's menu, whichever node is selected.
+        Cursor.Position = tree.PointToScreen(item.Parent.Bounds.Location + New Size(2, 2))
+        Raise(lib1, "TreeMenu_Opening", Nothing, New System.ComponentModel.CancelEventArgs())
+        Assert.True(CType(Member(lib1, "NewItemToolStripMenuItem"), ToolStripMenuItem).Enabled)
         lib1.Close()
 
         ' Opened again, the tree comes from the file; my collection can be shown alone or hidden.
@@ -237,7 +248,12 @@ Public Class ToolWindowsTests
         Click(main, "AdvancedSearch")
         Dim asm As AutoSuitMaker = DefaultForm("AutoSuitMaker")
         Assert.True(asm.Visible)
+        ' A property that takes a value opens its minimum; one that takes none, or none, closes it.
         Member(asm, "Mod1").Text = "Luck"
+        Assert.True(Member(asm, "ModVal1").Enabled)
+        Member(asm, "Mod2").Text = "Night Sight"
+        Assert.False(Member(asm, "ModVal2").Enabled)
+        Click(asm, "X2")
         Member(asm, "ModVal1").Text = "50"
         Member(asm, "FiR").Text = "10"
         Click(asm, "Search")
@@ -248,6 +264,7 @@ Public Class ToolWindowsTests
         Assert.Equal("100", cap.SubItems(1).Text)
         Click(asm, "X1")
         Assert.Equal({"", "0"}, {Member(asm, "Mod1").Text, Member(asm, "ModVal1").Text})
+        Assert.False(Member(asm, "ModVal1").Enabled)
         cap.Selected = True
         Click(asm, "Ok")
         Assert.Equal("h13 Cap", Member(main, "HeadItem").Text)
@@ -264,7 +281,9 @@ Public Class ToolWindowsTests
             Assert.Equal(Application.StartupPath & "/ExternalTools/h13 tool.xml", OpenedBy(Sub() tool.PerformClick()))
             Assert.Equal("http://www.uoherald.com", OpenedBy(Sub() Click(m, "UOHeraldToolStripMenuItem")))
             Assert.Equal("http://ultimaonline.jp/", OpenedBy(Sub() Click(m, "UOJapanToolStripMenuItem")))
-            Dim manual As String = OpenedBy(Sub() Raise(m, "MainFrm_HelpRequested", m, New HelpEventArgs(Point.Empty)))
+            ' F1 as the message loop hands it to the focused control.
+            Dim box As TextBox = Member(m, "CharName")
+            Dim manual As String = OpenedBy(Sub() box.PreProcessMessage(Message.Create(box.Handle, &H100, New IntPtr(Keys.F1), IntPtr.Zero)))
             Assert.Equal(Application.StartupPath & "/Manual.pdf", manual)
             Assert.True(File.Exists(Dir("Manual.pdf")))
         Finally
