@@ -420,4 +420,33 @@ Public Class CharacterTests
         Assert.Equal("100|100", Row(Skills(main), "Anatomy").SubItems(1).Text & "|" & Row(Skills(main), "Anatomy").SubItems(3).Text)
         Assert.Equal("700", CType(Member(main, "Skillcap"), ComboBox).Text)
     End Sub
+
+    <Fact>
+    Public Sub EnhancedClientDataLogGivesTheCharacterSkippingUnknownSkills()
+        ' The client's install folder in the registry, as the EC item import test has it, with the
+        ' character log the README describes; "Juggling" is no skill.
+        Dim install As String = Path.Combine(Path.GetTempPath(), "h12ec" & Guid.NewGuid.ToString("N"))
+        Dim log As String = Path.Combine(install, "Logs", "Data.log")
+        Directory.CreateDirectory(Path.GetDirectoryName(log))
+        File.WriteAllText(log, "[01/02/2011 10:11:12]h12 Eve (Atlantic)|Strength 125|Intelligence 25|Dexterity 110|Magery 110.5|Juggling 90|Anatomy 100" & vbCrLf)
+        Dim keyName As String = "SOFTWARE\" & If(IntPtr.Size = 8, "Wow6432Node\", "") & "Electronic Arts\EA Games\Ultima Online Enhanced"
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(keyName).SetValue("InstallDir", install)
+        Dim main As MainFrm = Started()
+        Try
+            main.PreLoad()
+            Raise(main, "MainFrm_Activated")
+            Assert.True(CType(Member(main, "ECImport"), Button).Enabled)
+            Click(main, "ECImport")
+            Assert.False(File.Exists(log))
+        Finally
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(keyName)
+            main.ECInstalled = False
+            Directory.Delete(install, True)
+        End Try
+        ' As the UOAssist import of the same figures.
+        Assert.Equal({"h12 Eve", "Atlantic"}, {Member(main, "CharName").Text, Member(main, "ShardList").Text})
+        Assert.Equal("120|25|110|255", String.Join("|", CObj(Member(main, "str")).Tag, CObj(Member(main, "int")).Tag, CObj(Member(main, "dex")).Tag, CType(Member(main, "StatCap"), ComboBox).Text))
+        Assert.Equal({"Anatomy 100 100", "Magery 110.5 115"}, Skills(main).Items.Cast(Of ListViewItem)().Select(Function(r) r.Text & " " & r.SubItems(1).Text & " " & r.SubItems(3).Text))
+        Assert.Equal("700", CType(Member(main, "Skillcap"), ComboBox).Text)
+    End Sub
 End Class

@@ -329,19 +329,11 @@ Partial Public Class MainFrm
         End If
     End Function
     Private Sub UOAImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UOAImport.Click
-        Dim intj As Boolean
         Dim UOAhWnd As IntPtr = Utility.FindWindow("UOASSIST-TP-MSG-WND", "UOASSIST-TP-MSG-WND")
-        Dim dj As Boolean
-        Dim strj As Boolean
-        Dim ZeroSix As Integer
-        Dim TwentyFour As Integer
-        Dim Thirty As Integer
-        Dim tStat As Integer
-        Dim totDif As Integer
         Dim hndwin As IntPtr
         Dim textLength As Int32
         Dim strBuilder As StringBuilder
-        Dim Val As String
+        Dim title As String = ""
 
         ' A zero reply is treated as no connection to the helper window.
         If SendMessage(UOAhWnd, ATTIVA, Me.Handle, 0) = 0 Then
@@ -360,25 +352,44 @@ Partial Public Class MainFrm
                 ' The extra character leaves room for the terminating null.
                 strBuilder = New StringBuilder("", textLength + 1)
                 GetWindowText(hndwin, strBuilder, strBuilder.Capacity)
-                CharName.Text = strBuilder.ToString()
-
-                Dim realm As String = ""
-                Dim indx As Integer
-
-                CharName.Text = CharName.Text.Replace("Ultima Online - ", "").Trim
-                ' Expects the title to end with the realm in parentheses. "Prefix - Bob (Realm)"
-                ' gives realm "Realm" and name "Bob".
-                realm = CharName.Text.Split("(")(1).Replace(")", "").Trim
-                CharName.Text = CharName.Text.Replace(realm, "").Replace(")", "").Replace("(", "").Trim
-                indx = ShardList.Items.IndexOf(realm)
-                ShardList.SelectedIndex = indx
-                ShardList.Text = CStr(ShardList.Items(indx))
+                title = strBuilder.ToString()
             End If
         End If
 
-        ZeroSix = GetLowWord(SendMessage(UOAhWnd, GetStat, 0, 0))
-        TwentyFour = GetLowWord(SendMessage(UOAhWnd, GetStat, 2, 0))
-        Thirty = GetLowWord(SendMessage(UOAhWnd, GetStat, 1, 0))
+        '1 -> struct number
+        ImportCharacter(title, GetLowWord(SendMessage(UOAhWnd, GetStat, 0, 0)), GetLowWord(SendMessage(UOAhWnd, GetStat, 1, 0)), GetLowWord(SendMessage(UOAhWnd, GetStat, 2, 0)),
+                        Function(i, name) SendMessage(UOAhWnd, GetSkill, i, 1))
+    End Sub
+
+    ''' <summary>
+    ''' Fills the character from an import (UOAssist, or the Enhanced Client's Data.log): the title
+    ''' "Name (Shard)", maybe after "Ultima Online - " (empty leaves name and shard); strength,
+    ''' intelligence and dexterity; skillValue gives skill i of Skills.ute (named name) in tenths,
+    ''' 0 leaving it out.
+    ''' </summary>
+    Private Sub ImportCharacter(ByVal title As String, ByVal ZeroSix As Integer, ByVal Thirty As Integer, ByVal TwentyFour As Integer, ByVal skillValue As Func(Of Integer, String, Integer))
+        Dim intj As Boolean
+        Dim dj As Boolean
+        Dim strj As Boolean
+        Dim tStat As Integer
+        Dim totDif As Integer
+        Dim Val As String
+
+        If title <> "" Then
+            CharName.Text = title
+
+            Dim realm As String = ""
+            Dim indx As Integer
+
+            CharName.Text = CharName.Text.Replace("Ultima Online - ", "").Trim
+            ' Expects the title to end with the realm in parentheses. "Prefix - Bob (Realm)"
+            ' gives realm "Realm" and name "Bob".
+            realm = CharName.Text.Split("(")(1).Replace(")", "").Trim
+            CharName.Text = CharName.Text.Replace(realm, "").Replace(")", "").Replace("(", "").Trim
+            indx = ShardList.Items.IndexOf(realm)
+            ShardList.SelectedIndex = indx
+            ShardList.Text = CStr(ShardList.Items(indx))
+        End If
 
         ' tStat is the highest of the three values. On a tie, more than one flag below is set.
         tStat = Math.Max(ZeroSix, Thirty)
@@ -435,7 +446,7 @@ Partial Public Class MainFrm
         Dim tG As New ComboBox
         Dim f As Integer = FreeFile()
 
-        ' One skill name per line. The line order is the index sent with GetSkill.
+        ' One skill name per line. The line order is the index given to skillValue.
         FileOpen(f, Path.Combine(Application.StartupPath, "Skills.ute"), OpenMode.Input)
 
         While Not EOF(f)
@@ -450,8 +461,7 @@ Partial Public Class MainFrm
 
         For i = 0 To tG.Items.Count - 1 Step 1
 
-            '1 -> struct number
-            Dim couvalue As Integer = SendMessage(UOAhWnd, GetSkill, i, 1)
+            Dim couvalue As Integer = skillValue(i, tG.Items.Item(i).ToString)
 
             If couvalue > 0 Then
                 Dim appo As Single
@@ -496,6 +506,26 @@ Partial Public Class MainFrm
 
         sommatutto(-1, -1, "0", False, -1)
 
+    End Sub
+
+    Private Sub ECImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ECImport.Click
+        ' LockImport enables the button while the client is installed, even with no log yet.
+        Dim log As String = WoWindow()
+        If File.Exists(log) = False Then Exit Sub
+        ' The log's first line, as the client writes Item.log: a 21-character time stamp, then
+        ' "Name (Shard)|Strength 100|Intelligence 25|Dexterity 100|Magery 100.5|..." (one
+        ' "<skill> <value>" field per skill; a name that is no skill in Skills.ute is not read).
+        Dim R As New StreamReader(log)
+        Dim fields() As String = R.ReadLine().Substring(21).Split("|"c)
+        R.Close()
+        ' The log is deleted, so a log can be imported only once.
+        File.Delete(log)
+        Dim values As New Dictionary(Of String, Double)
+        For c As Integer = 1 To fields.Length - 1
+            values(Trim(fields(c).Substring(0, InStrRev(fields(c), " ")))) = Val(Mid(fields(c), InStrRev(fields(c), " ") + 1))
+        Next
+        Dim value = Function(name As String) If(values.ContainsKey(name), values(name), 0)
+        ImportCharacter(fields(0), CInt(value("Strength")), CInt(value("Intelligence")), CInt(value("Dexterity")), Function(i, name) CInt(value(name) * 10))
     End Sub
 
 End Class

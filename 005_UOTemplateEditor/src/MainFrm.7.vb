@@ -199,8 +199,11 @@ Partial Public Class MainFrm
         Next
     End Sub
 
-    Private Sub MainFrm_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
-        Dim WoWindow As String = ""
+    ''' <summary>
+    ''' The Enhanced Client's Logs\Data.log under the install folder the registry gives.
+    ''' </summary>
+    Private Function WoWindow() As String
+        WoWindow = ""
         Dim ToInstallDir As String = ""
         ' The pointer size in bytes times 8 gives the bitness of this process. A 64-bit process
         ' reads the 32-bit registry view under Wow6432Node.
@@ -225,6 +228,9 @@ Partial Public Class MainFrm
         Catch ex As Exception
 
         End Try
+    End Function
+
+    Private Sub MainFrm_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         ' ECImport changes only while UOAImport is enabled. Otherwise it keeps its current state.
         If UOAImport.Enabled Then ECImport.Enabled = File.Exists(WoWindow)
         ' Keeps the loadfile window in front each time the main form is activated.
