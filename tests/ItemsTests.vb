@@ -461,6 +461,15 @@ Public Class ItemsTests
         main.LoadItem(Member(main, "ShoesItem"), "Shoes_h11 Boots.uteItem", True)
         Assert.Equal("h11 Set", sets.Items(0).Text)
         Assert.Equal({"65", "4"}, {Total(main, "Luck"), Total(main, "Hit Point Increase")})
+        ' Selecting the set shows its own properties (the Per Piece ones went to the pieces) on
+        ' the Equipment tab; no selection hides them.
+        CType(Member(main, "TabControl1"), TabControl).SelectedTab = Member(main, "Equipment")
+        Dim panel As Panel = Member(main, "SetPropsPanel")
+        sets.Items(0).Selected = True
+        Assert.True(panel.Visible And CType(Member(main, "Equipment"), TabPage).ClientRectangle.Contains(panel.Bounds))
+        Assert.Equal({"h11 Set", "Luck 20"}, {Member(main, "SetName").Text, String.Join(" ", CType(Member(main, "SetPropertyList"), ListView).Items.Cast(Of ListViewItem)().Select(Function(r) r.Text & " " & r.SubItems(1).Text))})
+        sets.SelectedItems.Clear()
+        Assert.False(panel.Visible)
         main.RemoveItem(Member(main, "ShoesItem"))
         Assert.Equal(0, sets.Items.Count)
         Assert.Equal({"40", "0"}, {Total(main, "Luck"), Total(main, "Hit Point Increase")})

@@ -409,6 +409,21 @@ Partial Public Class MainFrm
         ' Puts the list back at its default spot. The next hover moves it under the picture again.
         PropertyList.Location = New Point(0, 35)
     End Sub
+    Private Sub Sets_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sets.SelectedIndexChanged
+        ' The selected set's own properties (LoadSet keeps them in its row's Tag), shown as
+        ' Item_MouseEnter shows an item's; no selection hides them.
+        If Sets.SelectedItems.Count = 0 Then SetPropsPanel.Hide() : Exit Sub
+        SetName.Text = Sets.SelectedItems(0).Text
+        SetPropertyList.Items.Clear()
+        For Each prop As ListViewItem In CType(Sets.SelectedItems(0).Tag, ListView).Items
+            ' A new row with the same texts (Mono's Clone puts the values in the wrong rows).
+            Dim item1 As ListViewItem = SetPropertyList.Items.Add(New ListViewItem(prop.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text).ToArray()))
+            item1.ForeColor = ColorizeItem(prop.Text)
+            item1.BackColor = SetPropsPanel.BackColor
+            item1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point)
+        Next
+        SetPropsPanel.Show()
+    End Sub
 
     Private Sub LoadCharacterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadCharacterToolStripMenuItem.Click
         If changed = True Then ''< ===== ask to save the current char if changed is true

@@ -957,9 +957,9 @@ Partial Class MainFrm
         Me.SetPropsPanel.Controls.Add(Me.SetName)
         Me.SetPropsPanel.Controls.Add(Me.SetPropertyList)
         Me.SetPropsPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.SetPropsPanel.Location = New System.Drawing.Point(420, 300)
+        Me.SetPropsPanel.Location = New System.Drawing.Point(440, 412)
         Me.SetPropsPanel.Name = "SetPropsPanel"
-        Me.SetPropsPanel.Size = New System.Drawing.Size(262, 250)
+        Me.SetPropsPanel.Size = New System.Drawing.Size(262, 200)
         Me.SetPropsPanel.Visible = False
         '
         'SetName
@@ -975,7 +975,7 @@ Partial Class MainFrm
         Me.SetPropertyList.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
         Me.SetPropertyList.Location = New System.Drawing.Point(0, 25)
         Me.SetPropertyList.Name = "SetPropertyList"
-        Me.SetPropertyList.Size = New System.Drawing.Size(260, 220)
+        Me.SetPropertyList.Size = New System.Drawing.Size(260, 170)
         Me.SetPropertyList.UseCompatibleStateImageBehavior = False
         Me.SetPropertyList.View = System.Windows.Forms.View.Details
         '
