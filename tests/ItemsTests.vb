@@ -303,6 +303,20 @@ Public Class ItemsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub MaterialBonusReferenceShowsTheShippedTable()
+        Started()
+        Dim im As New Item_Maker
+        im.Show()
+        modal.Answer("OK")
+        Click(im, "MaterialsBonusReferenceToolStripMenuItem")
+        ' One line per material of MaterialBonus.xml, under the menu item's text.
+        Assert.Equal({CType(Member(im, "MaterialsBonusReferenceToolStripMenuItem"), ToolStripMenuItem).Text}, modal.Seen)
+        Assert.Equal(9, modal.Texts(0).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Length)
+        Assert.Contains("Dull Copper: Armor: Physical Resist +6" & vbCrLf, modal.Texts(0))
+        im.Close()
+    End Sub
+
     ' Items as the Item Maker saves them: a cap with a picture, a two-handed axe needing 80
     ' strength, a buckler and an elves' ring.
     Private Shared Sub WriteItems()

@@ -40,10 +40,11 @@ Friend Module Reflected
 End Module
 
 ' Answers, in turn, each modal window that opens (message box, file dialog) with the given button,
-' as the user would, and notes its caption in Seen; an answer starting with "/" is a path typed into
-' a file dialog. One that never offers the button is closed after a few seconds.
+' as the user would, and notes its caption in Seen (a message box's text in Texts); an answer starting
+' with "/" is a path typed into a file dialog. One that never offers the button is closed after a few seconds.
 Friend Class ModalAnswers
     Friend ReadOnly Seen As New List(Of String)
+    Friend ReadOnly Texts As New List(Of String)
     Private presser As Timer
 
     Friend Sub Answer(ByVal ParamArray answers As String())
@@ -63,6 +64,7 @@ Friend Class ModalAnswers
                                          If b Is Nothing And ticks > 50 Then Seen.Add("?" & f.Text) : f.Close() : Return
                                          If b Is Nothing Then Continue For
                                          Seen.Add(f.Text)
+                                         Texts.Add(CStr(f.GetType().GetField("msgbox_text", Flags)?.GetValue(f)))
                                          queue.Dequeue()
                                          If queue.Count = 0 Then presser.Stop()
                                          b.PerformClick()

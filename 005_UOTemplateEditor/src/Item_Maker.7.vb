@@ -171,6 +171,17 @@ Partial Public Class Item_Maker
         WeaponLibrary.Show()
     End Sub
 
+    Private Sub MaterialsBonusReferenceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaterialsBonusReferenceToolStripMenuItem.Click
+        ' MaterialBonus.xml holds one element per crafting material (spaces as "_"), its bonuses as text.
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Path.Combine(Application.StartupPath, "MaterialBonus.xml"))
+        Dim text As String = ""
+        For Each material As Xml.XmlNode In doc.DocumentElement.ChildNodes
+            text &= material.Name.Replace("_", " ") & ": " & material.InnerText & vbCrLf
+        Next
+        MsgBox(text, MsgBoxStyle.Information, MaterialsBonusReferenceToolStripMenuItem.Text)
+    End Sub
+
     Private Sub ECItemImportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ECItemImportToolStripMenuItem.Click
         ' The client's last item is the one line of Logs\Item.log under its install folder, found
         ' through the same keys as Activated.
