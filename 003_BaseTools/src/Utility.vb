@@ -10,7 +10,11 @@ Public Class Utility
     End Function
 
     <DllImport("user32.dll", EntryPoint:="SetWindowPos", SetLastError:=True)>
+    Private Shared Function SetWindowPosNative(ByVal hWnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal uFlags As UInt32) As Boolean
+    End Function
+
     Public Shared Function SetWindowPos(ByVal hWnd As Long, ByVal hWndInsertAfter As Long, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal uFlags As UInt32) As Boolean
+        Return SetWindowPosNative(New IntPtr(hWnd), New IntPtr(hWndInsertAfter), X, Y, cx, cy, uFlags)
     End Function
 
     Public Enum WindowPos

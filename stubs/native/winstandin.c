@@ -57,7 +57,7 @@ int LogonUser(const char *user, const char *domain, const char *password, int ty
     return 0;
 }
 
-int SetWindowPos(int64_t wnd, int64_t after, int x, int y, int cx, int cy, unsigned int flags)
+int SetWindowPos(intptr_t wnd, intptr_t after, int x, int y, int cx, int cy, unsigned int flags)
 {
     return 1;
 }
