@@ -50,6 +50,7 @@ Public Class XMLOP
                 _listElements.Add(el)
             End If
         End While
+        reader.Close()
         Return _listElements
     End Function
     Public Shared Function ReadAttribute(ByVal file As String, ByVal elementName As String, ByVal attr As String) As String
@@ -84,6 +85,7 @@ Public Class XMLOP
         If IsNumeric(elementName.Chars(0)) Then
             elementName = "_" & elementName
         End If
+        elementName = elementName.Replace(" ", "_")
         Dim xmldoc As New XmlDocument
         xmldoc.XmlResolver = Nothing
         xmldoc.Load(file)
@@ -104,6 +106,8 @@ Public Class XMLOP
         Dim xmldoc As New XmlDocument
         xmldoc.XmlResolver = Nothing
         xmldoc.Load(file)
+        If IsNumeric(elementName.Chars(0)) Then elementName = "_" & elementName
+        elementName = elementName.Replace(" ", "_")
         If xmldoc.ChildNodes.Item(1) Is Nothing Then Exit Sub
         Dim xmlnode As XmlNode
         Dim path As String = "/" & xmldoc.ChildNodes.Item(1).Name & "/" & elementName
