@@ -56,17 +56,19 @@ Public Class Editbox
 
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
+        Try
 
         Dim oQuery As String = System.Web.HttpUtility.UrlEncode(Me.TextBox1.Text, System.Text.Encoding.UTF8)
         Dim aURL As String = My.Settings.TranslateService & "?v=1.0&q=" & oQuery & "&langpair=" & TranslatorTool.loadedlang.Text & "|" & TranslatorTool.ComboBox2.Text
         Dim oWReq As System.Net.WebRequest = System.Net.WebRequest.Create(aURL)
-        Dim oWResp As System.Net.WebResponse = oWReq.GetResponse
+        Using oWResp As System.Net.WebResponse = oWReq.GetResponse
 
-        Dim oSR As New System.IO.StreamReader(oWResp.GetResponseStream)
+        Using oSR As New System.IO.StreamReader(oWResp.GetResponseStream)
         ' Each assignment to TextBox1 fires TextChanged, so a fetched translation counts as an
         ' unsaved change.
         Me.TextBox1.Text = oSR.ReadToEnd()
-        oWResp.Close()
+        End Using
+        End Using
         Dim oTmp As Object = TextBox1.Text.Split("{")
         ' Index 2 is the text after the second "{", e.g. {"responseData":
         ' {"translatedText":"Hola"}} gives the translatedText part; fewer than two "{" throws
@@ -82,7 +84,9 @@ Public Class Editbox
         Me.TextBox1.Text = Me.TextBox1.Text.Replace("\u003e", ">") 'odd right-bracket thing
         Me.TextBox1.Text = Me.TextBox1.Text.Replace("\u0026quot;", """") 'odd quotes thing
 
+        Finally
         Me.Cursor = Cursors.Arrow
         Me.Enabled = True
+        End Try
     End Sub
 End Class
