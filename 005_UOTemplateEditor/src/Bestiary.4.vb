@@ -11,7 +11,7 @@ Partial Public Class Bestiary
 
         ' Skip the reload when the focused item already holds this file and the Name cell already
         ' shows its text.
-        If (FileList.FocusedItem IsNot Nothing AndAlso (FileList.FocusedItem.Tag = FileName And DataView.Items("Name").Text = FileList.FocusedItem.Text)) Then
+        If (FileList.FocusedItem IsNot Nothing AndAlso (FileList.FocusedItem.Tag = FileName And DataView.Items("Name").SubItems(2).Text = FileList.FocusedItem.Text)) Then
             Return
         End If
         ' If the user keeps the unsaved changes, the previous selection comes back. A value of
@@ -29,6 +29,7 @@ Partial Public Class Bestiary
         ' This is set before clear() and before any selection changes, so events raised by those
         ' steps see a load in progress.
         isloading = True
+        Try
         Dim slayer As String
         Dim elements As String
         Dim j, k As Integer, l As Image
@@ -59,7 +60,7 @@ Partial Public Class Bestiary
             ' The file is read into memory and closed straight away, so it is not held open.
             ' Image.FromStream needs its stream for as long as the image lives, so ms is left
             ' open.
-            fs = New FileStream(Application.StartupPath & "\Bestiary\Images\" & XMLOP.ReadElement(FileName, "ImagePath"), FileMode.Open)
+            fs = New FileStream(Application.StartupPath & "\Bestiary\Images\" & XMLOP.ReadElement(FileName, "ImagePath"), FileMode.Open, FileAccess.Read)
             br = New BinaryReader(fs)
             ms = New MemoryStream(br.ReadBytes(CInt(fs.Length)))
             fs.Close()
@@ -206,7 +207,10 @@ Partial Public Class Bestiary
         isloading = False
         calcSuccessBD(-1.0F, "")
         calcSuccessTM("", "")
-        wait(True)
+        Finally
+            isloading = False
+            wait(True)
+        End Try
     End Sub
 
 End Class
