@@ -161,6 +161,7 @@ Partial Public Class Bestiary
         If exists = False Then
             FileList.Items.Add(list)
             ' This re-sorts the list by the first column after the add.
+            If m_SortingColumn IsNot Nothing Then m_SortingColumn.Text = m_SortingColumn.Text.Replace(" ▼", "")
             FileList_ColumnClick(FileList, New ColumnClickEventArgs(0))
             ' This uses the same inverted Bardable value that was written to the file.
             If IIf(trueyesNo.Items(yesnocombo.Items.IndexOf(DataView.Items("Bardable").SubItems(2).Text)) = "yes", "no", "yes") = "yes" Then

@@ -251,6 +251,7 @@ Partial Public Class Bestiary
         End If
         If sort = True Then
             ' Reuses the column-click handler to sort by the first column.
+            If m_SortingColumn IsNot Nothing Then m_SortingColumn.Text = m_SortingColumn.Text.Replace(" ▼", "")
             FileList_ColumnClick(FileList, New ColumnClickEventArgs(0))
             FileList.Columns(0).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
         End If

@@ -144,7 +144,7 @@ Partial Public Class Bestiary
             ' used.
             Dim newpath As New FileStream( _
             Application.StartupPath & "\Bestiary\Images\" & XMLOP.ReadElement _
-            (ofdimg.FileName, "ImagePath"), FileMode.Open)
+            (ofdimg.FileName, "ImagePath"), FileMode.Open, FileAccess.Read)
             Dim reader As New BinaryReader(newpath)
             Dim mstream As New System.IO.MemoryStream( _
                 reader.ReadBytes(newpath.Length))
@@ -203,6 +203,7 @@ Partial Public Class Bestiary
 #Region "Double Click"
 
     Private Sub DataView_SubItemEndEditing(ByVal sender As Object, ByVal e As ListViewEx.SubItemEndEditingEventArgs) Handles DataView.SubItemEndEditing
+        Dim wasChanged As Boolean = changed
         changed = True
 
         If e.Item.Name = "BardingDifficulty" Then
@@ -219,7 +220,8 @@ Partial Public Class Bestiary
         ElseIf e.Item.Name = "ProvokeWith" Then
 
 
-            changed = False
+            ' The creature to provoke with is not saved, so it leaves the unsaved state as it was.
+            changed = wasChanged
             ' With no creature named, there is no second barding difficulty to look up.
             If e.DisplayText = "" Then Exit Sub
             ' Look in the Pets folder first and fall back to the Bestiary folder. The value found
@@ -380,6 +382,7 @@ Partial Public Class Bestiary
                 FileList.Items.Add(fl.Clone)
         Next
         ' Sorts the filtered list again by the first column.
+        If m_SortingColumn IsNot Nothing Then m_SortingColumn.Text = m_SortingColumn.Text.Replace(" ▼", "")
         If FileList.Items.Count > 0 Then FileList_ColumnClick(FileList, _
         New ColumnClickEventArgs(0))
 
@@ -412,7 +415,10 @@ Partial Public Class Bestiary
             End If
         End If
 
+        ' The " ▼" mark moves to the clicked column while it is sorted ascending.
+        If m_SortingColumn IsNot Nothing Then m_SortingColumn.Text = m_SortingColumn.Text.Replace(" ▼", "")
         m_SortingColumn = ClickedCol
+        If Order = SortOrder.Ascending Then m_SortingColumn.Text &= " ▼"
 
 
         myListView.ListViewItemSorter = CType(New ListViewComparer(e.Column, Order), ListViewComparer)
