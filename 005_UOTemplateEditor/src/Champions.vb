@@ -164,6 +164,7 @@ Public Class Champions
             Exit Sub
         End If
         Dim found As Boolean = False
+        Dim created As Boolean = False
         Dim bes As Bestiary = Nothing
         For Each frm As Form In My.Application.OpenForms
             If TypeOf (frm) Is Bestiary Then
@@ -173,6 +174,7 @@ Public Class Champions
         Next
         If bes Is Nothing Then
             bes = New Bestiary
+            created = True
             bes.Show()
         End If
         ' Matches by the displayed text of the Bestiary file list.
@@ -188,13 +190,15 @@ Public Class Champions
         If found Then
             bes.Show()
             bes.Focus()
-        Else
+        ElseIf created Then
             bes.Close()
         End If
     End Sub
     Private Sub lst1st_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstChamps.MouseUp, lst1st.MouseUp, lst2nd.MouseUp, lst3rd.MouseUp, lst4th.MouseUp, lstchampions.MouseUp, lstTitles.MouseUp
         ' Rows can only be added while editing is enabled.
         If Not BeastEdit Then Exit Sub
+        ' The list of tables takes no rows.
+        If sender Is lstChamps Then Exit Sub
         Dim lst As ListView = CType(sender, ListView)
         Dim lstItem As ListViewItem = lst.GetItemAt(e.Location.X, e.Location.Y)
         If lstItem Is Nothing Then
@@ -361,7 +365,9 @@ Public Class Champions
             ' Reload so a newly named table appears in the list.
             loadList()
             Return True
-        Catch
+        Catch ex As Exception
+            wait(True)
+            MsgBox(ex.Message)
             Return False
         End Try
     End Function
