@@ -4,7 +4,11 @@ Public Class Cleaner
         MainFrm.applyLanguage(Me)
         'set the which file you want to see program icon
         Dim img As Bitmap = MainFrm.CleanerToolStripMenuItem.Image
-        Me.Icon = Icon.FromHandle(img.GetHicon)
+        Dim hIcon As IntPtr = img.GetHicon
+        Using tmpIcon As Icon = Icon.FromHandle(hIcon)
+            Me.Icon = CType(tmpIcon.Clone(), Icon)
+        End Using
+        MainFrm.DestroyIcon(hIcon)
         Me.LangLayersList.Items.Clear()
         For I = 0 To MainFrm.langLayers.Count - 1
             LangLayersList.Items.Add(MainFrm.langLayers(I).ToString)
@@ -66,13 +70,13 @@ Public Class Cleaner
             If FileList.Items(i).ToString.Contains("\") Then
                 FileList.Items(i) = FileList.Items(i).ToString.Split("\"c, "/"c)(FileList.Items(i).ToString.Split("\"c, "/"c).Length - 1)
                 If FileList.Items(i).ToString.Split("_").Length > 1 Then
-                    If CleanType.Text = "Character" Then
+                    If CleanType.Text <> "Item" Then
                         FileList.Items(i) = FileList.Items(i)
                     Else
-                        FileList.Items(i) = FileList.Items(i).ToString.Split("_")(1)
+                        FileList.Items(i) = FileList.Items(i).ToString.Substring(FileList.Items(i).ToString.IndexOf("_") + 1)
                     End If
                 End If
-                FileList.Items(i) = FileList.Items(i).ToString.Split(".")(0)
+                FileList.Items(i) = IO.Path.GetFileNameWithoutExtension(FileList.Items(i).ToString)
             End If
         Next
         FileList.Sorted = True
@@ -90,9 +94,9 @@ Public Class Cleaner
             If FileList.Items(i).ToString.Contains("\") Then
                 FileList.Items(i) = FileList.Items(i).ToString.Split("\"c, "/"c)(FileList.Items(i).ToString.Split("\"c, "/"c).Length - 1)
                 If FileList.Items(i).ToString.Split("_").Length > 1 Then
-                    FileList.Items(i) = FileList.Items(i).ToString.Split("_")(1)
+                    FileList.Items(i) = FileList.Items(i).ToString.Substring(FileList.Items(i).ToString.IndexOf("_") + 1)
                 End If
-                FileList.Items(i) = FileList.Items(i).ToString.Split(".")(0)
+                FileList.Items(i) = IO.Path.GetFileNameWithoutExtension(FileList.Items(i).ToString)
             End If
         Next
         FileList.Sorted = True
@@ -115,6 +119,7 @@ Public Class Cleaner
                 Return
         End Select
         Me.Cursor = Cursors.WaitCursor
+        Try
         Select Case CleanType.Text
             Case "Item"
                 ' This rebuilds the file name from the layer prefix and the bare list entry, so
@@ -149,6 +154,9 @@ Public Class Cleaner
         IO.File.Delete(Item)
         ' A template may have no image, or its image may already be gone.
         If IO.File.Exists(Gump) Then IO.File.Delete(Gump)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         FileList.Items.Clear()
         Dim k As Integer
         Select Case CleanType.Text
@@ -165,13 +173,13 @@ Public Class Cleaner
             If FileList.Items(k).ToString.Contains("\") Then
                 FileList.Items(k) = FileList.Items(k).ToString.Split("\"c, "/"c)(FileList.Items(k).ToString.Split("\"c, "/"c).Length - 1)
                 If FileList.Items(k).ToString.Split("_").Length > 1 Then
-                    If CleanType.Text = "Character" Then
+                    If CleanType.Text <> "Item" Then
                         FileList.Items(k) = FileList.Items(k)
                     Else
-                        FileList.Items(k) = FileList.Items(k).ToString.Split("_")(1)
+                        FileList.Items(k) = FileList.Items(k).ToString.Substring(FileList.Items(k).ToString.IndexOf("_") + 1)
                     End If
                 End If
-                FileList.Items(k) = FileList.Items(k).ToString.Split(".")(0)
+                FileList.Items(k) = IO.Path.GetFileNameWithoutExtension(FileList.Items(k).ToString)
             End If
         Next
         FileList.Sorted = True
