@@ -32,6 +32,7 @@ Partial Public Class Item_Maker
                 If regKey Is Nothing Then regKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Electronic Arts\EA Games\Ultima Online Enhanced")
                 logFileItem = IO.Path.Combine(regKey.GetValue("InstallDir").ToString,"Logs") + "\Item.log"
                 logFileItemList = IO.Path.Combine(regKey.GetValue("InstallDir").ToString,"Logs") + "\ItemList.log"
+                regKey.Close()
             ElseIf OSBit = 64 Then
                 ' A 64-bit process reads the Wow6432Node branch, where 32-bit installers store
                 ' their keys.
@@ -39,6 +40,7 @@ Partial Public Class Item_Maker
                 If regKey Is Nothing Then regKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Electronic Arts\EA Games\Ultima Online Enhanced")
                 logFileItem = IO.Path.Combine(regKey.GetValue("InstallDir").ToString,"Logs") + "\Item.log"
                 logFileItemList = IO.Path.Combine(regKey.GetValue("InstallDir").ToString,"Logs") + "\ItemList.log"
+                regKey.Close()
             End If
             ' The parent import item is enabled when either log exists; each sub-item needs its
             ' own log.
@@ -83,7 +85,9 @@ Partial Public Class Item_Maker
     Private Sub Item_Maker_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MainFrm.applyLanguage(Me)
         Dim b As System.Drawing.Bitmap = MainFrm.ItemMakerToolStripMenuItem.Image
-        Me.Icon = Icon.FromHandle(b.GetHicon)
+        Dim hIcon As IntPtr = b.GetHicon
+        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        MainFrm.DestroyIcon(hIcon)
 
         ' Keeps the form inside the screen's working area.
         If hg > My.Computer.Screen.WorkingArea.Height Then hg = My.Computer.Screen.WorkingArea.Height
