@@ -199,7 +199,7 @@ Step4:
                 End If
 
                 loadModList()
-                PropertyList.Items(i).SubItems(2).Text = cappedAt
+                If PropertyList.Items(i).SubItems.Count > 2 Then PropertyList.Items(i).SubItems(2).Text = cappedAt
             End If
 
             'speed weight even though it shouldnt exist in blue books
@@ -216,13 +216,13 @@ Step4:
                 Dim SSI As Integer = 0
                 For j = 0 To PropertyList.Items.Count - 1
                     If PropertyList.Items(j).Text.Replace("_", " ") = MainFrm.SSI Then
-                        If j = i Then
+                        If j = item And value <> -1 Then
                             ' If the SSI row is the one being edited, its pending value is used
                             ' instead of the list text.
                             SSI = value
                             Exit For
                         Else
-                            SSI = CInt(PropertyList.Items(j).SubItems(1).Text)
+                            SSI = CInt(Val(PropertyList.Items(j).SubItems(1).Text))
                             Exit For
                         End If
                     End If
@@ -263,7 +263,7 @@ Step4:
                 weightPerPoint *= 100
                 ' Weight is value/cap times weight*100. For example, 10/20*110 = 55. CInt rounds
                 ' the running total at each row.
-                loss = CInt(loss + ((value2 / cappedAt) * weightPerPoint))
+                If cappedAt <> 0 Then loss = CInt(loss + ((value2 / cappedAt) * weightPerPoint))
 
             End If
 
