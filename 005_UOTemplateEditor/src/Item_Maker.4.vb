@@ -78,7 +78,10 @@ Partial Public Class Item_Maker
                 For Each creatureForm As Form In My.Application.OpenForms
                     If TypeOf creatureForm Is collectorlibrary Then
                         Dim castform As collectorlibrary = creatureForm
-                        castform.creatureImage.Image.Dispose()
+                        If castform.creatureImage.Image IsNot Nothing Then
+                            castform.creatureImage.Image.Dispose()
+                            castform.creatureImage.Image = Nothing
+                        End If
                     End If
                 Next
                 Try
@@ -148,7 +151,7 @@ Partial Public Class Item_Maker
     Private Sub LoadItemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadItemToolStripMenuItem.Click
         If Not saved Then
             If Not ItemName.Text = "" Or PropertyList.Items.Count > 0 Then
-                Dim q As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), 3, MainFrm.question4.Split("|")(0))
+                Dim q As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), 3, MainFrm.question4.Split("|")(1))
                 If q = MsgBoxResult.Yes Then
                     ' The open is dropped if the save fails its checks or is cancelled.
                     If Save() = False Then Exit Sub
