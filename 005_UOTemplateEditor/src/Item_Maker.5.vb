@@ -62,7 +62,7 @@ Partial Public Class Item_Maker
                 End If
             Next
             cmbWeaponsType.SelectedIndex = cmbWeaponsType.Items.IndexOf(FullWeaponName.Trim)
-        ElseIf (Line.Contains("Helm") Or Line.Contains("Hat|") Or Line.Contains("Skullcap") Or Line.Contains("Mask") Or Line.Contains(" Cap") Or Line.Contains("Jingasa") Or Line.Contains("Glasses") Or Line.Contains("Kasa") Or Line.Contains("Hood")) Then
+        ElseIf (Line.Contains("Helm") Or Line.Contains("Hat|") Or Line.Contains("Skullcap") Or Line.Contains("Mask") Or Line.Contains(" Cap") Or Line.Contains("Jingasa") Or Line.Contains("Glasses") Or Line.Contains("Kasa") Or (Line.Contains("Hood") And Not Line.Contains("Hooded"))) Then
             Layers.SelectedIndex = Layers.Items.IndexOf("Head")
         ElseIf (Line.Contains("Gorget") Or Line.Contains("Collar") Or Line.Contains("Necklace") Or Line.Contains("Pendant")) Then
             Layers.SelectedIndex = Layers.Items.IndexOf("Neck")
@@ -72,7 +72,7 @@ Partial Public Class Item_Maker
             Layers.SelectedIndex = Layers.Items.IndexOf("Armor")
         ElseIf (Line.Contains("Arms") Or Line.Contains("Pauldron") Or Line.Contains("Sleeves") Or Line.Contains("Hiro Sode")) Then
             Layers.SelectedIndex = Layers.Items.IndexOf("Arms")
-        ElseIf (Line.Contains("Leggings") Or Line.Contains("Haidate") Or Line.Contains("Suneate") Or Line.Contains("Legs") Or Line.Contains("Tonlet") Or Line.Contains("Pants") Or Line.Contains("Skirt") Or Line.Contains("Shorts")) Then
+        ElseIf (Line.Contains("Leggings") Or Line.Contains("Haidate") Or Line.Contains("Suneate") Or Line.Contains("Legs") Or Line.Contains("Tonlet") Or Line.Contains("Pants") Or Line.Contains("Shorts")) Then
             Layers.SelectedIndex = Layers.Items.IndexOf("Pants")
         ElseIf (Line.Contains("Skirt") Or Line.Contains("Kilt")) Then
             Layers.SelectedIndex = Layers.Items.IndexOf("Skirt")
