@@ -264,12 +264,12 @@ Partial Public Class MainFrm
 
         ' Column 0 is reached here only from BeforeLabelEdit because of the guard above.
         If e.SubItem = 0 Then
-            SkillListView.StartEditing(SkillList, e.Item, e.SubItem)
             ' The combo must contain the row's current skill name or it cannot show it. The
             ' Contains check keeps repeated edits from adding duplicates.
             If Not SkillList.Items.Contains(e.Item.Text) Then
                 SkillList.Items.Add(e.Item.Text)
             End If
+            SkillListView.StartEditing(SkillList, e.Item, e.SubItem)
         ElseIf e.SubItem = 1 Then ' << value
             ' Column 1 holds the skill value and is edited as free text.
             SkillListView.StartEditing(TextBox1, e.Item, e.SubItem)
