@@ -30,6 +30,7 @@ Partial Public Class MainFrm
         Dim tempr As Integer
 
         If Not radio.Checked Then Exit Sub 'prevent radiocheckchanged to be fired twice
+        If myrace Is radio Then Exit Sub
         ' This is read before myrace is overwritten below. It is the only way the gargoyle HCI and
         ' MR bonuses get undone when leaving gargoyle.
         If myrace Is gargoyle Then
@@ -37,7 +38,7 @@ Partial Public Class MainFrm
         End If
         ' The prompt appears only when switching from a different race while the form is enabled.
         ' If the answer is No, re-checking the old radio runs this handler again. That second run
-        ' skips the prompt because myrace already equals that radio.
+        ' exits at once because myrace already equals that radio.
         If Not myrace Is Nothing And Not myrace Is radio And Me.Enabled Then
             If MsgBox(question16.Split("|"c)(0) & " " & radio.Text & "?", vbYesNo, question16.Split("|"c)(1)) = vbNo Then
                 myrace.Checked = True
@@ -463,6 +464,7 @@ Partial Public Class MainFrm
             myBT = (ItemBox.Tag)
             ItemList.SelectedIndex = ItemList.Items.IndexOf(myBT.Text)
         End If
+        If ItemList.SelectedItem Is Nothing Then Exit Sub
         myBT = (ItemBox.Tag)
         If ItemList.SelectedItem.ToString() = NEWtext Then
             Item_Maker.Show()
