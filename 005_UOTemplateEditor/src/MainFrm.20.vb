@@ -361,7 +361,7 @@ Partial Public Class MainFrm
         Dim Spell As String = XMLOP.ReadElement(CurrentFile, xelement)
 
         'difficult
-        Dim diff As Single = Spell.Split("|")(0)
+        Dim diff As Single = Testo.LocalFix(Spell.Split("|")(0))
         'mana
         Dim mana As Single = Spell.Split("|")(1)
 
@@ -372,7 +372,7 @@ Partial Public Class MainFrm
         ' the file's Secondary_Skill.
         If Spell.Split("|").Length > 2 Then
             skillname = XMLOP.ReadElement(CurrentFile, "Secondary_Skill").Trim
-            skillnamelvl = Spell.Split("|")(2)
+            skillnamelvl = Testo.LocalFix(Spell.Split("|")(2))
         End If
 
         'load user information
