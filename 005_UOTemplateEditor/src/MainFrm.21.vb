@@ -13,6 +13,7 @@ Partial Public Class MainFrm
 
 
     Private m_SortingColumn As ColumnHeader ' holds which collumn has most recently been used for sorting
+    Private Shared ReadOnly m_CraftItemFont As New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point)
 #End Region
 #Region "Component Designer generated code"
 
@@ -168,7 +169,7 @@ Partial Public Class MainFrm
                     End If
                     ' The requirement text is kept in Tag and is shown when the row is focused.
                     ListItem.Tag = Reqs
-                    ListItem.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point)
+                    ListItem.Font = m_CraftItemFont
                     Me.lstcraftitems.Items.Add(ListItem)
                 Next
             End If
