@@ -86,7 +86,7 @@ Partial Public Class MainFrm
     Public Function LoadImage(ByVal fileName As String) As Image
         Dim returnImage As Image = Nothing
         If File.Exists(fileName) Then
-            Dim fs As New FileStream(fileName, FileMode.Open)
+            Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim reader As New BinaryReader(fs)
             ' CInt throws OverflowException for a file longer than Integer.MaxValue bytes, before
             ' anything is decoded.
