@@ -198,6 +198,7 @@ Partial Public Class MainFrm
         ' Clean up.
         gr.Dispose()
         bm.Dispose()
+        fnt.Dispose()
     End Sub
 
     Private Sub LoadSkillList()
@@ -269,12 +270,14 @@ Partial Public Class MainFrm
                     If SkillTable.Items(i).Text = SkillListView.SelectedItems(0).Text And SkillListView.SelectedItems(0).SubItems(1).Text = 0 Then
                         ' The text before "|" is the message and the text after it is the title.
                         MsgBox(error14.Split("|"c)(0), 48, error14.Split("|"c)(1))
+                        If replaced Then SkillTable.Items(i).Text = mageweapon
                         Return True
                     ElseIf SkillTable.Items(i).Text = SkillListView.SelectedItems(0).Text And SkillListView.SelectedItems(0).SubItems(1).Text > 0 Then
                         ' MsgBox style 4 gives Yes/No buttons, and 6 is the Yes answer.
                         If MsgBox(question10.Split("|"c)(0), 4, question10.Split("|"c)(1)) = 6 Then
                             SkillListView.SelectedItems(0).SubItems(1).Text = 0
                             sommatutto(-1, -1, 0, ShowReal.Checked, -1)
+                            If replaced Then SkillTable.Items(i).Text = mageweapon
                             Return True
                         End If
                     End If
@@ -299,7 +302,7 @@ Partial Public Class MainFrm
                     SkillTable.Items(i).Text = magery
                     replaced = True
                 End If
-                cont = CheckIsSkill(SkillTable.Items(i).Text) Or SkillTable.Items(i).Text = mageweapon
+                cont = CheckIsSkill(SkillTable.Items(i).Text.Replace(" ", "_")) Or SkillTable.Items(i).Text = mageweapon
                 ' On a match this returns True whether or not the user agrees, but the skill moves
                 ' back only on Yes.
                 If cont AndAlso SkillTable.Items(i).Text = SoulstoneView.SelectedItems(0).SubItems(1).Text Then
@@ -316,6 +319,7 @@ Partial Public Class MainFrm
                         SoulstoneView.SelectedItems(0).Remove()
                         sommatutto(-1, -1, 0, ShowReal.Checked, -1)
                     End If
+                    If replaced Then SkillTable.Items(i).Text = mageweapon
                     Return True
                 End If
                 If replaced Then
