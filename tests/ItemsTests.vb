@@ -535,11 +535,13 @@ Public Class ItemsTests
         Clipboard.SetText("h11 Copper Ring Weight 1 Luck 80" & vbCrLf)
         modal.Answer("No")
         Click(main, "ImportUOAssistItemStreamToolStripMenuItem")
+        Dim im As Item_Maker = Application.OpenForms.OfType(Of Item_Maker)().Single(Function(f) Member(f, "ItemName").Text = "h11 copper ring")
+        Assert.Equal({"80/500", "100"}, {CStr(Member(im, "lblweight").Text), Row(Member(im, "PropertyList"), "Luck").SubItems(2).Text})
+        ' The command line fills the editor that is open, after asking about its unsaved item.
+        modal.Answer("No")
         main.CreateEUOItem(New ReadOnlyCollection(Of String)({"h11 Silver Ring$Luck 50"}))
-        For Each shown In {"h11 copper ring=80/500", "h11 Silver Ring=50/500"}
-            Dim im As Item_Maker = Application.OpenForms.OfType(Of Item_Maker)().Last(Function(f) Member(f, "ItemName").Text = shown.Split("="c)(0))
-            Assert.Equal({shown.Split("="c)(1), "100"}, {CStr(Member(im, "lblweight").Text), Row(Member(im, "PropertyList"), "Luck").SubItems(2).Text})
-            im.saved = True : im.Close()
-        Next
+        Assert.Same(im, Application.OpenForms.OfType(Of Item_Maker)().Single(Function(f) Member(f, "ItemName").Text = "h11 Silver Ring"))
+        Assert.Equal({"50/500", "100"}, {CStr(Member(im, "lblweight").Text), Row(Member(im, "PropertyList"), "Luck").SubItems(2).Text})
+        im.saved = True : im.Close()
     End Sub
 End Class

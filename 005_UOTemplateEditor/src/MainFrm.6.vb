@@ -362,7 +362,7 @@ Partial Public Class MainFrm
             End If
         Next
 
-        Dim ist As New Item_Maker
+        Dim ist As Item_Maker = If(autosave, New Item_Maker, Item_Maker)
         If Not autosave Then
             If ist.Visible Then
                 ' An unsaved item in a visible editor stops the import.
@@ -401,7 +401,7 @@ Partial Public Class MainFrm
         ' The first matching keyword group decides the slot, so a name holding words from two
         ' groups gets the earlier group's slot. IndexOf returns -1 when a slot is absent from the
         ' list, which leaves nothing selected. Names that match no keyword get index 0.
-        If rawname.Contains("Helm") Or rawname.Contains("Hat|") Or rawname.Contains("Skullcap") Or rawname.Contains("Mask") Or rawname.Contains(" Cap") Or rawname.Contains("Jingasa") Or rawname.Contains("Glasses") Or rawname.Contains("Kasa") Or rawname.Contains("Hood") Then
+        If rawname.Contains("Helm") Or rawname.Contains("Hat|") Or rawname.Contains("Skullcap") Or rawname.Contains("Mask") Or rawname.Contains(" Cap") Or rawname.Contains("Jingasa") Or rawname.Contains("Glasses") Or rawname.Contains("Kasa") Or (rawname.Contains("Hood") And Not rawname.Contains("Hooded")) Then
             CType(ist.Layers, ComboBox).SelectedIndex = CType(ist.Layers, ComboBox).Items.IndexOf("Head")
         ElseIf rawname.Contains("Gorget") Or rawname.Contains("Collar") Or rawname.Contains("Necklace") Or rawname.Contains("Pendant") Then
             CType(ist.Layers, ComboBox).SelectedIndex = CType(ist.Layers, ComboBox).Items.IndexOf("Neck")
@@ -411,7 +411,7 @@ Partial Public Class MainFrm
             CType(ist.Layers, ComboBox).SelectedIndex = CType(ist.Layers, ComboBox).Items.IndexOf("Armor")
         ElseIf rawname.Contains("Arms") Or rawname.Contains("Pauldron") Or rawname.Contains("Sleeves") Or rawname.Contains("Hiro Sode") Then
             CType(ist.Layers, ComboBox).SelectedIndex = CType(ist.Layers, ComboBox).Items.IndexOf("Arms")
-        ElseIf rawname.Contains("Leggings") Or rawname.Contains("Haidate") Or rawname.Contains("Suneate") Or rawname.Contains("Legs") Or rawname.Contains("Tonlet") Or rawname.Contains("Pants") Or rawname.Contains("Skirt") Or rawname.Contains("Shorts") Then
+        ElseIf rawname.Contains("Leggings") Or rawname.Contains("Haidate") Or rawname.Contains("Suneate") Or rawname.Contains("Legs") Or rawname.Contains("Tonlet") Or rawname.Contains("Pants") Or rawname.Contains("Shorts") Then
             CType(ist.Layers, ComboBox).SelectedIndex = CType(ist.Layers, ComboBox).Items.IndexOf("Pants")
         ElseIf rawname.Contains("Skirt") Or rawname.Contains("Kilt") Then
             CType(ist.Layers, ComboBox).SelectedIndex = CType(ist.Layers, ComboBox).Items.IndexOf("Skirt")
@@ -489,6 +489,7 @@ Partial Public Class MainFrm
         ist.calcWeight()
         If autosave Then
             ist.Save(True)
+            ist.Dispose()
         End If
 
         ' Each built item counts down the prepared total, and the form is re-enabled once it
