@@ -35,7 +35,7 @@ Partial Public Class MainFrm
 
         Dim i, c, d, e As Integer
         Dim it, itx As ListViewItem
-        Dim p As New Item_Maker
+        Dim p As Item_Maker = If(autosave, New Item_Maker, Item_Maker)
         If Not autosave Then
             If p.Visible Then
                 If Not p.checkSaved() Then Exit Sub
@@ -61,7 +61,7 @@ Partial Public Class MainFrm
         ' branch that matches wins. Moving a branch can change the layer an item gets. "hat|" and
         ' " do|" match only where a separator follows the word.
         If paramo.Contains("helm") Or paramo.Contains("hat|") Or paramo.Contains("skullcap") Or paramo.Contains("mask") _
-            Or paramo.Contains(" cap") Or paramo.Contains("jingasa") Or paramo.Contains("glasses") Or paramo.Contains("kasa") Or paramo.Contains("hood") Then
+            Or paramo.Contains(" cap") Or paramo.Contains("jingasa") Or paramo.Contains("glasses") Or paramo.Contains("kasa") Or (paramo.Contains("hood") And Not paramo.Contains("hooded")) Then
             p.Layers.SelectedIndex = p.Layers.Items.IndexOf("Head")
         ElseIf paramo.Contains("gorget") Or paramo.Contains("collar") Or paramo.Contains("necklace") Or paramo.Contains("pendant") Then
             p.Layers.SelectedIndex = p.Layers.Items.IndexOf("Neck")
@@ -73,7 +73,7 @@ Partial Public Class MainFrm
         ElseIf paramo.Contains("arms") Or paramo.Contains("pauldron") Or paramo.Contains("sleeves") Or paramo.Contains("hiro sode") Then
             p.Layers.SelectedIndex = p.Layers.Items.IndexOf("Arms")
         ElseIf paramo.Contains("leggings") Or paramo.Contains("haidate") Or paramo.Contains("suneate") Or paramo.Contains("legs") Or paramo.Contains("tonlet") _
-            Or paramo.Contains("pants") Or paramo.Contains("skirt") Or paramo.Contains("shorts") Then
+            Or paramo.Contains("pants") Or paramo.Contains("shorts") Then
             p.Layers.SelectedIndex = p.Layers.Items.IndexOf("Pants")
         ElseIf paramo.Contains("skirt") Or paramo.Contains("kilt") Then
             p.Layers.SelectedIndex = p.Layers.Items.IndexOf("Skirt")
@@ -217,13 +217,21 @@ Partial Public Class MainFrm
                 Dim UOpath As Microsoft.Win32.RegistryKey
                 UOpath = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Electronic Arts\EA Games\Ultima Online Stygian Abyss")
                 If UOpath Is Nothing Then UOpath = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Electronic Arts\EA Games\Ultima Online Enhanced")
-                ToInstallDir = UOpath.GetValue("InstallDir").ToString()
+                Try
+                    ToInstallDir = UOpath.GetValue("InstallDir").ToString()
+                Finally
+                    If UOpath IsNot Nothing Then UOpath.Close()
+                End Try
                 WoWindow = IO.Path.Combine(ToInstallDir, "Logs") & "\Data.log"
             ElseIf regVersion = 64 Then
                 Dim keyPath As Microsoft.Win32.RegistryKey
                 keyPath = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Electronic Arts\EA Games\Ultima Online Stygian Abyss")
                 If keyPath Is Nothing Then keyPath = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Electronic Arts\EA Games\Ultima Online Enhanced")
-                ToInstallDir = keyPath.GetValue("InstallDir").ToString()
+                Try
+                    ToInstallDir = keyPath.GetValue("InstallDir").ToString()
+                Finally
+                    If keyPath IsNot Nothing Then keyPath.Close()
+                End Try
                 WoWindow = IO.Path.Combine(ToInstallDir, "Logs") & "\Data.log"
             End If
         Catch ex As Exception
