@@ -499,6 +499,7 @@ Partial Public Class MainFrm
             Cleaner.Delete.Text = ReadElement(languageFile, Cleaner.Delete.Name)
             ' Positions follow the Add order: 0 for the Its key, 1 for PetTypelbl and 2 for
             ' Character.
+            Cleaner.LangCleanerType.Items.Clear()
             Cleaner.LangCleanerType.Items.Add(ReadElement(languageFile, "Its"))
             Cleaner.LangCleanerType.Items.Add(ReadElement(languageFile, "PetTypelbl"))
             Cleaner.LangCleanerType.Items.Add(ReadElement(languageFile, "Character"))
@@ -1312,8 +1313,12 @@ Partial Public Class MainFrm
                 langLayers.Add(ShieldLbl.Text)
                 PantsLbl.Text = ReadElement(languageFile, PantsLbl.Name)
                 langLayers.Add(PantsLbl.Text)
+                SkirtLbl.Text = ReadElement(languageFile, SkirtLbl.Name)
+                langLayers.Add(SkirtLbl.Text)
                 ShoesLbl.Text = ReadElement(languageFile, ShoesLbl.Name)
                 langLayers.Add(ShoesLbl.Text)
+                langLayers.Add(ReadElement(languageFile, "Instrument"))
+                langLayers.Add(ReadElement(languageFile, "Decorative"))
 
                 PetTypelbl.Text = ReadElement(languageFile, PetTypelbl.Name)
                 yourpetnamelbl.Text = ReadElement(languageFile, yourpetnamelbl.Name)
