@@ -64,6 +64,8 @@ Public Class Pet_Maker
             PetName.Focus()
             Return False
         End If
+        If Not IsNumeric(minTaming.Text) Then minTaming.Text = 0
+        If Not IsNumeric(maxTaming.Text) Then maxTaming.Text = 0
         If CDbl(maxTaming.Text) < CDbl(minTaming.Text) Then
             ' Both operands go through VB numeric conversion, so a minimum of 60 becomes a maximum
             ' of 109.9.
@@ -158,7 +160,7 @@ Public Class Pet_Maker
                 If OFD.FileName.EndsWith(".xml") Then
                     ' Files matching the "Pet_*.xml" filter carry the name after the first
                     ' underscore. For example, "Pet_Wolf.xml" gives "Wolf".
-                    PetName.Text = pathfile.Split("_")(1)
+                    PetName.Text = If(pathfile.Contains("_"), pathfile.Split("_")(1), pathfile)
                 Else
                     PetName.Text = pathfile
                 End If
@@ -256,7 +258,7 @@ Public Class Pet_Maker
             pathfile = IO.Path.GetFileName(pathfile)
             pathfile = pathfile.Split(".")(0)
             If OFD.FileName.EndsWith(".xml") Then
-                PetName.Text = pathfile.Split("_")(1)
+                PetName.Text = If(pathfile.Contains("_"), pathfile.Split("_")(1), pathfile)
             Else
                 PetName.Text = pathfile
             End If
@@ -464,8 +466,10 @@ Public Class Pet_Maker
         Dim bpm As System.Drawing.Bitmap = CType(MainFrm.PetMakerToolStripMenuItem.Image, System.Drawing.Bitmap)
         cmbMin.SelectedIndex = 0
         cmbMax.SelectedIndex = 0
-        Dim ico As System.Drawing.Icon = System.Drawing.Icon.FromHandle(bpm.GetHicon())
-        Me.Icon = ico
+        Dim hIcon As IntPtr = bpm.GetHicon()
+        Dim ico As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
+        Me.Icon = CType(ico.Clone(), System.Drawing.Icon)
+        MainFrm.DestroyIcon(hIcon)
     End Sub
 
     Private Sub textbox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles textbox.KeyPress, PetName.KeyPress
