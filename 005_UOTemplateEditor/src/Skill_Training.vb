@@ -80,7 +80,9 @@ Public Class Skill_Training
         EnabeBeastsEditingToolStripMenuItem.Text = enableEdit
         StatusStrip1.Visible = BeastEdit
         Dim temp As Bitmap = MainFrm.TabImages.Images(MainFrm.Notes.ImageIndex)
-        Me.Icon = Icon.FromHandle(temp.GetHicon)
+        Dim hIcon As IntPtr = temp.GetHicon
+        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        MainFrm.DestroyIcon(hIcon)
         WHToolStripMenuItem.Visible = MainFrm.DebugMode
 
         ' With no path or no file, the guide starts empty.
@@ -118,6 +120,8 @@ Public Class Skill_Training
             wait(True)
             Return saved
         Catch ex As Exception
+            wait(True)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return False
         End Try
     End Function
