@@ -8,7 +8,11 @@ Public Class Slayers
         MainFrm.applyLanguage(Me)
 
         Dim Ico As Bitmap = Bestiary.SlayersTableToolStripMenuItem.Image
-        Icon = Icon.FromHandle(Ico.GetHicon)
+        Dim hIcon As IntPtr = Ico.GetHicon
+        Using tmpIcon As Icon = Icon.FromHandle(hIcon)
+            Icon = CType(tmpIcon.Clone, Icon)
+        End Using
+        MainFrm.DestroyIcon(hIcon)
 
         Me.Text = Bestiary.SlayersTableToolStripMenuItem.Text
 
