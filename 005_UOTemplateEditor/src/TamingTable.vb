@@ -109,7 +109,11 @@ Public Class TamingTable
         Me.Cursor = Cursors.WaitCursor
         MainFrm.applyLanguage(Me)
         Dim icoImage As Drawing.Bitmap = DirectCast(Bestiary.TamingTableToolStripMenuItem.Image, Drawing.Bitmap)
-        Me.Icon = Drawing.Icon.FromHandle(icoImage.GetHicon)
+        Dim hIcon As IntPtr = icoImage.GetHicon
+        Using tmpIcon As Drawing.Icon = Drawing.Icon.FromHandle(hIcon)
+            Me.Icon = DirectCast(tmpIcon.Clone, Drawing.Icon)
+        End Using
+        MainFrm.DestroyIcon(hIcon)
         Me.Text = Bestiary.TamingTableToolStripMenuItem.Text
         Me.Cursor = Cursors.Arrow
     End Sub
