@@ -7,7 +7,11 @@ Public Class WeaponLibrary
   Private Sub WeaponLibrary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Me.Cursor = Cursors.WaitCursor
     MainFrm.applyLanguage(Me)
-    Icon = Icon.FromHandle(CType(Item_Maker.WeaponsLibraryToolStripMenuItem.Image, Bitmap).GetHicon)
+    Dim hIcon As IntPtr = CType(Item_Maker.WeaponsLibraryToolStripMenuItem.Image, Bitmap).GetHicon
+    Using tmpIcon As Icon = Icon.FromHandle(hIcon)
+      Icon = CType(tmpIcon.Clone(), Icon)
+    End Using
+    MainFrm.DestroyIcon(hIcon)
     Text = Item_Maker.WeaponsLibraryToolStripMenuItem.Text
     loadFile()
     Me.Cursor = Cursors.Arrow
