@@ -31,10 +31,9 @@ Public Class selectItem
         Dim IDs As String() = IO.Directory.GetFiles(ItemsDirectory, Layers.Items(Layers.SelectedIndex) & "_*.uteItem")
         For id = 0 To IDs.Length - 1
             ' Path to item name, e.g. "...\Items\Head_Helm.uteItem" gives "Head_Helm.uteItem",
-            ' then "Helm.uteItem", then "Helm". Only the text between the first and second
-            ' underscore is kept.
-            IDs(id) = IDs(id).Split("\"c)(IDs(id).Split("\"c).Length - 1)
-            IDs(id) = IDs(id).Split("_"c)(1)
+            ' then "Helm.uteItem", then "Helm". All text after the layer prefix is kept.
+            IDs(id) = IDs(id).Split("\"c, "/"c)(IDs(id).Split("\"c, "/"c).Length - 1)
+            IDs(id) = IDs(id).Substring(Layers.Items(Layers.SelectedIndex).ToString().Length + 1)
             IDs(id) = IDs(id).Replace("." + IDs(id).Split("."c)(IDs(id).Split("."c).Length - 1), "")
             itemlist.Items.Add(IDs(id))
         Next
