@@ -58,7 +58,9 @@ Public Class Champions
         StatusStrip1.Visible = BeastEdit
         editEnable()
         Dim m As Bitmap = CType(Bestiary.ChampionSpawnTableToolStripMenuItem.Image, Bitmap)
-        Me.Icon = Icon.FromHandle(m.GetHicon)
+        Dim hIcon As IntPtr = m.GetHicon
+        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        MainFrm.DestroyIcon(hIcon)
         loadCreatures()
         loadList()
         ' Reset last, after loading has touched the name box.

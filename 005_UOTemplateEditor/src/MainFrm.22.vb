@@ -39,6 +39,8 @@ Partial Public Class MainFrm
     Private Declare Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     Private Declare Function GetWindowTextLength Lib "user32.dll" (ByVal hWnd As IntPtr) As Integer
     Private Declare Function GetWindowText Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal lpString As StringBuilder, ByVal nMaxCount As Integer) As Integer
+    ' Frees the icon handle that Bitmap.GetHicon makes; an Icon taken from a handle does not own it.
+    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     ' Messages of the UOAssist helper window ("UOASSIST-TP-MSG-WND"), numbered as UOAssist
     ' publishes them: register a window, get the game client's window, get a stat (0 str, 1 int,

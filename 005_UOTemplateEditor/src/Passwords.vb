@@ -246,7 +246,9 @@ Public Class Passwords
     Private Sub Passwords_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MainFrm.applyLanguage(Me)
         Dim myBitMap As Bitmap = MainFrm.PasswordsGeneratorToolStripMenuItem.Image
-        Me.Icon = System.Drawing.Icon.FromHandle(myBitMap.GetHicon)
+        Dim hIcon As IntPtr = myBitMap.GetHicon
+        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        MainFrm.DestroyIcon(hIcon)
     End Sub
 
 

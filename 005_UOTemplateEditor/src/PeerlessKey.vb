@@ -76,7 +76,9 @@ Public Class PeerlessKey
 
         'Icona e titolo
         Dim bmp As Bitmap = Bestiary.PeerlessKeyGuideToolStripMenuItem.Image
-        Me.Icon = System.Drawing.Icon.FromHandle(bmp.GetHicon)
+        Dim hIcon As IntPtr = bmp.GetHicon
+        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        MainFrm.DestroyIcon(hIcon)
         Me.Text = Bestiary.PeerlessKeyGuideToolStripMenuItem.Text
 
         'Menu

@@ -4,7 +4,8 @@
  * with the <dllmap> entries in BaseTools.dll.config and UOTemplateEditor.exe.config.
  * Built by the project's build with gcc on non-Windows only.
  *
- * - Sleep waits; CloseHandle and SetWindowPos report success.
+ * - Sleep waits; CloseHandle, SetWindowPos and DestroyIcon report success (under Mono an icon
+ *   handle belongs to Mono's own drawing library, which frees it).
  * - LogonUser always refuses: Windows sign-in is not rebuilt here.
  * - SHAddToRecentDocs records nothing: there is no shell recent-documents list.
  * - FindWindow, SendMessage, GetWindowTextLength, GetWindowText stand in for the game client and
@@ -58,6 +59,11 @@ int LogonUser(const char *user, const char *domain, const char *password, int ty
 }
 
 int SetWindowPos(intptr_t wnd, intptr_t after, int x, int y, int cx, int cy, unsigned int flags)
+{
+    return 1;
+}
+
+int DestroyIcon(intptr_t icon)
 {
     return 1;
 }
