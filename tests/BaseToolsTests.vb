@@ -19,6 +19,11 @@ Public Class BaseToolsTests
         Assert.Equal("5", XMLOP.ReadElement(xmlFile, "1max"))
         XMLOP.EditElement(xmlFile, "Name", "Wyrm")
         Assert.Equal("Wyrm", XMLOP.ReadElement(xmlFile, "Name"))
+        ' Names with a space or a leading digit are found as AppendElement wrote them.
+        Assert.True(XMLOP.AppendElement(xmlFile, "Hit Chance", 5))
+        XMLOP.EditElement(xmlFile, "1max", "6")
+        XMLOP.EditElement(xmlFile, "Hit Chance", "7")
+        Assert.Equal({"6", "7"}, {XMLOP.ReadElement(xmlFile, "1max"), XMLOP.ReadElement(xmlFile, "Hit Chance")})
         Assert.Contains("<Beast_List>", File.ReadAllText(xmlFile))
     End Sub
 

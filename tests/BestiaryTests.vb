@@ -73,6 +73,10 @@ Public Class BestiaryTests
         Try
             Dim list As ListView = CType(Member(beasts, "FileList"), ListView)
             Assert.Contains("H14 Drake", Texts(list))
+            ' The list comes sorted; a click on its header reverses it.
+            Dim names As String() = Texts(list).ToArray()
+            Raise(beasts, "FileList_ColumnClick", list, New ColumnClickEventArgs(0))
+            Assert.Equal(names.Reverse(), Texts(list))
             CType(Member(beasts, "QuickSearch"), TextBox).Text = "h14 dr"
             Assert.Equal({"H14 Drake"}, Texts(list))
             list.SelectedIndices.Add(0)
@@ -96,6 +100,9 @@ Public Class BestiaryTests
             beasts.GetType().GetMethod("DataView_SubItemClicked", Flags).Invoke(beasts, {grid, New ListViewEx.SubItemEventArgs(grid.Items("Name"), 2)})
             CType(Member(beasts, "PlainTXT"), TextBox).Text = "H14 Wyrm"
             grid.EndEditing(True)
+            Assert.True(beasts.changed)
+            ' The creature to provoke with is no change of its own and leaves the rename unsaved.
+            Raise(beasts, "DataView_SubItemEndEditing", grid, New ListViewEx.SubItemEndEditingEventArgs(grid.Items("ProvokeWith"), 2, "", False))
             Assert.True(beasts.changed)
             CType(Member(beasts, "creatureImage"), PictureBox).Image = New Bitmap(4, 4)
             CType(Member(beasts, "noImage"), CheckBox).Checked = False

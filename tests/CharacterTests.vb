@@ -314,6 +314,11 @@ Public Class CharacterTests
         Assert.Equal("5", Row(total, "Hit Chance Increase").SubItems(1).Text)
         Assert.Equal("2", Row(total, "Mana Regeneration").SubItems(1).Text)
         Assert.Equal(main.NONEtext, CType(Member(main, "HeadItem"), Button).Text)
+        ' Another race refused: gargoyle stays, with its bonuses counted once.
+        modal.Answer("No")
+        CObj(Member(main, "elf")).Checked = True
+        Assert.True(CObj(Member(main, "gargoyle")).Checked)
+        Assert.Equal("5", Row(total, "Hit Chance Increase").SubItems(1).Text)
     End Sub
 
     <Fact>

@@ -530,6 +530,9 @@ Public Class ItemsTests
         Assert.False(main.Enabled)
         main.CreateEUOItem(New ReadOnlyCollection(Of String)({"endofitems"}))
         Assert.True(main.Enabled)
+        ' A hooded robe is a robe, not a hood.
+        main.CreateEUOItem(New ReadOnlyCollection(Of String)({"autosave", "h11 Hooded Robe$Luck 5"}))
+        Assert.True(File.Exists(Path.Combine(Dir("Items"), "Robe_h11 Hooded Robe.uteItem")))
         Assert.Equal(2, modal.Seen.Count)
         ' Items shown without saving are weighed and capped as loaded ones.
         Clipboard.SetText("h11 Copper Ring Weight 1 Luck 80" & vbCrLf)

@@ -112,6 +112,7 @@ Public Class ToolWindowsTests
         Xml(Path.Combine(Dir("Items"), "Head_h13 Cap.uteItem"), "Item", "<Description>x</Description>")
         Xml(Path.Combine(Dir("Items"), "Head_h13 Aegis.uteItem"), "Item", "<Description>x</Description>")
         Xml(Path.Combine(Dir("Pets"), "h13 Wolf.utePet"), "Pet", "")
+        Xml(Path.Combine(Dir("Pets"), "h13 Sea_Horse.utePet"), "Pet", "")
         Xml(Path.Combine(Dir("Bestiary"), "h13 Imp.uteBeast"), "Beast", "")
         Xml(Path.Combine(Dir("Characters"), "h13 Bob.uteChar"), "Character", "<Avatar>h13 Bob.png</Avatar><Slot1>PlayerPet_h13 Rex.xml</Slot1>")
         Xml(Path.Combine(Dir("Characters"), "h13 Al.uteChar"), "Character", "")
@@ -124,7 +125,7 @@ Public Class ToolWindowsTests
         CType(Member(cl, "LangLayersList"), ComboBox).SelectedIndex = 0
         Assert.Equal({"h13 Aegis", "h13 Cap"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 1
-        Assert.Equal({"h13 Imp", "h13 Wolf"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
+        Assert.Equal({"h13 Imp", "h13 Sea_Horse", "h13 Wolf"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         CType(Member(cl, "LangCleanerType"), ComboBox).SelectedIndex = 2
         Assert.Equal({"h13 Al", "h13 Bob"}, Names(list.Items).Where(Function(n) n.Contains("h13")))
         ' Nothing chosen: nothing is asked or deleted.

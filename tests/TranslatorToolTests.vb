@@ -160,5 +160,15 @@ Public Class TranslatorToolTests
             CType(ed.Controls("Button3"), Button).PerformClick()
         Next
         Assert.Equal("[it] [it] [it] 1.0", ed.Controls("TextBox1").Text)
+        ' A request that fails leaves the window usable.
+        Dim settings As Object = GetType(TranslatorTool).Assembly.GetType("WindowsApplication1.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        Dim address As String = settings("TranslateService")
+        settings("TranslateService") = "http://127.0.0.1:1/"
+        Try
+            Assert.ThrowsAny(Of Net.WebException)(Sub() CType(ed.Controls("Button3"), Button).PerformClick())
+        Finally
+            settings("TranslateService") = address
+        End Try
+        Assert.True(ed.Enabled)
     End Sub
 End Class
