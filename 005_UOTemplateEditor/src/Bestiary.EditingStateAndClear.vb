@@ -155,9 +155,8 @@ Partial Public Class Bestiary
     ''' </summary>
     Public Function checkSaved() As Boolean
         If Me.changed Then
-            ' question4 must hold "prompt|title", and a missing "|" makes index 1 fail. Style 3 is
-            ' Yes/No/Cancel.
-            Dim ans As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), 3, MainFrm.question4.Split("|")(1))
+            ' question4 must hold "prompt|title", and a missing "|" makes index 1 fail.
+            Dim ans As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), MsgBoxStyle.YesNoCancel, MainFrm.question4.Split("|")(1))
             If ans = MsgBoxResult.Yes Then
                 If Not Me.save() Then Return False
             ElseIf ans = MsgBoxResult.Cancel Then

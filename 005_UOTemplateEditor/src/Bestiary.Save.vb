@@ -17,7 +17,7 @@ Partial Public Class Bestiary
     Public Function save() As Boolean
         ' The name is required because it becomes both the data file name and the image file name.
         If DataView.Items("Name").SubItems(2).Text = "" Then
-            MsgBox(MainFrm.error11.Split("|"c)(0), 48, MainFrm.error11.Split("|"c)(1))
+            MsgBox(MainFrm.error11.Split("|"c)(0), MsgBoxStyle.Exclamation, MainFrm.error11.Split("|"c)(1))
             Return False
         End If
         Dim filepath As String = ""
@@ -36,9 +36,9 @@ Partial Public Class Bestiary
         Else
             filepath = System.IO.Path.Combine(Application.StartupPath, "Bestiary\" & DataView.Items("Name").SubItems(2).Text & ".uteBeast")
         End If
-        ' Style 1 is OK/Cancel. Only OK overwrites the existing file; the entry's own file is not asked about.
+        ' Only OK overwrites the existing file; the entry's own file is not asked about.
         If File.Exists(filepath) And String.Compare(filepath.Replace("\", "/"), oldpath.Replace("\", "/"), True) <> 0 Then
-            Dim res As MsgBoxResult = MsgBox(MainFrm.question5.Split("|"c)(0), 1, MainFrm.question5.Split("|"c)(1))
+            Dim res As MsgBoxResult = MsgBox(MainFrm.question5.Split("|"c)(0), MsgBoxStyle.OkCancel, MainFrm.question5.Split("|"c)(1))
             If res = MsgBoxResult.Ok Then
                 File.Delete(filepath)
             Else

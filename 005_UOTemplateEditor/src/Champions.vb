@@ -284,7 +284,7 @@ Public Class Champions
             ' An empty name cannot be saved; returning False also cancels closing or switching
             ' tables.
             If txtname.Text = "" Then
-                MsgBox(MainFrm.error11.Split("|"c)(0), 48, MainFrm.error11.Split("|"c)(1))
+                MsgBox(MainFrm.error11.Split("|"c)(0), MsgBoxStyle.Exclamation, MainFrm.error11.Split("|"c)(1))
                 Return False
             End If
             wait(False)

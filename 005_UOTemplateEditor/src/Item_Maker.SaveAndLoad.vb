@@ -11,17 +11,17 @@ Partial Public Class Item_Maker
         ItemName.Text = Trim(ItemName.Text.Replace("`", "'"))
         If ItemName.Text = "" Then
             ' The message strings hold the text and the title, split by "|".
-            MsgBox(MainFrm.error15.Split("|")(0), 48, MainFrm.error15.Split("|")(1))
+            MsgBox(MainFrm.error15.Split("|")(0), MsgBoxStyle.Exclamation, MainFrm.error15.Split("|")(1))
             ItemName.Focus()
             Return False
         End If
         If Layers.Text = "" Then
-            MsgBox(MainFrm.error16.Split("|")(0), 48, MainFrm.error16.Split("|")(1))
+            MsgBox(MainFrm.error16.Split("|")(0), MsgBoxStyle.Exclamation, MainFrm.error16.Split("|")(1))
             Layers.Focus()
             Return False
         End If
         If PropertyList.Items.Count <= 0 Then
-            MsgBox(MainFrm.error17.Split("|")(0), 48, MainFrm.error17.Split("|")(1))
+            MsgBox(MainFrm.error17.Split("|")(0), MsgBoxStyle.Exclamation, MainFrm.error17.Split("|")(1))
             Return False
         End If
         Dim FilePath As String = Application.StartupPath & "\Items\"
@@ -33,9 +33,8 @@ Partial Public Class Item_Maker
         If File.Exists(FilePath & EndName) Then
             'File name already exists, ask them if they want to save over it
             Dim resp As MsgBoxResult = MsgBoxResult.No
-            ' MsgBox style 3 is Yes/No/Cancel. Yes keeps the name and writes over the file. An
-            ' autosave never asks and leaves resp at No, so it never overwrites.
-            If Not autosave Then resp = MsgBox(MainFrm.question5.Split("|")(0), 3, MainFrm.question5.Split("|")(1))
+            ' Yes keeps the name and writes over the file. An autosave never asks and leaves resp at No, so it never overwrites.
+            If Not autosave Then resp = MsgBox(MainFrm.question5.Split("|")(0), MsgBoxStyle.YesNoCancel, MainFrm.question5.Split("|")(1))
             If resp = MsgBoxResult.No Then
                 ' Takes the first free number. If "Helm_Cap.uteItem" and "Helm_Cap (1).uteItem"
                 ' both exist, i ends at 2 and the name becomes "Cap (2)".
@@ -151,7 +150,7 @@ Partial Public Class Item_Maker
     Private Sub LoadItemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadItemToolStripMenuItem.Click
         If Not saved Then
             If Not ItemName.Text = "" Or PropertyList.Items.Count > 0 Then
-                Dim q As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), 3, MainFrm.question4.Split("|")(1))
+                Dim q As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), MsgBoxStyle.YesNoCancel, MainFrm.question4.Split("|")(1))
                 If q = MsgBoxResult.Yes Then
                     ' The open is dropped if the save fails its checks or is cancelled.
                     If Save() = False Then Exit Sub

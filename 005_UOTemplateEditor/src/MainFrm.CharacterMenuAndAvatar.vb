@@ -6,7 +6,7 @@ Partial Public Class MainFrm
     ''' </summary>
     Private Sub NewCharMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewCharMenu.Click
         If changed Then
-            Dim ris As MsgBoxResult = MsgBox(question4.Split("|")(0), 3, question4.Split("|")(1))
+            Dim ris As MsgBoxResult = MsgBox(question4.Split("|")(0), MsgBoxStyle.YesNoCancel, question4.Split("|")(1))
             If ris = MsgBoxResult.Yes Then
                 If Not Save() Then Exit Sub
             ElseIf ris = MsgBoxResult.Cancel Then

@@ -331,7 +331,7 @@ Partial Public Class MainFrm
 #End Region
 
     Public Sub importChar(ByVal fn As String)
-        If MsgBox(question20.Split("|")(0) & " " & IO.Path.GetFileName(fn) & "?", 4, question20.Split("|")(1)) = MsgBoxResult.No Then
+        If MsgBox(question20.Split("|")(0) & " " & IO.Path.GetFileName(fn) & "?", MsgBoxStyle.YesNo, question20.Split("|")(1)) = MsgBoxResult.No Then
             Exit Sub
         End If
         wait(False)

@@ -183,9 +183,8 @@ Partial Public Class MainFrm
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDropItems.Click
         Dim i As Integer
-        ' question21 must hold "message|title". Without the "|", index 1 throws. Style 1 shows OK
-        ' and Cancel.
-        Dim msg = MsgBox(question21.Split("|")(0), 1, question21.Split("|")(1))
+        ' question21 must hold "message|title". Without the "|", index 1 throws.
+        Dim msg = MsgBox(question21.Split("|")(0), MsgBoxStyle.OkCancel, question21.Split("|")(1))
         If msg = MsgBoxResult.Cancel Then Exit Sub
         For i = 0 To Layers.Items.Count - 1
             ' Every entry in Layers needs a matching button named layer & "Item". Otherwise Find
@@ -195,7 +194,7 @@ Partial Public Class MainFrm
     End Sub
 
     Private Sub btnCloneEquipment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloneEquipment.Click
-        Dim msg = MsgBox(question21.Split("|")(0), 1, question21.Split("|")(1))
+        Dim msg = MsgBox(question21.Split("|")(0), MsgBoxStyle.OkCancel, question21.Split("|")(1))
         If msg = MsgBoxResult.Cancel Then Exit Sub
         OFD.InitialDirectory = Application.StartupPath & "\Characters\"
         If OFD.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub

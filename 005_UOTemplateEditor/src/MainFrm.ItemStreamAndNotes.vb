@@ -34,7 +34,7 @@ Partial Public Class MainFrm
         Next
 
         If CNT = 0 Or modCount = 0 Then
-            MsgBox(error20.Split("|"c)(0), 48, error20.Split("|"c)(1))
+            MsgBox(error20.Split("|"c)(0), MsgBoxStyle.Exclamation, error20.Split("|"c)(1))
             Exit Sub
         End If
 
@@ -42,9 +42,9 @@ Partial Public Class MainFrm
 
         flag = False
 
-        ' Style 4 is Yes/No. The answer is passed to every created item and decides whether the
+        ' The Yes/No answer is passed to every created item and decides whether the
         ' closing notice is shown.
-        If MsgBox(question17.Split("|"c)(0), 4, question17.Split("|"c)(1)) = vbYes Then
+        If MsgBox(question17.Split("|"c)(0), MsgBoxStyle.YesNo, question17.Split("|"c)(1)) = vbYes Then
             flag = True
         End If
 
@@ -337,11 +337,11 @@ Partial Public Class MainFrm
 
         ' A zero reply is treated as no connection to the helper window.
         If SendMessage(UOAhWnd, ATTIVA, Me.Handle, 0) = 0 Then
-            MsgBox(error21.Split("|"c)(0), 16, error21.Split("|"c)(1))
+            MsgBox(error21.Split("|"c)(0), MsgBoxStyle.Critical, error21.Split("|"c)(1))
             Exit Sub
         End If
 
-        MsgBox(question19.Split("|"c)(0), 48, question19.Split("|"c)(1))
+        MsgBox(question19.Split("|"c)(0), MsgBoxStyle.Exclamation, question19.Split("|"c)(1))
 
         'Ottengo il nome char
         hndwin = SendMessage(UOAhWnd, GetUOWindowHandle, Nothing, Nothing)

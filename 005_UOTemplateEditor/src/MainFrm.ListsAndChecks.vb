@@ -269,12 +269,11 @@ Partial Public Class MainFrm
                     ' the user may reset it to 0. Either way True stops the removal.
                     If SkillTable.Items(i).Text = SkillListView.SelectedItems(0).Text And SkillListView.SelectedItems(0).SubItems(1).Text = 0 Then
                         ' The text before "|" is the message and the text after it is the title.
-                        MsgBox(error14.Split("|"c)(0), 48, error14.Split("|"c)(1))
+                        MsgBox(error14.Split("|"c)(0), MsgBoxStyle.Exclamation, error14.Split("|"c)(1))
                         If replaced Then SkillTable.Items(i).Text = mageweapon
                         Return True
                     ElseIf SkillTable.Items(i).Text = SkillListView.SelectedItems(0).Text And SkillListView.SelectedItems(0).SubItems(1).Text > 0 Then
-                        ' MsgBox style 4 gives Yes/No buttons, and 6 is the Yes answer.
-                        If MsgBox(question10.Split("|"c)(0), 4, question10.Split("|"c)(1)) = 6 Then
+                        If MsgBox(question10.Split("|"c)(0), MsgBoxStyle.YesNo, question10.Split("|"c)(1)) = MsgBoxResult.Yes Then
                             SkillListView.SelectedItems(0).SubItems(1).Text = 0
                             sommatutto(-1, -1, 0, ShowReal.Checked, -1)
                             If replaced Then SkillTable.Items(i).Text = mageweapon
@@ -306,7 +305,7 @@ Partial Public Class MainFrm
                 ' On a match this returns True whether or not the user agrees, but the skill moves
                 ' back only on Yes.
                 If cont AndAlso SkillTable.Items(i).Text = SoulstoneView.SelectedItems(0).SubItems(1).Text Then
-                    If MsgBox(question3.Split("|"c)(0), 4, question3.Split("|"c)(1)) = 6 Then
+                    If MsgBox(question3.Split("|"c)(0), MsgBoxStyle.YesNo, question3.Split("|"c)(1)) = MsgBoxResult.Yes Then
                         ' The row that goes back holds the name, "0", the value stored in
                         ' soulstone column 3, "100" and "0".
                         listviewitem = New ListViewItem(SoulstoneView.SelectedItems(0).SubItems(1).Text)

@@ -60,10 +60,10 @@ Partial Public Class MainFrm
     End Sub
     Public Sub FileCall(ByVal sender As Object, ByVal e As System.EventArgs, Optional ByVal flz As String = "")
         ' Yes saves first and aborts the load if Save fails, Cancel aborts, and No discards the
-        ' edits. question4 holds "message|title", and style 3 is Yes/No/Cancel.
+        ' edits. question4 holds "message|title".
         If changed Then
             Dim ris As MsgBoxResult
-            ris = MsgBox(question4.Split("|")(0), 3, question4.Split("|")(1))
+            ris = MsgBox(question4.Split("|")(0), MsgBoxStyle.YesNoCancel, question4.Split("|")(1))
             If ris = MsgBoxResult.Yes Then
                 If Not Save() Then Exit Sub
             ElseIf ris = MsgBoxResult.Cancel Then
@@ -276,9 +276,9 @@ Partial Public Class MainFrm
             wait(True)
             Me.Enabled = True
         Else
-            ' error10 holds "message|title", and style 48 shows an exclamation icon. This exit
+            ' error10 holds "message|title". This exit
             ' skips the recalculations below.
-            MsgBox(error10.Split("|")(0), 48, error10.Split("|")(1))
+            MsgBox(error10.Split("|")(0), MsgBoxStyle.Exclamation, error10.Split("|")(1))
             isloading = False
             wait(True)
             Me.Enabled = True

@@ -429,9 +429,9 @@ Partial Public Class MainFrm
 
     Private Sub LoadCharacterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadCharacterToolStripMenuItem.Click
         If changed = True Then ''< ===== ask to save the current char if changed is true
-            ' question4 holds "message|title". Style 3 is Yes/No/Cancel. Yes saves first, and
+            ' question4 holds "message|title". Yes saves first, and
             ' loading stops if Save returns False. No discards the changes. Cancel stops.
-            Dim ans1 As Microsoft.VisualBasic.MsgBoxResult = MsgBox(question4.Split("|")(0), 3, question4.Split("|")(1))
+            Dim ans1 As Microsoft.VisualBasic.MsgBoxResult = MsgBox(question4.Split("|")(0), MsgBoxStyle.YesNoCancel, question4.Split("|")(1))
             If ans1 = MsgBoxResult.Yes Then
                 If Save() = False Then Exit Sub
             ElseIf ans1 = MsgBoxResult.Cancel Then

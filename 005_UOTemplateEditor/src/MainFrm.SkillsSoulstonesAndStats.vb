@@ -241,7 +241,7 @@ Partial Public Class MainFrm
         If SkillListView.SelectedItems.Count <= 0 Then Return
         ' A skill at 0 or below cannot go into a soulstone.
         If SkillListView.SelectedItems(0).SubItems(1).Text <= 0 Then
-            MsgBox(error1.Split("|")(0), 48, error1.Split("|")(1))
+            MsgBox(error1.Split("|")(0), MsgBoxStyle.Exclamation, error1.Split("|")(1))
             Return
         End If
 
@@ -250,7 +250,7 @@ Partial Public Class MainFrm
         Dim soulstoneName As String = SkillListView.SelectedItems(0).Text & " (" & SkillListView.SelectedItems(0).SubItems(1).Text & ")"
         For i As Integer = 0 To SoulstoneView.Items.Count - 1
             If SoulstoneView.Items(i).Text = soulstoneName Then
-                MsgBox(error2.Split("|")(0), 48, error2.Split("|")(1))
+                MsgBox(error2.Split("|")(0), MsgBoxStyle.Exclamation, error2.Split("|")(1))
                 Return
             End If
         Next
@@ -321,7 +321,7 @@ Partial Public Class MainFrm
         Dim rimuovi As Integer = CInt(Skillcap.Text - SkillTotal.Text)
         sommatutto(-1, -1, "0", ShowReal.Checked, -1)
         If SoulstoneView.SelectedItems(0).SubItems(2).Text > rimuovi Then
-            MsgBox(error3.Split("|")(0), 48, error3.Split("|")(1))
+            MsgBox(error3.Split("|")(0), MsgBoxStyle.Exclamation, error3.Split("|")(1))
             Return
         End If
 

@@ -38,9 +38,8 @@ Public Class PeerlessKey
     End Sub
     Private Sub PeerlessKey_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If changed Then
-            ' question4 holds the message and the title separated by "|". Style 3 is
-            ' Yes/No/Cancel.
-            Dim risp As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), 3, MainFrm.question4.Split("|")(1))
+            ' question4 holds the message and the title separated by "|".
+            Dim risp As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), MsgBoxStyle.YesNoCancel, MainFrm.question4.Split("|")(1))
             If risp = MsgBoxResult.Yes Then
                 ' A failed or abandoned save keeps the window open.
                 If save() = False Then
@@ -192,7 +191,7 @@ Public Class PeerlessKey
 
     Public Function checkSaved() As Boolean
         If changed Then
-            Dim risp As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), 3, MainFrm.question4.Split("|")(1))
+            Dim risp As MsgBoxResult = MsgBox(MainFrm.question4.Split("|")(0), MsgBoxStyle.YesNoCancel, MainFrm.question4.Split("|")(1))
             If risp = MsgBoxResult.Yes Then
                 If save() = False Then Return False
             ElseIf risp = MsgBoxResult.Cancel Then
@@ -217,7 +216,7 @@ Public Class PeerlessKey
             Next
             '~#2 non ammette valori vuoti
             If ricerca = "" Then
-                MsgBox(MainFrm.error11.Split("|")(0), 48, MainFrm.error11.Split("|")(1))
+                MsgBox(MainFrm.error11.Split("|")(0), MsgBoxStyle.Exclamation, MainFrm.error11.Split("|")(1))
                 Return False
             End If
 
@@ -226,8 +225,8 @@ Public Class PeerlessKey
 
             'Se il file esiste chiede se sovrascrivere, poi salva.
             If File.Exists(entryBeast) Then
-                ' Style 1 is OK/Cancel, and anything but OK leaves the existing file untouched.
-                Dim risp As MsgBoxResult = MsgBox(MainFrm.question5.Split("|")(0), 1, MainFrm.question5.Split("|")(1))
+                ' Anything but OK leaves the existing file untouched.
+                Dim risp As MsgBoxResult = MsgBox(MainFrm.question5.Split("|")(0), MsgBoxStyle.OkCancel, MainFrm.question5.Split("|")(1))
                 If risp = MsgBoxResult.Ok Then
                     File.Delete(entryBeast)
                 Else

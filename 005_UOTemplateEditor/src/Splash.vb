@@ -35,7 +35,7 @@ Public Class Splash
         allowShow = False
         ' question14 holds the message and the caption separated by "|"; 4 is the Yes/No button
         ' style.
-        If MsgBox(main.question14.Split("|")(0), 4, main.question14.Split("|")(1)) = MsgBoxResult.Yes Then
+        If MsgBox(main.question14.Split("|")(0), MsgBoxStyle.YesNo, main.question14.Split("|")(1)) = MsgBoxResult.Yes Then
             BaseTools.FileOP.ShellDocument("https://www.paypal.com/cgi-bin/webscr?cmd=_xclick&business=donate%40templates%2eexample&item_name=Donation%20for%20UO%20Template%20Editor&buyer_credit_promo_code=&buyer_credit_product_category=&buyer_credit_shipping_method=&buyer_credit_user_address_change=&no_shipping=0&no_note=1&tax=0&currency_code=EUR&lc=US&bn=PP%2dDonationsBF&charset=UTF%2d8")
         End If
         allowShow = True
