@@ -421,7 +421,7 @@ Partial Public Class Bestiary
         If Order = SortOrder.Ascending Then m_SortingColumn.Text &= " ▼"
 
 
-        myListView.ListViewItemSorter = CType(New ListViewComparer(e.Column, Order), ListViewComparer)
+        myListView.ListViewItemSorter = New ListViewComparer(e.Column, Order)
 
 
         myListView.Sort()

@@ -307,7 +307,7 @@ Public Class Champions
                     tmp &= "|" & p
                 End If
             Next
-            XMLOP.AppendElement(filePath, "First", CObj(tmp))
+            XMLOP.AppendElement(filePath, "First", tmp)
             tmp = ""
             For i As Integer = 0 To lst2nd.Items.Count - 1
                 Dim p As String = Application.StartupPath & "\Pets\" & lst2nd.Items.Item(i).Text & ".utePet"
@@ -318,7 +318,7 @@ Public Class Champions
                     tmp &= "|" & p
                 End If
             Next
-            XMLOP.AppendElement(filePath, "Second", CObj(tmp))
+            XMLOP.AppendElement(filePath, "Second", tmp)
 
             tmp = ""
             For i As Integer = 0 To lst3rd.Items.Count - 1
@@ -330,7 +330,7 @@ Public Class Champions
                     tmp &= "|" & p
                 End If
             Next
-            XMLOP.AppendElement(filePath, "Third", CObj(tmp))
+            XMLOP.AppendElement(filePath, "Third", tmp)
 
             tmp = ""
             For i As Integer = 0 To lst4th.Items.Count - 1
@@ -342,7 +342,7 @@ Public Class Champions
                     tmp &= "|" & p
                 End If
             Next
-            XMLOP.AppendElement(filePath, "Fourth", CObj(tmp))
+            XMLOP.AppendElement(filePath, "Fourth", tmp)
             tmp = ""
             For i As Integer = 0 To lstchampions.Items.Count - 1
                 Dim p As String = Application.StartupPath & "\Pets\" & lstchampions.Items.Item(i).Text & ".utePet"
@@ -353,7 +353,7 @@ Public Class Champions
                     tmp &= "|" & p
                 End If
             Next
-            XMLOP.AppendElement(filePath, "Champions", CObj(tmp))
+            XMLOP.AppendElement(filePath, "Champions", tmp)
             tmp = ""
             ' Titles are stored as raw text, not paths, so a title containing "|" comes back split
             ' into several titles.
@@ -361,7 +361,7 @@ Public Class Champions
                 tmp &= "|" & lstTitles.Items.Item(i).Text
             Next
 
-            XMLOP.AppendElement(filePath, "Titles", CObj(tmp))
+            XMLOP.AppendElement(filePath, "Titles", tmp)
             changed = False
             wait(True)
             ' Reload so a newly named table appears in the list.
