@@ -302,9 +302,7 @@ Partial Public Class Bestiary
         Dim img As Bitmap
         img = MainFrm.BestiaryToolStripMenuItem.Image
         ' The form icon is taken from the main window's menu image.
-        Dim hIcon As IntPtr = img.GetHicon
-        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(img)
         Me.Text = MainFrm.BestiaryToolStripMenuItem.Text
         ' Keeps the window within the screen's working area.
         If Me.Height > My.Computer.Screen.WorkingArea.Height Then Me.Height = My.Computer.Screen.WorkingArea.Height

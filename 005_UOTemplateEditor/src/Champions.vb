@@ -58,9 +58,7 @@ Public Class Champions
         StatusStrip1.Visible = BeastEdit
         editEnable()
         Dim m As Bitmap = CType(Bestiary.ChampionSpawnTableToolStripMenuItem.Image, Bitmap)
-        Dim hIcon As IntPtr = m.GetHicon
-        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(m)
         loadCreatures()
         loadList()
         ' Reset last, after loading has touched the name box.

@@ -4,11 +4,7 @@ Public Class Cleaner
         MainFrm.applyLanguage(Me)
         'set the which file you want to see program icon
         Dim img As Bitmap = MainFrm.CleanerToolStripMenuItem.Image
-        Dim hIcon As IntPtr = img.GetHicon
-        Using tmpIcon As Icon = Icon.FromHandle(hIcon)
-            Me.Icon = CType(tmpIcon.Clone(), Icon)
-        End Using
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(img)
         Me.LangLayersList.Items.Clear()
         For I = 0 To MainFrm.langLayers.Count - 1
             LangLayersList.Items.Add(MainFrm.langLayers(I).ToString)

@@ -85,9 +85,7 @@ Partial Public Class Item_Maker
     Private Sub Item_Maker_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MainFrm.applyLanguage(Me)
         Dim b As System.Drawing.Bitmap = MainFrm.ItemMakerToolStripMenuItem.Image
-        Dim hIcon As IntPtr = b.GetHicon
-        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(b)
 
         ' Keeps the form inside the screen's working area.
         If hg > My.Computer.Screen.WorkingArea.Height Then hg = My.Computer.Screen.WorkingArea.Height

@@ -26,9 +26,7 @@ Public Class Item_Set_Maker
         ' main form.
         MainFrm.applyLanguage(Me)
 
-        Dim hIcon As IntPtr = CType(MainFrm.ItemSetMakerToolStripMenuItem.Image, Bitmap).GetHicon()
-        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(CType(MainFrm.ItemSetMakerToolStripMenuItem.Image, Bitmap))
         ' Shrinks the fixed-size form to the screen's working area so it stays fully visible on
         ' small screens.
         If Me.Height > My.Computer.Screen.WorkingArea.Height Then

@@ -40,7 +40,16 @@ Partial Public Class MainFrm
     Private Declare Function GetWindowTextLength Lib "user32.dll" (ByVal hWnd As IntPtr) As Integer
     Private Declare Function GetWindowText Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal lpString As StringBuilder, ByVal nMaxCount As Integer) As Integer
     ' Frees the icon handle that Bitmap.GetHicon makes; an Icon taken from a handle does not own it.
-    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
+    ''' <summary>
+    ''' A window icon made from a menu image. The icon is a copy, so the handle made for it is freed at once.
+    ''' </summary>
+    Public Shared Function IconOf(ByVal image As Bitmap) As System.Drawing.Icon
+        Dim hIcon As IntPtr = image.GetHicon
+        IconOf = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        DestroyIcon(hIcon)
+    End Function
 
     ' Messages of the UOAssist helper window ("UOASSIST-TP-MSG-WND"), numbered as UOAssist
     ' publishes them: register a window, get the game client's window, get a stat (0 str, 1 int,

@@ -246,9 +246,7 @@ Public Class Passwords
     Private Sub Passwords_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MainFrm.applyLanguage(Me)
         Dim myBitMap As Bitmap = MainFrm.PasswordsGeneratorToolStripMenuItem.Image
-        Dim hIcon As IntPtr = myBitMap.GetHicon
-        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(myBitMap)
     End Sub
 
 

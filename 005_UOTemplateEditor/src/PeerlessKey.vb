@@ -75,9 +75,7 @@ Public Class PeerlessKey
 
         'Icona e titolo
         Dim bmp As Bitmap = Bestiary.PeerlessKeyGuideToolStripMenuItem.Image
-        Dim hIcon As IntPtr = bmp.GetHicon
-        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(bmp)
         Me.Text = Bestiary.PeerlessKeyGuideToolStripMenuItem.Text
 
         'Menu

@@ -466,10 +466,8 @@ Public Class Pet_Maker
         Dim bpm As System.Drawing.Bitmap = CType(MainFrm.PetMakerToolStripMenuItem.Image, System.Drawing.Bitmap)
         cmbMin.SelectedIndex = 0
         cmbMax.SelectedIndex = 0
-        Dim hIcon As IntPtr = bpm.GetHicon()
-        Dim ico As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
-        Me.Icon = CType(ico.Clone(), System.Drawing.Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Dim ico As System.Drawing.Icon = MainFrm.IconOf(bpm)
+        Me.Icon = ico
     End Sub
 
     Private Sub textbox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles textbox.KeyPress, PetName.KeyPress

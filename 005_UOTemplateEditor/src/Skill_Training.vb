@@ -80,9 +80,7 @@ Public Class Skill_Training
         EnabeBeastsEditingToolStripMenuItem.Text = enableEdit
         StatusStrip1.Visible = BeastEdit
         Dim temp As Bitmap = MainFrm.TabImages.Images(MainFrm.Notes.ImageIndex)
-        Dim hIcon As IntPtr = temp.GetHicon
-        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(temp)
         WHToolStripMenuItem.Visible = MainFrm.DebugMode
 
         ' With no path or no file, the guide starts empty.

@@ -8,11 +8,7 @@ Public Class Slayers
         MainFrm.applyLanguage(Me)
 
         Dim Ico As Bitmap = Bestiary.SlayersTableToolStripMenuItem.Image
-        Dim hIcon As IntPtr = Ico.GetHicon
-        Using tmpIcon As Icon = Icon.FromHandle(hIcon)
-            Icon = CType(tmpIcon.Clone, Icon)
-        End Using
-        MainFrm.DestroyIcon(hIcon)
+        Icon = MainFrm.IconOf(Ico)
 
         Me.Text = Bestiary.SlayersTableToolStripMenuItem.Text
 

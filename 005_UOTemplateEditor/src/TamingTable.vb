@@ -109,11 +109,7 @@ Public Class TamingTable
         Me.Cursor = Cursors.WaitCursor
         MainFrm.applyLanguage(Me)
         Dim icoImage As Drawing.Bitmap = DirectCast(Bestiary.TamingTableToolStripMenuItem.Image, Drawing.Bitmap)
-        Dim hIcon As IntPtr = icoImage.GetHicon
-        Using tmpIcon As Drawing.Icon = Drawing.Icon.FromHandle(hIcon)
-            Me.Icon = DirectCast(tmpIcon.Clone, Drawing.Icon)
-        End Using
-        MainFrm.DestroyIcon(hIcon)
+        Me.Icon = MainFrm.IconOf(icoImage)
         Me.Text = Bestiary.TamingTableToolStripMenuItem.Text
         Me.Cursor = Cursors.Arrow
     End Sub

@@ -7,11 +7,7 @@ Public Class WeaponLibrary
   Private Sub WeaponLibrary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Me.Cursor = Cursors.WaitCursor
     MainFrm.applyLanguage(Me)
-    Dim hIcon As IntPtr = CType(Item_Maker.WeaponsLibraryToolStripMenuItem.Image, Bitmap).GetHicon
-    Using tmpIcon As Icon = Icon.FromHandle(hIcon)
-      Icon = CType(tmpIcon.Clone(), Icon)
-    End Using
-    MainFrm.DestroyIcon(hIcon)
+    Icon = MainFrm.IconOf(CType(Item_Maker.WeaponsLibraryToolStripMenuItem.Image, Bitmap))
     Text = Item_Maker.WeaponsLibraryToolStripMenuItem.Text
     loadFile()
     Me.Cursor = Cursors.Arrow
