@@ -29,6 +29,16 @@ Public Class ZipTests
         Assert.Equal("alpha alpha alpha", File.ReadAllText(Path.Combine(outDir, "a.txt")))
         Assert.Equal("beta", File.ReadAllText(Path.Combine(outDir, "b.txt")))
         Assert.Equal("gamma", File.ReadAllText(Path.Combine(outDir, "sub", "c.txt")))
+        ' Other zip tools also store each folder as an entry of its own ("sub/").
+        Dim withFolder As String = Path.Combine(dir, "withfolder.zip")
+        Using zs As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(withFolder))
+            zs.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("sub/"))
+            zs.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("sub/c.txt"))
+            zs.Write(Text.Encoding.ASCII.GetBytes("gamma"), 0, 5)
+        End Using
+        Dim folderOut As String = Path.Combine(dir, "folderout")
+        Assert.True(Zip.ExtractAllEntries(withFolder, folderOut))
+        Assert.Equal("gamma", File.ReadAllText(Path.Combine(folderOut, "sub", "c.txt")))
     End Sub
 
     <Fact>
@@ -60,5 +70,23 @@ Public Class ZipTests
         ' A source that cannot be read stops the run and no archive is left behind.
         Assert.False(Zip.CompressFiles(New String() {Path.Combine(dir, "nofile.txt")}, missing))
         Assert.False(File.Exists(missing))
+    End Sub
+
+    <Fact>
+    Public Sub Failed_extraction_returns_False_and_leaves_the_destination_as_it_was()
+        Dim src As String = Sources()
+        Dim archive As String = Path.Combine(dir, "folder.zip")
+        Assert.True(Zip.CompressFolder(src, archive, True, True, Zip.CompressionLevel.High, Zip.PathType.Relative, False, True))
+        Dim outDir As String = Path.Combine(dir, "out")
+        ' A name the archive does not hold.
+        Assert.False(Zip.ExtractEntriesByName(archive, outDir, New String() {"a.txt", "none.txt"}))
+        Assert.False(File.Exists(Path.Combine(outDir, "a.txt")))
+        ' With overwrite, a.txt is replaced before "sub" (a file here) stops sub/c.txt: the old
+        ' a.txt comes back.
+        Directory.CreateDirectory(outDir)
+        File.WriteAllText(Path.Combine(outDir, "a.txt"), "old")
+        File.WriteAllText(Path.Combine(outDir, "sub"), "a file")
+        Assert.False(Zip.ExtractAllEntries(archive, outDir, Zip.PathType.Relative, True, False))
+        Assert.Equal("old", File.ReadAllText(Path.Combine(outDir, "a.txt")))
     End Sub
 End Class

@@ -576,6 +576,9 @@ Public NotInheritable Class Zip
                 files.Add(resultFile, originalPath)
                 i += 1
             End While
+        Catch
+            ' An entry that cannot be read, such as a name that FindEntry did not find (-1),
+            ' leaves i short, so the temp files are removed below and False is returned.
         Finally
             zf.Close()
         End Try
@@ -590,9 +593,11 @@ Public NotInheritable Class Zip
                 While i < indices.Length
                     Dim resultFile As String = files.Keys(i)
                     ' Without overwrite, an existing destination is left untouched and its
-                    ' temp file is not moved, yet the entry still counts as done.
+                    ' temp file is not moved, yet the entry still counts as done. With overwrite
+                    ' the old file waits beside the temp file until every move is done, so a
+                    ' failure can put it back.
                     If File.Exists(files(resultFile)) And overwrite Then
-                        File.Delete(files(resultFile))
+                        File.Move(files(resultFile), resultFile & ".old")
                     End If
                     ' Only the deepest missing folder is recorded, although CreateDirectory
                     ' also creates any missing parents.
@@ -600,7 +605,10 @@ Public NotInheritable Class Zip
                         Directory.CreateDirectory(Path.GetDirectoryName(files(resultFile)))
                         createdFolders.Add(Path.GetDirectoryName(files(resultFile)))
                     End If
-                    If Not File.Exists(files(resultFile)) Then
+                    ' A directory entry (a name ending in "/") only needs its folder, made above.
+                    If files(resultFile).EndsWith(Path.DirectorySeparatorChar) Then
+                        File.Delete(resultFile)
+                    ElseIf Not File.Exists(files(resultFile)) Then
                         File.Move(resultFile, files(resultFile))
                     End If
                     i += 1
@@ -611,6 +619,9 @@ Public NotInheritable Class Zip
 
         If i = indices.Length Then
             ' All files were successfully verified and moved in to place
+            For Each resultFile As String In files.Keys
+                If File.Exists(resultFile & ".old") Then File.Delete(resultFile & ".old")
+            Next
             Return True
         Else
             ' Verification failed on one of the files. Delete the verified files and any created folders and return false
@@ -634,6 +645,13 @@ Public NotInheritable Class Zip
                 ElseIf File.Exists(files(resultFile)) Then
                     Try
                         File.Delete(files(resultFile))
+                    Catch
+                    End Try
+                End If
+                ' A destination replaced with overwrite gets its old file back.
+                If File.Exists(resultFile & ".old") Then
+                    Try
+                        File.Move(resultFile & ".old", files(resultFile))
                     Catch
                     End Try
                 End If
