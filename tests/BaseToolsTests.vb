@@ -56,6 +56,8 @@ Public Class BaseToolsTests
         Assert.Equal(#4/18/1954#, Calendario.PasquaGregoriana(1954))
         Assert.Equal(2451545.0, Calendario.GiornoGiuliano(1, 1, 2000, 0, 0, 0))
         Assert.Equal(2460401.0, Calendario.GiornoGiuliano(31, 3, 2024, 0, 0, 0))
+        ' Greenwich sidereal time on 1 January 2000 at 0h is 6h39m51s, 99.97 degrees.
+        Assert.InRange(CDbl(Calendario.TempoSidereo1(1, 1, 2000, 0, 0, 0)), 99.9, 100.0)
     End Sub
 
     <Fact>

@@ -223,6 +223,12 @@ Public Class ImbuingCostCalculatorTests
         Ctl(Of ToolStripMenuItem)(main, "LoadProjectToolStripMenuItem").PerformClick()
         Assert.Equal(durability, Ctl(Of ListView)(main, "Items").Items(0).SubItems(1).Text)
         Assert.Equal(ChestWithPowders, Materials(main))
+        ' A template gone from the Items folder takes its own durability with it.
+        BaseTools.XMLOP.EditElement(project, "FILES", "Armor_Gone.uteItem|Armor_Chest.uteItem|")
+        BaseTools.XMLOP.EditElement(project, "DURABILITIES", "200|" & durability & "|")
+        Press("Open")
+        Ctl(Of ToolStripMenuItem)(main, "LoadProjectToolStripMenuItem").PerformClick()
+        Assert.Equal(durability, Ctl(Of ListView)(main, "Items").Items(0).SubItems(1).Text)
 
         AddChest(main)
         Press("Cancel")

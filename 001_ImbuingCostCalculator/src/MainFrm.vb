@@ -829,8 +829,8 @@ Public Class MainFrm
             ' Only the file names are stored, and each is resolved again under the current
             ' editor's Items folder. The trailing pipe leaves an empty last entry, which fails the
             ' existence check and is skipped.
-            For Each fil As String In itms.Split("|")
-                crap = fil
+            For n As Integer = 0 To itms.Split("|").Length - 1
+                crap = itms.Split("|")(n)
                 crap = Path.Combine(UOTE_Path, "Items", crap)
                 If File.Exists(crap) Then
                     Dim item As New ListViewItem
@@ -838,12 +838,13 @@ Public Class MainFrm
                     Dim temp As String = IO.Path.GetFileNameWithoutExtension(crap)
                     temp = temp.Split("\"c, "/"c)(temp.Split("\"c, "/"c).Length - 1)
                     item.Text = temp.Split("_")(1)
+                    ' The durability stands at the file name's position, so a skipped file
+                    ' skips its own.
+                    item.SubItems.Add(durs.Split("|")(n))
                     Items.Items.Add(item)
                 End If
             Next
             For Each itm As ListViewItem In Items.Items
-                ' Durabilities are matched to items by their position in the list.
-                itm.SubItems.Add(durs.Split("|")(itm.Index))
                 AddItemRegs(itm.Index)
             Next
             CalcCost()

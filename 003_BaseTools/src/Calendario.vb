@@ -369,12 +369,14 @@ Public Class Calendario
     Shared Function TempoSidereo1(ByVal g, ByVal ms, ByVal a, ByVal h, ByVal mn, ByVal s)
         Dim eps As Double 'Obliquità ecliittica.
         Dim d As Integer = GiornoGiuliano(g, ms, a, 0, 0, 0)
-        Dim T As Integer = SecoloGiuliano(d)
+        ' GiornoGiuliano gives the noon value of the date; this formula counts from 0h.
+        Dim T As Double = SecoloGiuliano(d - 0.5)
         Dim T2 As Double = T * T ' T squared
         Dim T3 As Double = T2 * T
         Dim pt As Double
         Dim t1 As Double
-        Dim t0 As Double = Math.Floor(0.276919398 + 100.0021359 * T + 0.000001075 * T2) * 24
+        ' The fraction of a turn gives the sidereal time at 0h in hours.
+        Dim t0 As Double = ((0.276919398 + 100.0021359 * T + 0.000001075 * T2) Mod 1) * 24
         Dpsi = 0 'Utile solo nel calcolo del sole vero
         Deps = 0 'Serve per nutazione
         Nutazione(T) 'Calcola una più correcte epsilon in Deps, and solar lon in Dpsi.
