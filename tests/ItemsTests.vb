@@ -490,6 +490,22 @@ Public Class ItemsTests
         Assert.Equal({"h11 Set", "h11 Cap"}, {Member(sm, "SetName").Text, rows.Items(0).SubItems(1).Text})
         Assert.Equal("20", Row(props, "Luck").SubItems(1).Text)
         Assert.NotEqual("", Row(props, "Luck").ToolTipText)
+        ' An edited value asks for a save again; Hit Lower Defense keeps the value it takes.
+        Raise(sm, "PropertyTotal_SubItemClicked", props, New ListViewEx.SubItemEventArgs(Row(props, "Luck"), 1))
+        CType(Member(sm, "TextBox"), TextBox).Text = "25"
+        props.EndEditing(True)
+        Assert.False(sm.saved)
+        Click(sm, "Add")
+        CType(Member(sm, "ModList"), ComboBox).Text = main.HLD
+        props.EndEditing(True)
+        Raise(sm, "PropertyTotal_SubItemClicked", props, New ListViewEx.SubItemEventArgs(Row(props, main.HLD), 1))
+        CType(Member(sm, "TextBox"), TextBox).Text = "30"
+        props.EndEditing(True)
+        Member(sm, "SetName").Text = "h11 Other"
+        Click(sm, "SaveCurrentSetToolStripMenuItem")
+        sm.FileCall(Path.Combine(Dir("Sets"), "h11 Other.uteSet"))
+        IO.File.Delete(Path.Combine(Dir("Sets"), "h11 Other.uteSet"))
+        Assert.Equal("30", Row(props, main.HLD).SubItems(1).Text)
         sm.Close()
         ' The set counts once all its pieces are worn, and stops with one taken off.
         Dim sets As ListView = Member(main, "Sets")
@@ -510,6 +526,14 @@ Public Class ItemsTests
         main.RemoveItem(Member(main, "ShoesItem"))
         Assert.Equal(0, sets.Items.Count)
         Assert.Equal({"40", "0"}, {Total(main, "Luck"), Total(main, "Hit Point Increase")})
+        ' A set's skill bonus comes off without the skill row the user keeps.
+        Xml(Path.Combine(Dir("Sets"), "h11 Skill.uteSet"), "Set", "<Head>Head_h11 Cap.uteItem</Head><Shoes>Shoes_h11 Boots.uteItem</Shoes><Anatomy>5|Total</Anatomy>")
+        Dim skills As ListView = Member(main, "SkillListView")
+        skills.Items.Add(New ListViewItem({"Anatomy", "50", "0", "100", "0"}))
+        main.LoadItem(Member(main, "ShoesItem"), "Shoes_h11 Boots.uteItem", True)
+        Assert.Equal("5", Row(skills, "Anatomy").SubItems(2).Text)
+        main.RemoveItem(Member(main, "ShoesItem"))
+        Assert.Equal({"50", "0"}, {Row(skills, "Anatomy").SubItems(1).Text, Row(skills, "Anatomy").SubItems(2).Text})
     End Sub
 
     <Fact>

@@ -293,8 +293,9 @@ Public Class Item_Set_Maker
         Dim applyValue As String
         'Save Properties
         For i As Integer = 0 To PropertyTotal.Items.Count - 1
-            ' Properties that take no value are saved with only their apply-to setting.
-            isStringVal = MainFrm.CheckIsNoValueProps(PropertyTotal.Items(i).Text.Replace(" ", "_"))
+            ' Properties that take no value are saved with only their apply-to setting; HLD and
+            ' HLA keep their value.
+            isStringVal = MainFrm.CheckIsNoValueProps(PropertyTotal.Items(i).Text.Replace(" ", "_")) And PropertyTotal.Items(i).Text <> MainFrm.HLD And PropertyTotal.Items(i).Text <> MainFrm.HLA
             applyValue = PropertyTotal.Items(i).SubItems(2).Text
             ' The apply-to text is stored in English by position: index 0 is "Per Piece", anything
             ' else is "Total".
@@ -395,7 +396,7 @@ Public Class Item_Set_Maker
                         If ReadModValue <> "" Then
                             Dim ReadModValue_Int As Integer = 0
                             Dim ReadModValue_text As String = ""
-                            If ischeckString = False Then
+                            If ischeckString = False Or ReadModValue.Contains("|") Then
                                 ' "5|Total" gives the value 5 and the apply text "Total".
                                 ReadModValue_Int = ReadModValue.Split("|")(0)
                                 ReadModValue_text = ReadModValue.Split("|")(1)
@@ -553,6 +554,7 @@ Public Class Item_Set_Maker
     End Sub
 
     Private Sub PropertyTotal_SubItemEndEditing(ByVal sender As Object, ByVal e As ListViewEx.SubItemEndEditingEventArgs) Handles PropertyTotal.SubItemEndEditing
+        saved = False
         ' A row left blank or naming an unknown property is removed.
         If (e.DisplayText = "" Or ModList.Items.Contains(e.DisplayText) = False) And e.SubItem = 0 Then
             e.Item.Remove()

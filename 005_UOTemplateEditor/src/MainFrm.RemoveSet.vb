@@ -85,7 +85,9 @@ Partial Public Class MainFrm
                                     If finded = False Then
                                         Dim istanza0 As ListViewItem = PropsList.Items.Add(PROP)
                                         If notvalue = False Then
-                                            istanza0.SubItems.Add(setval)
+                                            ' The piece never got the bonus, so it is owed the
+                                            ' amount taken off the totals below.
+                                            istanza0.SubItems.Add(-setval)
                                         End If
                                     End If
                                     ' The mage weapon property is counted in the totals under the
@@ -234,7 +236,7 @@ Partial Public Class MainFrm
                                 For I0 As Integer = 0 To SkillListView.Items.Count - 1
                                     If SkillListView.Items(I0).Text = PROP Then
                                         SkillListView.Items(I0).SubItems.Item(2).Text = SkillListView.Items(I0).SubItems(2).Text - setval
-                                        If SkillListView.Items(I0).SubItems(2).Text = 0 Then
+                                        If SkillListView.Items(I0).SubItems(1).Text = 0 Then
                                             SkillListView.Items.Item(I0).Remove()
                                         End If
                                         found = True
@@ -246,7 +248,7 @@ Partial Public Class MainFrm
                                     For I0 As Integer = 0 To SoulstoneView.Items.Count - 1
                                         If SoulstoneView.Items(I0).SubItems(1).Text = PROP Then
                                             SoulstoneView.Items(I0).SubItems(3).Text = SoulstoneView.Items(I0).SubItems(3).Text - setval
-                                            If SoulstoneView.Items(I0).SubItems(3).Text = 0 Then
+                                            If SoulstoneView.Items(I0).SubItems(2).Text = 0 Then
                                                 SoulstoneView.Items(I0).Remove()
                                             End If
                                             found = True
