@@ -420,7 +420,8 @@ Public Class CharacterTests
         Dim main As MainFrm = Started()
         Dim ids As List(Of String) = File.ReadAllLines(Path.Combine(Application.StartupPath, "Skills.ute")).Select(Function(l) l.Trim()).ToList()
         Dim standin As String = Path.Combine(Path.GetTempPath(), "h12 uoa.txt")
-        File.WriteAllText(standin, "name = h12 Bob" & vbLf & "realm = Atlantic" & vbLf & "str = 125" & vbLf & "int = 25" & vbLf & "dex = 110" & vbLf &
+        ' A shard that Shards.ute does not list.
+        File.WriteAllText(standin, "name = h12 Bob" & vbLf & "realm = Test Center" & vbLf & "str = 125" & vbLf & "int = 25" & vbLf & "dex = 110" & vbLf &
                           ids.IndexOf("Magery") & " = 110.5" & vbLf & ids.IndexOf("Anatomy") & " = 100" & vbLf)
         Environment.SetEnvironmentVariable("UOASSIST_STANDIN", standin)
         Try
@@ -430,7 +431,7 @@ Public Class CharacterTests
             Environment.SetEnvironmentVariable("UOASSIST_STANDIN", Nothing)
         End Try
         Assert.Equal("h12 Bob", CType(Member(main, "CharName"), TextBox).Text)
-        Assert.Equal("Atlantic", CType(Member(main, "ShardList"), ComboBox).Text)
+        Assert.Equal("Test Center", CType(Member(main, "ShardList"), ComboBox).Text)
         ' 125 + 25 + 110 = 260 is over 255: the 5 come off str, the largest; the stat cap is 255.
         Assert.Equal("120|25|110|255", String.Join("|", CObj(Member(main, "str")).Tag, CObj(Member(main, "int")).Tag, CObj(Member(main, "dex")).Tag, CType(Member(main, "StatCap"), ComboBox).Text))
         Assert.Equal("110.5|115", Row(Skills(main), "Magery").SubItems(1).Text & "|" & Row(Skills(main), "Magery").SubItems(3).Text)

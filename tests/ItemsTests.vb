@@ -539,12 +539,13 @@ Public Class ItemsTests
     <Fact>
     Public Sub UOAssistTextAndTheCommandLineMakeItems()
         Dim main As MainFrm = Started()
-        ' UOAssist's item stream as copied: one item a line; Yes saves them at once.
-        Clipboard.SetText("h11 Gold Ring Weight 1 Luck 80 Faster Casting 1" & vbCrLf)
+        ' UOAssist's item stream as copied: one item a line; Yes saves them at once. A property
+        ' without a value may end the line.
+        Clipboard.SetText("h11 Gold Ring Weight 1 Luck 80 Faster Casting 1 Spell Channeling" & vbCrLf)
         modal.Answer("Yes", "OK")
         Click(main, "ImportUOAssistItemStreamToolStripMenuItem")
         Dim ring As String = Path.Combine(Dir("Items"), "Ring_h11 gold ring.uteItem")
-        Assert.Equal({"80|False", "1|False"}, {"Luck", "Faster_Casting"}.Select(Function(n) BaseTools.XMLOP.ReadElement(ring, n)))
+        Assert.Equal({"80|False", "1|False", "|False"}, {"Luck", "Faster_Casting", "Spell_Channeling"}.Select(Function(n) BaseTools.XMLOP.ReadElement(ring, n)))
         Assert.True(main.Enabled)
         ' The command line: "prepare|n" holds the window until n items came or "endofitems".
         main.CreateEUOItem(New ReadOnlyCollection(Of String)({"prepare|2"}))

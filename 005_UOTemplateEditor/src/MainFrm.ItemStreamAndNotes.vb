@@ -121,12 +121,13 @@ Partial Public Class MainFrm
 
                 If xPos > 0 Then
                     ' InStr is 1-based, so adding the name length gives the 0-based index one
-                    ' character past the separator. In "anatomy +10", xPos lands on "+".
+                    ' character past the separator. In "anatomy +10", xPos lands on "+". Mid
+                    ' reads nothing past the end, where a name ends the line.
                     xPos = xPos + ModList.Items(i).ToString.Length
                     If CheckIsSkill(ModList.Items(i).ToString) Then
                         ' A skill name counts only when a "+" follows it, so the same words
                         ' appearing without a bonus are not read as a skill value.
-                        If uoaStream.Text(xPos) <> "+" Then
+                        If Mid(uoaStream.Text, xPos + 1, 1) <> "+" Then
                             Continue For
                         End If
                     End If
@@ -138,7 +139,7 @@ Partial Public Class MainFrm
                         ValLen += 1
                     Next
 
-                    appo = Trim(ModList.Items(i) & " " & uoaStream.Text.Substring(xPos, ValLen).Replace("+", ""))
+                    appo = Trim(ModList.Items(i) & " " & Mid(uoaStream.Text, xPos + 1, ValLen).Replace("+", ""))
 
                     mods &= appo & "$"
 
@@ -188,7 +189,8 @@ Partial Public Class MainFrm
         Next
     End Sub
     Private Sub Bold_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bold.Click
-        If Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Bold) Then Exit Sub
+        ' A selection in several fonts has no SelectionFont and is left as it is, here and below.
+        If Notepad.SelectionFont Is Nothing OrElse Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Bold) Then Exit Sub
         Dim theFont As Font = Notepad.SelectionFont
         Dim style As New FontStyle
         With theFont
@@ -203,7 +205,7 @@ Partial Public Class MainFrm
         Notepad.Focus()
     End Sub
     Private Sub Italic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Italic.Click
-        If Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Italic) Then Exit Sub
+        If Notepad.SelectionFont Is Nothing OrElse Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Italic) Then Exit Sub
         Dim theFont As Font = Notepad.SelectionFont
         Dim style As New FontStyle
         With theFont
@@ -216,7 +218,7 @@ Partial Public Class MainFrm
         Notepad.Focus()
     End Sub
     Private Sub Underline_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Underline.Click
-        If Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Underline) Then Exit Sub
+        If Notepad.SelectionFont Is Nothing OrElse Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Underline) Then Exit Sub
         Dim theFont As Font = Notepad.SelectionFont
         Dim style As New FontStyle
         With theFont
@@ -229,7 +231,7 @@ Partial Public Class MainFrm
         Notepad.Focus()
     End Sub
     Private Sub Strikeout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Strikeout.Click
-        If Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Strikeout) Then Exit Sub
+        If Notepad.SelectionFont Is Nothing OrElse Not Notepad.SelectionFont.FontFamily.IsStyleAvailable(FontStyle.Strikeout) Then Exit Sub
         Dim theFont As Font = Notepad.SelectionFont
         Dim style As New FontStyle
         With theFont
@@ -388,7 +390,8 @@ Partial Public Class MainFrm
             CharName.Text = CharName.Text.Replace(realm, "").Replace(")", "").Replace("(", "").Trim
             indx = ShardList.Items.IndexOf(realm)
             ShardList.SelectedIndex = indx
-            ShardList.Text = CStr(ShardList.Items(indx))
+            ' A realm missing from the list is kept as typed.
+            ShardList.Text = realm
         End If
 
         ' tStat is the highest of the three values. On a tie, more than one flag below is set.
