@@ -98,6 +98,7 @@ Public Class BestiaryTests
             Next
             ' The name cell renamed in place, a picture given, then saved: the old file goes, the new one comes.
             beasts.GetType().GetMethod("DataView_SubItemClicked", Flags).Invoke(beasts, {grid, New ListViewEx.SubItemEventArgs(grid.Items("Name"), 2)})
+            Assert.Equal(Cell(beasts, "Name"), CType(Member(beasts, "PlainTXT"), TextBox).Text)
             CType(Member(beasts, "PlainTXT"), TextBox).Text = "H14 Wyrm"
             grid.EndEditing(True)
             Assert.True(beasts.changed)
@@ -213,6 +214,7 @@ Public Class BestiaryTests
     Public Sub PeerlessGuideListsTheCreaturesItNames()
         Started()
         IO.File.WriteAllText(Path.Combine(Application.StartupPath, "Peerless", "H14 Lair.utePrls"), "{\rtf1\ansi Kill the H14 Drake, then the H14 Ettin.\par}")
+        IO.File.WriteAllText(Path.Combine(Application.StartupPath, "Peerless", "H14 Other.utePrls"), "{\rtf1\ansi Another.\par}")
         Click(Bestiary_(), "PeerlessKeyGuideToolStripMenuItem")
         Dim guide As PeerlessKey = CType(Member(Forms(), "PeerlessKey"), PeerlessKey)
         Try
@@ -227,6 +229,13 @@ Public Class BestiaryTests
             rtf.Text &= " Beware the H14 Ettin's club."
             Assert.Equal({"H14 Drake", "H14 Ettin"}, Texts(creatures))
             Assert.True(guide.changed)
+            ' Another guide chosen with the edit unsaved asks first; Cancel keeps the edit.
+            Dim modal As New ModalAnswers
+            CType(Member(guide, "PeerlessList"), ListView).SelectedItems.Clear()
+            modal.Answer("Cancel")
+            CType(Member(guide, "PeerlessList"), ListView).FindItemWithText("H14 Other").Selected = True
+            Assert.Equal(1, modal.Seen.Count)
+            Assert.EndsWith("club.", rtf.Text.TrimEnd())
             ' Saved under the name typed into the question: the file holds rich text.
             Dim typer As New Timer With {.Interval = 100}
             AddHandler typer.Tick, Sub()

@@ -387,6 +387,11 @@ Public Class CharacterTests
         main.clear()
         main.FileCall(main, EventArgs.Empty, CharFile("h12 Face"))
         Assert.Equal(4, avatar.Image.Width)
+        ' Saved again under a numbered name, the copy gets its own avatar and the first keeps its.
+        modal.Answer("No")
+        main.Save()
+        Assert.True(File.Exists(Path.Combine(Dir("Characters"), "h12 Face (1).png")) And File.Exists(Path.Combine(Dir("Characters"), "h12 Face.png")))
+        main.FileCall(main, EventArgs.Empty, CharFile("h12 Face"))
         Click(main, "RemoveToolStripMenuItem1")
         modal.Answer("Yes")
         main.Save()

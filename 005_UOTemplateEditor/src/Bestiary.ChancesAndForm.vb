@@ -402,7 +402,7 @@ Partial Public Class Bestiary
                     yesnocombo.SelectAll()
                 Else
                     DataView.StartEditing(PlainTXT, e.Item, e.SubItem)
-                    PlainTXT.Text = MainFrm.None
+                    If e.Item.SubItems(2).Text = "" Then PlainTXT.Text = MainFrm.None
                     PlainTXT.SelectAll()
                 End If
             End If

@@ -64,7 +64,9 @@ Partial Public Class MainFrm
         'PERSONAGGIO
         Dim pp As String = f.Replace("uteChar", "")
         Try
-            If imageFile.Text <> "" Then
+            ' Only this file's own old avatar goes; another character's, or one saved under the
+            ' old name, stays.
+            If imageFile.Text.StartsWith(pp) Then
                 File.Delete(imageFile.Text)
             End If
         Catch ex As Exception

@@ -416,11 +416,15 @@ Public Class PeerlessKey
     Private Sub PeerlessList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PeerlessList.SelectedIndexChanged
         'Carica il peerless selezionato
         If PeerlessList.SelectedItems.Count > 0 Then
+            ' Unsaved edits are offered for saving first; a save reloads the list, so the chosen
+            ' guide's path is kept.
+            Dim guide As String = PeerlessList.SelectedItems.Item(0).Tag
+            If Not checkSaved() Then Exit Sub
             wait(False)
             clear()
             ' Tag holds the full path set in loadFiles. LoadFile with only a path expects RTF
             ' content, matching SaveFile in save().
-            rtfGuide.LoadFile(PeerlessList.SelectedItems.Item(0).Tag)
+            rtfGuide.LoadFile(guide)
             ' Mono's LoadFile raises no TextChanged, so the creature list is refreshed here. That
             ' and clear() set changed to True. It has to be reset after loading.
             rtfGuide_TextChanged(rtfGuide, EventArgs.Empty)
