@@ -418,6 +418,15 @@ Public Class CharacterTests
         Assert.Equal(main.question20.Split("|")(0) & " h12 pack.utePack?", modal.Said(2))
         Assert.True(File.Exists(CharFile("h12 Packed")) And File.Exists(item))
         Assert.Contains("h12 Packed", CType(Member(main, "LoadRecentCharacterToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
+        ' A file gone from the folders is reported as a failure and gives the window back.
+        CType(Member(main, "avatar"), PictureBox).Image = New Bitmap(4, 4)
+        modal.Answer("Yes")
+        main.Save()
+        File.Delete(Path.Combine(Dir("Characters"), "h12 Packed.jpg"))
+        modal.Answer(Path.Combine(Path.GetTempPath(), "h12 pack2.utePack"), "OK")
+        Click(main, "ExportCharacterToolStripMenuItem")
+        Assert.Equal(main.error6.Split("|")(1), modal.Seen.Last())
+        Assert.True(main.Enabled)
     End Sub
 
     <Fact>

@@ -17,6 +17,10 @@ Partial Public Class MainFrm
         If SFD.ShowDialog = Windows.Forms.DialogResult.OK Then
             wait(False)
             Me.Enabled = False
+            ' Whatever fails below (a file gone or locked, the archive not written) is reported, and
+            ' the temp folder goes and the form comes back in any case.
+            Dim FP As String = ""
+            Try
             Dim itmImagePath As String
             Dim FN As String
             Dim Path As String = Application.StartupPath() & "\Characters\"
@@ -274,7 +278,7 @@ Partial Public Class MainFrm
             Next i
             Dim _Files() As String = FullFilename.Split("|")
             Randomize()
-            Dim FP As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\UOTEMP" & Rnd(100)
+            FP = My.Computer.FileSystem.SpecialDirectories.Temp & "\UOTEMP" & Rnd(100)
             'Begin Export Temp
             If Directory.Exists(FP) Then
                 My.Computer.FileSystem.DeleteDirectory(FP, FileIO.DeleteDirectoryOption.DeleteAllContents)
@@ -313,10 +317,18 @@ Partial Public Class MainFrm
                 End If
             Next
             Dim CompressError = CompressFolder(FP, SFD.FileName, True, True, CompressionLevel.Medium, PathType.Relative, True, True)
-            My.Computer.FileSystem.DeleteDirectory(FP, FileIO.DeleteDirectoryOption.DeleteAllContents)
-            MsgBox(question6.Split("|")(0), MsgBoxStyle.Information, question6.Split("|")(1))
-            wait(True)
-            Me.Enabled = True
+            If CompressError Then
+                MsgBox(question6.Split("|")(0), MsgBoxStyle.Information, question6.Split("|")(1))
+            Else
+                MsgBox(error6.Split("|")(0), MsgBoxStyle.Exclamation, error6.Split("|")(1))
+            End If
+            Catch ex As Exception
+                MsgBox(error6.Split("|")(0), MsgBoxStyle.Exclamation, error6.Split("|")(1))
+            Finally
+                If FP <> "" AndAlso Directory.Exists(FP) Then My.Computer.FileSystem.DeleteDirectory(FP, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                wait(True)
+                Me.Enabled = True
+            End Try
         End If
     End Sub
 #End Region
