@@ -325,7 +325,7 @@ Partial Public Class MainFrm
             Catch ex As Exception
                 MsgBox(error6.Split("|")(0), MsgBoxStyle.Exclamation, error6.Split("|")(1))
             Finally
-                If FP <> "" AndAlso Directory.Exists(FP) Then My.Computer.FileSystem.DeleteDirectory(FP, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                If Directory.Exists(FP) Then My.Computer.FileSystem.DeleteDirectory(FP, FileIO.DeleteDirectoryOption.DeleteAllContents)
                 wait(True)
                 Me.Enabled = True
             End Try
