@@ -54,10 +54,12 @@ Public Class BaseToolsTests
         Assert.Equal(#3/31/2024#, Calendario.PasquaGregoriana(2024))
         Assert.Equal(#4/20/2025#, Calendario.PasquaGregoriana(2025))
         Assert.Equal(#4/18/1954#, Calendario.PasquaGregoriana(1954))
-        Assert.Equal(2451545.0, Calendario.GiornoGiuliano(1, 1, 2000, 0, 0, 0))
-        Assert.Equal(2460401.0, Calendario.GiornoGiuliano(31, 3, 2024, 0, 0, 0))
+        Assert.Equal(2451544.5, Calendario.GiornoGiuliano(1, 1, 2000, 0, 0, 0))
+        Assert.Equal(2460401.0, Calendario.GiornoGiuliano(31, 3, 2024, 12, 0, 0))
         ' Greenwich sidereal time on 1 January 2000 at 0h is 6h39m51s, 99.97 degrees.
         Assert.InRange(CDbl(Calendario.TempoSidereo1(1, 1, 2000, 0, 0, 0)), 99.9, 100.0)
+        ' Six hours later it has turned by 6 × 15.04 degrees.
+        Assert.InRange(CDbl(Calendario.TempoSidereo(1, 1, 2000, 6, 0, 0)), 190.1, 190.3)
     End Sub
 
     <Fact>

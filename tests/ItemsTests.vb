@@ -268,7 +268,7 @@ Public Class ItemsTests
         Dim install As String = Path.Combine(Path.GetTempPath(), "h11ec" & Guid.NewGuid.ToString("N"))
         Dim logs As String = Path.Combine(install, "Logs")
         Directory.CreateDirectory(logs)
-        IO.File.WriteAllText(Path.Combine(logs, "Item.log"), "[01/02/2011 10:11:12]Exceptional Katana|Weapon Speed 2.5s|Weapon Damage 11-13|Hit Chance Increase 15%|Luck 80|Spell Channeling" & vbCrLf)
+        IO.File.WriteAllText(Path.Combine(logs, "Item.log"), "[01/02/2011 10:11:12]Exceptional Katana|Weapon Speed 2.5s|Weapon Damage 11-13|Hit Chance Increase 15%|Luck 100|Spell Channeling" & vbCrLf)
         IO.File.WriteAllLines(Path.Combine(logs, "ItemList.log"), {"[01/02/2011 10:11:12]Gold Ring|Luck 80", "[01/02/2011 10:11:13]Leather Gloves|Physical Resist 10%|Strength Bonus +5"})
         Dim keyName As String = "SOFTWARE\" & If(IntPtr.Size = 8, "Wow6432Node\", "") & "Electronic Arts\EA Games\Ultima Online Enhanced"
         Microsoft.Win32.Registry.LocalMachine.CreateSubKey(keyName).SetValue("InstallDir", install)
@@ -286,9 +286,10 @@ Public Class ItemsTests
             Click(im, "ECItemImportToolStripMenuItem")
             Assert.Equal({"Exceptional Katana", "Weapon", "Katana", "2.50", "11", "13"}, {"ItemName", "Layers", "cmbWeaponsType", "SpeedList", "cmbMin", "cmbMax"}.Select(Function(n) CStr(Member(im, n).Text)))
             Dim list As ListView = Member(im, "PropertyList")
-            Assert.Equal({"15", "80", ""}, {"Hit Chance Increase", "Luck", "Spell Channeling"}.Select(Function(n) Row(list, n).SubItems(1).Text))
+            Assert.Equal({"15", "100", ""}, {"Hit Chance Increase", "Luck", "Spell Channeling"}.Select(Function(n) Row(list, n).SubItems(1).Text))
+            Assert.DoesNotContain(list.Items.Cast(Of ListViewItem)(), Function(r) r.Text = "")
             ' The imported item is weighed and capped as a loaded one.
-            Assert.Equal({"297/450", "120"}, {CType(Member(im, "lblweight"), Label).Text, Row(list, "Luck").SubItems(2).Text})
+            Assert.Equal({"313/450", "120"}, {CType(Member(im, "lblweight"), Label).Text, Row(list, "Luck").SubItems(2).Text})
             Assert.False(IO.File.Exists(Path.Combine(logs, "Item.log")))
             ' From the list: the unsaved import asks first (No drops it).
             Click(im, "ImportItemFromAListToolStripMenuItem")
@@ -506,6 +507,13 @@ Public Class ItemsTests
         sm.FileCall(Path.Combine(Dir("Sets"), "h11 Other.uteSet"))
         IO.File.Delete(Path.Combine(Dir("Sets"), "h11 Other.uteSet"))
         Assert.Equal("30", Row(props, main.HLD).SubItems(1).Text)
+        ' A file that cannot be written (a name past the system's length) is a failed save, and
+        ' the window is given back.
+        Member(sm, "SetName").Text = New String("h"c, 300)
+        modal.Answer("OK")
+        Click(sm, "SaveCurrentSetToolStripMenuItem")
+        Assert.Equal({"Error"}, modal.Seen)
+        Assert.True(sm.Enabled)
         sm.Close()
         ' The set counts once all its pieces are worn, and stops with one taken off.
         Dim sets As ListView = Member(main, "Sets")

@@ -158,6 +158,12 @@ Public Class ToolWindowsTests
         Assert.Equal(12, text.Text.Length)
         Assert.True(text.Text.Any(AddressOf Char.IsLower) And text.Text.Any(AddressOf Char.IsUpper) And text.Text.Any(AddressOf Char.IsDigit))
         Assert.True(CType(Member(pw, "excellentlbl"), Label).Font.Bold)
+        ' At the least length too, no fix overwrites the only character of another class.
+        length.Text = "4"
+        For i As Integer = 1 To 300
+            Click(pw, "btnGenerate")
+            Assert.True(text.Text.Any(AddressOf Char.IsLower) And text.Text.Any(AddressOf Char.IsUpper) And text.Text.Any(AddressOf Char.IsDigit), text.Text)
+        Next
         text.Text = "abc"
         Assert.True(CType(Member(pw, "badlbl"), Label).Font.Bold)
         CType(Member(pw, "chkPassword"), CheckBox).Checked = True

@@ -70,6 +70,11 @@ Public Class ZipTests
         ' A source that cannot be read stops the run and no archive is left behind.
         Assert.False(Zip.CompressFiles(New String() {Path.Combine(dir, "nofile.txt")}, missing))
         Assert.False(File.Exists(missing))
+        ' With overwrite, a failed run leaves the old archive as it was.
+        Dim archive As String = Path.Combine(dir, "old.zip")
+        Assert.True(Zip.CompressFiles(New String() {Path.Combine(Sources(), "b.txt")}, archive))
+        Assert.False(Zip.CompressFiles(New String() {Path.Combine(dir, "nofile.txt")}, archive, Zip.DefaultLevel, Zip.PathType.None, True, True))
+        Assert.True(Zip.VerifyArchive(archive, True))
     End Sub
 
     <Fact>

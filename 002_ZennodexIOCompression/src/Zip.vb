@@ -209,10 +209,12 @@ Public NotInheritable Class Zip
                                           ByVal overwrite As Boolean, _
                                           ByVal testData As Boolean) As Boolean
         ' With overwrite False, CreateNew throws an IOException when archiveName exists; this
-        ' is not turned into a False return.
+        ' is not turned into a False return. With overwrite, an old archive is held untouched
+        ' until the new one is ready.
+        Dim existed As Boolean = File.Exists(archiveName)
         Dim archiveStream As FileStream
         If overwrite Then
-            archiveStream = File.Open(archiveName, FileMode.Create)
+            archiveStream = File.Open(archiveName, FileMode.OpenOrCreate)
         Else
             archiveStream = File.Open(archiveName, FileMode.CreateNew)
         End If
@@ -286,11 +288,10 @@ Public NotInheritable Class Zip
 
         Dim success As Boolean = i = sourceNames.Length AndAlso VerifyArchive(tempFileName, testData)
 
-        ' The placeholder is closed and deleted on both paths, so a failed run leaves no file
-        ' at archiveName. With overwrite, the old archive was already truncated when it was
-        ' opened.
+        ' The placeholder is closed and deleted on both paths, so a failed run leaves no new
+        ' file at archiveName. An old archive is replaced only on success.
         archiveStream.Close()
-        File.Delete(archiveName)
+        If success OrElse Not existed Then File.Delete(archiveName)
         If success Then
             File.Move(tempFileName, archiveName)
             Return True

@@ -272,9 +272,10 @@ Public Class Calendario
         TMP3 = -1 * Int((Int(TMP3 / 100) + 1) * 3 / 4)
         TMP1 = TMP1 + Int(275 * MM / 9) + DD + GG * TMP3
         ' Worked example: 1 January 2000 gives TMP1 = -3500 + 30 + 1 - 15 = -3484, then adding
-        ' 1721029 and 734000 gives 2451545, the Julian Day at noon of that date.
+        ' 1721029 and 734000 gives 2451545, the Julian Day at noon of that date. The time of day
+        ' counts from 0h, half a day earlier, so 1 January 2000 at 0h gives 2451544.5.
         TMP1 = TMP1 + 1721027 + 2 * GG + 367 * YY
-        GiornoGiuliano = TMP1
+        GiornoGiuliano = TMP1 + (h + mn / 60 + ss / 3600) / 24 - 0.5
 
         Return GiornoGiuliano
 
@@ -368,9 +369,8 @@ Public Class Calendario
     ''' <remarks>Tempo sidereo alla data indicata in gradi</remarks>
     Shared Function TempoSidereo1(ByVal g, ByVal ms, ByVal a, ByVal h, ByVal mn, ByVal s)
         Dim eps As Double 'Obliquità ecliittica.
-        Dim d As Integer = GiornoGiuliano(g, ms, a, 0, 0, 0)
-        ' GiornoGiuliano gives the noon value of the date; this formula counts from 0h.
-        Dim T As Double = SecoloGiuliano(d - 0.5)
+        Dim d As Double = GiornoGiuliano(g, ms, a, 0, 0, 0)
+        Dim T As Double = SecoloGiuliano(d)
         Dim T2 As Double = T * T ' T squared
         Dim T3 As Double = T2 * T
         Dim pt As Double
@@ -398,8 +398,7 @@ Public Class Calendario
         Dim T2 As Double = T * T
         Dim T3 As Double = T2 * T
 
-        ' This is mean sidereal time in degrees counted from JD 2451545. The day count comes from
-        ' GiornoGiuliano, which gives the noon value of the date.
+        ' This is mean sidereal time in degrees counted from JD 2451545 (noon of 1 January 2000).
         TempoSidereo = 280.46061837 + 360.98564736629 * (d - 2451545) + 0.000387933 * T2 - T3 / 38710000
         Dpsi = 0 '// Used only in computing stellar ephemeris below! 
         Deps = 0

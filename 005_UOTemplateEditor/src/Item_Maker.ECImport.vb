@@ -151,17 +151,17 @@ Partial Public Class Item_Maker
             End If
 
             Dim num As String = ""
-            ' The value is the last 3 characters when a sign appears and the last 2 otherwise, so
-            ' "Strength Bonus +5" gives "5" and "Strength Bonus". Values are assumed to fit that
-            ' width.
+            ' The value is the number that ends the text, with its sign but without a plus, so
+            ' "Strength Bonus +5" gives "5" and "Strength Bonus", and "Luck 150" gives "150" and
+            ' "Luck". The weapon damage read above ("11-13") leaves "11", which names no property.
             If toAdd.Contains("+") Or toAdd.Contains("-") Then
-                num = toAdd.Substring(toAdd.Length - 3, 3).Trim
+                num = toAdd.Substring(toAdd.TrimEnd("0123456789".ToCharArray()).TrimEnd("+-".ToCharArray()).Length).Trim
                 If num.Contains("+") Then num = num.Replace("+", "")
 
-                toAdd = toAdd.Substring(0, toAdd.Length - 3).Trim
+                toAdd = toAdd.TrimEnd("0123456789".ToCharArray()).TrimEnd("+-".ToCharArray()).Trim
             Else
-                num = toAdd.Substring(toAdd.Length - 2, 2).Trim
-                toAdd = toAdd.Substring(0, toAdd.Length - 2).Trim
+                num = toAdd.Substring(toAdd.TrimEnd("0123456789".ToCharArray()).Length).Trim
+                toAdd = toAdd.TrimEnd("0123456789".ToCharArray()).Trim
             End If
 
             Dim lineToUse As Integer = -1

@@ -272,51 +272,58 @@ Public Class Item_Set_Maker
         End If
 
         wait(False)
-        XMLOP.CreaXML(FileName, "Set")
+        ' A file that cannot be written is reported as a failed save, and the window is given
+        ' back in every case.
+        Try
+            XMLOP.CreaXML(FileName, "Set")
 
-        'Save Items
-        For i As Integer = 0 To ItemsList.Items.Count - 1
-            ' Element names use the untranslated layer so a saved set does not depend on the UI
-            ' language.
-            Dim name As String = Layers.Items(LangLayersList.Items.IndexOf(ItemsList.Items(i).Text))
-            If ItemsList.Items(i).SubItems(1).Text = MainFrm.NONEtext Then
-                ' An empty slot is always stored as "<NONE>", whatever the UI language; loading
-                ' maps it back.
-                XMLOP.AppendElement(FileName, name, name & "_<NONE>.uteItem")
-            Else
-                XMLOP.AppendElement(FileName, name, name & "_" & ItemsList.Items(i).SubItems(1).Text & ".uteItem")
-            End If
-        Next
+            'Save Items
+            For i As Integer = 0 To ItemsList.Items.Count - 1
+                ' Element names use the untranslated layer so a saved set does not depend on the UI
+                ' language.
+                Dim name As String = Layers.Items(LangLayersList.Items.IndexOf(ItemsList.Items(i).Text))
+                If ItemsList.Items(i).SubItems(1).Text = MainFrm.NONEtext Then
+                    ' An empty slot is always stored as "<NONE>", whatever the UI language; loading
+                    ' maps it back.
+                    XMLOP.AppendElement(FileName, name, name & "_<NONE>.uteItem")
+                Else
+                    XMLOP.AppendElement(FileName, name, name & "_" & ItemsList.Items(i).SubItems(1).Text & ".uteItem")
+                End If
+            Next
 
 
-        Dim isStringVal As Boolean
-        Dim applyValue As String
-        'Save Properties
-        For i As Integer = 0 To PropertyTotal.Items.Count - 1
-            ' Properties that take no value are saved with only their apply-to setting; HLD and
-            ' HLA keep their value.
-            isStringVal = MainFrm.CheckIsNoValueProps(PropertyTotal.Items(i).Text.Replace(" ", "_")) And PropertyTotal.Items(i).Text <> MainFrm.HLD And PropertyTotal.Items(i).Text <> MainFrm.HLA
-            applyValue = PropertyTotal.Items(i).SubItems(2).Text
-            ' The apply-to text is stored in English by position: index 0 is "Per Piece", anything
-            ' else is "Total".
-            If ApplyTO.Items.IndexOf(applyValue) = 0 Then '"Per Piece"
-                applyValue = "Per Piece"
-            Else
-                applyValue = "Total"
-            End If
+            Dim isStringVal As Boolean
+            Dim applyValue As String
+            'Save Properties
+            For i As Integer = 0 To PropertyTotal.Items.Count - 1
+                ' Properties that take no value are saved with only their apply-to setting; HLD and
+                ' HLA keep their value.
+                isStringVal = MainFrm.CheckIsNoValueProps(PropertyTotal.Items(i).Text.Replace(" ", "_")) And PropertyTotal.Items(i).Text <> MainFrm.HLD And PropertyTotal.Items(i).Text <> MainFrm.HLA
+                applyValue = PropertyTotal.Items(i).SubItems(2).Text
+                ' The apply-to text is stored in English by position: index 0 is "Per Piece", anything
+                ' else is "Total".
+                If ApplyTO.Items.IndexOf(applyValue) = 0 Then '"Per Piece"
+                    applyValue = "Per Piece"
+                Else
+                    applyValue = "Total"
+                End If
 
-            If isStringVal Then
-                XMLOP.AppendElement(FileName, PropertyTotal.Items(i).Text, applyValue)
-            Else
-                ' Valued properties are stored as "value|apply", e.g. "5|Total".
-                XMLOP.AppendElement(FileName, PropertyTotal.Items(i).Text, PropertyTotal.Items(i).SubItems(1).Text & "|" & applyValue)
-            End If
-        Next
+                If isStringVal Then
+                    XMLOP.AppendElement(FileName, PropertyTotal.Items(i).Text, applyValue)
+                Else
+                    ' Valued properties are stored as "value|apply", e.g. "5|Total".
+                    XMLOP.AppendElement(FileName, PropertyTotal.Items(i).Text, PropertyTotal.Items(i).SubItems(1).Text & "|" & applyValue)
+                End If
+            Next
 
-        Dim Finfo As New IO.FileInfo(FileName)
-        Finfo.LastWriteTime = Date.Now
-
-        wait(True)
+            Dim Finfo As New IO.FileInfo(FileName)
+            Finfo.LastWriteTime = Date.Now
+        Catch ex As Exception
+            MsgBox(MainFrm.error6.Split("|")(0), MsgBoxStyle.ApplicationModal + MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, MainFrm.error6.Split("|")(1))
+            Return False
+        Finally
+            wait(True)
+        End Try
         saved = True
 
         Return True

@@ -9,6 +9,18 @@ Public Class Passwords
         Return CSng((BitConverter.ToUInt32(bytes, 0) >> 8) / 16777216.0)
     End Function
 
+    ''' <summary>
+    ''' True when the character at index i is the only one of its class (lowercase, uppercase or
+    ''' digit), so a fix must not overwrite it.
+    ''' </summary>
+    Private Shared Function IsLone(ByVal password As Array, ByVal i As Integer) As Boolean
+        Dim count As Integer
+        For Each c As Char In password
+            If Char.IsLower(c) = Char.IsLower(password(i)) And Char.IsUpper(c) = Char.IsUpper(password(i)) Then count += 1
+        Next
+        Return count = 1
+    End Function
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
         txtPassword.Text = ""
         Dim lowerCase As Array = "abcdefghijklmnopqrstuvwxyz".ToCharArray()
@@ -76,10 +88,11 @@ Public Class Passwords
         If count <= 0 Then
             Randomize()
             num = SecureRnd() * (password.Length - 1)
-            If lower = num Then
-                ' Rerolls until the uppercase slot differs from the lowercase slot. This needs at
-                ' least two characters, which the minimum of 4 guarantees.
-                While lower = num
+            If lower = num Or IsLone(password, num) Then
+                ' Rerolls until the uppercase slot differs from the lowercase slot and holds no
+                ' class's only character. With no uppercase, a password of at least 4 (the
+                ' minimum) has a class with two characters, so such a slot exists.
+                While lower = num Or IsLone(password, num)
                     num = SecureRnd() * (password.Length - 1)
                 End While
             End If
@@ -108,9 +121,10 @@ Public Class Passwords
                 End While
             End If
 
-            If upper = num Then
-                ' Keeps the digit from landing on the slot just given to the uppercase letter.
-                While upper = num
+            If upper = num Or IsLone(password, num) Then
+                ' Keeps the digit from landing on the slot just given to the uppercase letter, or
+                ' on any class's only character (the fixed lowercase letter among them).
+                While upper = num Or IsLone(password, num)
                     num = SecureRnd() * (password.Length - 1)
                 End While
             End If
