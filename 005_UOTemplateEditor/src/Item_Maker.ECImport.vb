@@ -155,13 +155,15 @@ Partial Public Class Item_Maker
             ' "Strength Bonus +5" gives "5" and "Strength Bonus", and "Luck 150" gives "150" and
             ' "Luck". The weapon damage read above ("11-13") leaves "11", which names no property.
             If toAdd.Contains("+") Or toAdd.Contains("-") Then
-                num = toAdd.Substring(toAdd.TrimEnd("0123456789".ToCharArray()).TrimEnd("+-".ToCharArray()).Length).Trim
+                Dim name As String = toAdd.TrimEnd("0123456789".ToCharArray()).TrimEnd("+-".ToCharArray())
+                num = toAdd.Substring(name.Length).Trim
                 If num.Contains("+") Then num = num.Replace("+", "")
 
-                toAdd = toAdd.TrimEnd("0123456789".ToCharArray()).TrimEnd("+-".ToCharArray()).Trim
+                toAdd = name.Trim
             Else
-                num = toAdd.Substring(toAdd.TrimEnd("0123456789".ToCharArray()).Length).Trim
-                toAdd = toAdd.TrimEnd("0123456789".ToCharArray()).Trim
+                Dim name As String = toAdd.TrimEnd("0123456789".ToCharArray())
+                num = toAdd.Substring(name.Length).Trim
+                toAdd = name.Trim
             End If
 
             Dim lineToUse As Integer = -1
